@@ -1,0 +1,373 @@
+Imports System.Data.OleDb
+Imports iTextSharp.text.pdf
+Imports iTextSharp.text.html
+Imports System
+Imports System.Text.RegularExpressions
+
+Partial Public Class ICFMR_Page1
+    Inherits System.Windows.Forms.Form
+
+#Region "Private Variables"
+#End Region
+
+#Region "Events"
+
+    ''' <summary>
+    ''' Lets through only digits and control keys such as backspace; any other key is discarded and
+    ''' focus stays in the box.
+    ''' </summary>
+    Private Sub Txtzip_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txtzip.KeyPress
+        If Char.IsDigit(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> Microsoft.VisualBasic.ChrW(8) Then
+            e.Handled = True
+        End If
+        If e.Handled = True Then
+            Txtzip.Focus()
+        End If
+    End Sub
+
+#End Region
+
+#Region "Functions"
+
+    ''' <summary>
+    ''' IsMatch searches anywhere in the text, so the value only has to contain a match. The area
+    ''' code is optional: "(225) 555-1234" and "555-1234" both pass.
+    ''' </summary>
+    Public Function IsValidPhone(ByVal phone As String) As Boolean
+        Return Regex.IsMatch(phone, "((\(\d{3}\) ?)|(\d{3}-))?\d{3}-\d{4}")
+    End Function
+
+    Public Function IsValidEmail(ByVal email As String) As Boolean
+        Return Regex.IsMatch(email, "\w+([-+.]\w+)*@\w+([-.]\w+)*\.\w+([-.]\w+)*")
+    End Function
+
+    Public Function IsValidFax(ByVal Fax As String) As Boolean
+        Return Regex.IsMatch(Fax, "((\(\d{3}\) ?)|(\d{3}-))?\d{3}-\d{4}")
+    End Function
+
+    ''' <summary>
+    ''' Five digits with an optional "-" and four more, e.g. "70802" or "70802-1234". Because the
+    ''' match is not anchored, "70802-____" from a partly filled mask also passes.
+    ''' </summary>
+    Public Function IsValidZip(ByVal phone As String) As Boolean
+        Return Regex.IsMatch(phone, "\d{5}(-\d{4})?")
+    End Function
+
+    ''' <summary>
+    ''' One shared command serves every save on this page. The parameters are cleared before binding
+    ''' and again in Finally, so the date handlers, which reuse cmd with no parameters, never
+    ''' inherit a leftover value, even after a failed execute. Errors still reach the caller's
+    ''' Catch.
+    ''' </summary>
+    Private Sub ExecutePage1Update(ByVal sql As String, ByVal value As Object)
+        cmd.CommandText = sql
+        cmd.Connection = clsCommonFunction.Con
+        cmd.Parameters.Clear()
+        ' OLE DB binds "?" by position, so the name is ignored and each statement takes exactly
+        ' one value.
+        cmd.Parameters.AddWithValue("?", value)
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cmd.Parameters.Clear()
+        End Try
+    End Sub
+#End Region
+
+#Region "Events lostfocus"
+
+    Private Sub mskPhone_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles mskPhone.LostFocus
+        Try
+            ' The empty mask is saved as is, so clearing the box overwrites a stored number. A
+            ' value that fails the pattern is neither saved nor reported.
+            If mskPhone.CtlText = "(___) ___-____" Then
+                ExecutePage1Update("Update Page1 set Pg1_Phone = ? ", mskPhone.CtlText)
+            ElseIf IsValidPhone(mskPhone.CtlText) = True Then
+                ExecutePage1Update("Update Page1 set Pg1_Phone = ? ", mskPhone.CtlText)
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
+        End Try
+    End Sub
+
+    Private Sub mskFax_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles mskFax.LostFocus
+        Try
+            ' Same rule as the phone: the empty mask is stored, an invalid fax is silently left
+            ' unsaved.
+            If mskFax.CtlText = "(___) ___-____" Then
+                ExecutePage1Update("Update Page1 set Pg1_Fax = ? ", mskFax.CtlText)
+            ElseIf IsValidFax(mskFax.CtlText) = True Then
+                ExecutePage1Update("Update Page1 set Pg1_Fax = ? ", mskFax.CtlText)
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
+
+        End Try
+    End Sub
+
+    Private Sub txtext_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtext.TextChanged
+        ' Runs on every keystroke, passing the column name with the current text.
+        lfocus("Pg1_Phone_Ext", txtext.Text)
+
+    End Sub
+
+    Private Sub Txtfaxext_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txtfaxext.TextChanged
+        lfocus("Pg1_Fax_Ext", Txtfaxext.Text)
+    End Sub
+
+    Private Sub mskZip_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles mskZip.LostFocus
+        Try
+            ' The empty zip mask is stored. A value without five leading digits is not saved.
+            If mskZip.CtlText = "_____-____" Then
+                ExecutePage1Update("Update Page1 set Pg1_ZipCode = ? ", mskZip.CtlText)
+            ElseIf IsValidZip(mskZip.CtlText) = True Then
+                ExecutePage1Update("Update Page1 set Pg1_ZipCode = ? ", mskZip.CtlText)
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
+
+        End Try
+    End Sub
+
+    Private Sub txtext_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtext.KeyPress
+        If Char.IsDigit(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> Microsoft.VisualBasic.ChrW(8) Then
+            e.Handled = True
+        End If
+        If e.Handled = True Then
+            txtext.Focus()
+        End If
+    End Sub
+
+    Private Sub Txtfaxext_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txtfaxext.KeyPress
+        If Char.IsDigit(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> Microsoft.VisualBasic.ChrW(8) Then
+            e.Handled = True
+        End If
+        If e.Handled = True Then
+            Txtfaxext.Focus()
+        End If
+    End Sub
+
+    Private Sub Txtfacilityname_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txtfacilityname.TextChanged
+        lfocus("Pg1_FacilityName", Txtfacilityname.Text)
+    End Sub
+
+    Private Sub Dtpfrom_TextChanged1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpfrom.TextChanged
+        DateChagedfrom()
+    End Sub
+
+    Private Sub Dtpfrom_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpfrom.ValueChanged
+    End Sub
+
+    Private Sub Dtpfrom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpfrom.Click
+    End Sub
+
+    Private Sub Dtpfrom_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpfrom.DropDown
+        ' Hides the overlay text box while the calendar is open so the picker itself is visible.
+        txtFromDate.Visible = False
+    End Sub
+
+    Private Sub Dtpdatecmp_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpdatecmp.DropDown
+        txtDateCmp.Visible = False
+    End Sub
+#End Region
+
+#Region "Events checked"
+
+
+    Private Sub Chkother_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkother.Click
+        ' Any ownership or type choice clears the flag.
+        blnShowMsgflag = False
+    End Sub
+
+    Private Sub Chkchurchrelated_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkchurchrelated.Click
+        blnShowMsgflag = False
+    End Sub
+
+    Private Sub Chkprivate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkprivate.Click
+        blnShowMsgflag = False
+    End Sub
+
+    Private Sub Chkindividual_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkindividual.Click
+        blnShowMsgflag = False
+    End Sub
+
+    Private Sub Chkpartnership_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkpartnership.Click
+        blnShowMsgflag = False
+    End Sub
+
+    Private Sub ChkCorporation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChkCorporation.Click
+        blnShowMsgflag = False
+    End Sub
+
+    Private Sub Chkstate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkstate.Click
+        blnShowMsgflag = False
+    End Sub
+
+    Private Sub Chkparish_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkparish.Click
+        blnShowMsgflag = False
+    End Sub
+
+    Private Sub Chkcity_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkcity.Click
+        blnShowMsgflag = False
+    End Sub
+
+    Private Sub Chkcityparish_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkcityparish.Click
+        blnShowMsgflag = False
+    End Sub
+
+    Private Sub Chkgother_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkgother.Click
+        blnShowMsgflag = False
+    End Sub
+
+
+#End Region
+
+#Region "Events textbox leave"
+
+
+    Private Sub Txtfacilityname_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txtfacilityname.LostFocus
+        Try
+            ' An empty name is not written, so clearing the box keeps the stored name. The saved
+            ' value is trimmed.
+            If Txtfacilityname.Text <> "" Then
+                ExecutePage1Update("update Page1 set Pg1_FacilityName = ?", Trim(Txtfacilityname.Text))
+            End If
+        Catch ex As Exception
+            MsgBox("error in update" + ex.Message.ToString)
+        End Try
+    End Sub
+
+    Private Sub Chkdatefrom_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkdatefrom.CheckedChanged
+        Try
+            ' Checked means the date is in use: the picker becomes editable and the overlay box is
+            ' hidden. Unchecked shows the grey overlay instead.
+            If Chkdatefrom.Checked = True Then
+                Dtpfrom.Enabled = True
+                Dtpfrom.BackColor = Color.LightYellow
+                txtFromDate.Visible = False
+                txtFromDate.BackColor = Color.White
+            Else
+                Dtpfrom.Enabled = False
+                Dtpfrom.BackColor = SystemColors.InactiveBorder
+                txtFromDate.Visible = True
+                txtFromDate.BackColor = SystemColors.InactiveBorder
+            End If
+
+            If Chkdatefrom.Checked = True Then
+                ' The # delimiters mark a date literal in Jet/Access SQL. The date text comes from
+                ' converting the picker value with the current culture.
+                cmd.CommandText = "update Page1 set Pg1_PeriodForm = # " & Dtpfrom.Value & " #"
+            Else
+                ' Unchecking stores Null rather than keeping the last chosen date.
+                cmd.CommandText = "update Page1 set Pg1_PeriodForm = Null "
+            End If
+            cmd.Connection = clsCommonFunction.Con
+            cmd.ExecuteNonQuery()
+
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+
+    Private Sub Chkdate2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkdate2.CheckedChanged
+        Try
+            If Chkdate2.Checked = True Then
+                Dtpdatecmp.Enabled = True
+                Dtpdatecmp.BackColor = Color.LightYellow
+                txtDateCmp.Visible = False
+                txtDateCmp.BackColor = Color.White
+            Else
+                Dtpdatecmp.Enabled = False
+                Dtpdatecmp.BackColor = SystemColors.InactiveBorder
+                txtDateCmp.Visible = True
+                txtDateCmp.BackColor = SystemColors.InactiveBorder
+            End If
+
+            If Chkdate2.Checked = True Then
+                cmd.CommandText = "update Page1 set Pg1_DeteCompleted = # " & Dtpdatecmp.Value() & " #"
+            Else
+                cmd.CommandText = "update Page1 set Pg1_DeteCompleted =  Null  "
+            End If
+            cmd.Connection = clsCommonFunction.Con
+            cmd.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub Chkdatefrom_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkdatefrom.Leave
+        ' With the date in use, focus moves to whichever date control is showing. Otherwise the
+        ' date field is skipped and focus goes to the second date checkbox.
+        If Chkdatefrom.Checked = True Then
+            If txtFromDate.Visible = True Then
+                txtFromDate.Focus()
+            Else
+                Dtpfrom.Focus()
+            End If
+        Else
+            Chkdate2.Focus()
+        End If
+
+    End Sub
+
+    Private Sub Chkdate2_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkdate2.Leave
+        If Chkdate2.Checked = True Then
+            If txtDateCmp.Visible = True Then
+                txtDateCmp.Focus()
+            Else
+                Dtpdatecmp.Focus()
+            End If
+        End If
+    End Sub
+
+#End Region
+
+
+
+    ''' <summary>
+    ''' These overrides and the Enter and Activated handlers all put focus on the first date
+    ''' checkbox, so input always starts there.
+    ''' </summary>
+    Protected Overrides Sub OnGotFocus(ByVal e As System.EventArgs)
+        Chkdatefrom.Focus()
+        Chkdatefrom.Select()
+    End Sub
+    Protected Overrides Sub OnActivated(ByVal e As EventArgs)
+        Chkdatefrom.Focus()
+        Chkdatefrom.Select()
+    End Sub
+
+    Public Overrides ReadOnly Property Focused As Boolean
+        Get
+            ' Always reports False, whatever control holds focus.
+            Focused = False
+        End Get
+    End Property
+
+    Protected Overrides Sub OnEnter(ByVal e As System.EventArgs)
+        Chkdatefrom.Focus()
+        Chkdatefrom.Select()
+    End Sub
+
+    Private Sub ICFMR_Page1_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
+        Chkdatefrom.Focus()
+        Chkdatefrom.Select()
+    End Sub
+
+    Private Sub ICFMR_Page1_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        Chkdatefrom.Focus()
+        Chkdatefrom.Select()
+    End Sub
+
+    Private Sub Chkgother_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkgother.Leave
+
+    End Sub
+
+    Private Sub Page1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Click
+
+    End Sub
+End Class

@@ -1,0 +1,49 @@
+Partial Class ICFMR_Page23
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents txtPervInt As System.Windows.Forms.TextBox
+    Friend WithEvents txtPervLimited As System.Windows.Forms.TextBox
+    Friend WithEvents txtPervExt As System.Windows.Forms.TextBox
+    Friend WithEvents txtPervPerv As System.Windows.Forms.TextBox
+    Friend WithEvents txtDirectRatePerv As System.Windows.Forms.TextBox
+    Friend WithEvents txtDirectRateExt As System.Windows.Forms.TextBox
+    Friend WithEvents txtDirectRateLim As System.Windows.Forms.TextBox
+    Friend WithEvents txtDirectRateInt As System.Windows.Forms.TextBox
+    Friend WithEvents txtMedPerv As System.Windows.Forms.TextBox
+    Friend WithEvents txtMedExt As System.Windows.Forms.TextBox
+    Friend WithEvents txtMedLimited As System.Windows.Forms.TextBox
+    Friend WithEvents txtPervPerv1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtPervExt1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtPervLimited1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtPervInt1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDirectRatePerv1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDirectRateExt1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDirectRateLim1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtDirectRateInt1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtMedPerv1 As System.Windows.Forms.TextBox
+End Class

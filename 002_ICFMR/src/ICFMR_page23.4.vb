@@ -1,0 +1,802 @@
+Imports System.Data.OleDb
+Imports System.Drawing
+Imports System.Drawing.Color
+Imports Microsoft.VisualBasic
+Imports System.Windows.Forms
+
+
+Partial Public Class ICFMR_Page23
+    Inherits System.Windows.Forms.Form
+
+#Region "Function AdditionRow"
+    ''' <summary>
+    ''' Sums four input boxes into control5, treating a blank input as zero and writing that zero
+    ''' back into the box. It is declared as a Function but returns nothing. Callers use it only for
+    ''' its effect on the boxes.
+    ''' </summary>
+    Private Function AdditionRow(ByVal control1 As TextBox, ByVal control2 As TextBox, ByVal control3 As TextBox, ByVal control4 As TextBox, ByVal control5 As TextBox)
+        Try
+            ' Writing "0" into a blank box is itself a text change. It raises that box's own
+            ' TextChanged handler, which recalculates and saves before this call continues. Each
+            ' nested call can only fill the boxes still blank, so the nesting depth is bounded by
+            ' the four inputs.
+            If control1.Text.ToString() = "" Then
+                control1.Text = 0
+            End If
+            If control2.Text.ToString() = "" Then
+                control2.Text = 0
+            End If
+            If control3.Text.ToString() = "" Then
+                control3.Text = 0
+            End If
+            If control4.Text.ToString() = "" Then
+                control4.Text = 0
+            End If
+            ' A changed total raises the total box's TextChanged handler, which carries the change
+            ' onward: count total to product total, then product total into ComputeLine6. Example:
+            ' inputs 3, blank, 2.5 and 4 leave the blank as 0 and the total as 9.5. CDbl parses
+            ' with the current culture, so the decimal separator follows regional settings.
+            control5.Text = CDbl(control1.Text) + CDbl(control2.Text) + CDbl(control3.Text) + CDbl(control4.Text)
+
+        Catch Excep As Exception
+            ' Text that CDbl cannot read in any of the four boxes ends up here, and the total
+            ' keeps its previous value. Boxes already filled with 0 before the failure keep that
+            ' 0.
+            MessageBox.Show("Error Occurred while calculating Total", Excep.Message.ToString)
+        End Try
+
+    End Function
+#End Region
+#Region "Function MultiplyRow"
+    ''' <summary>
+    ''' Sets control3 to the count in control1 times the rate in Control2. Example: a count of 12 at
+    ''' a rate of 150.25 gives 1803. The rate box must already hold a number. If either box cannot
+    ''' be converted, the exception is caught without a message and control3 keeps its previous
+    ''' value.
+    ''' </summary>
+    Private Function MultiplyRow(ByVal control1 As TextBox, ByVal Control2 As TextBox, ByVal control3 As TextBox)
+        Try
+            ' Writing 0 into a blank count raises that count box's handler, which runs its whole
+            ' chain before this product is computed.
+            If control1.Text.ToString() = "" Then
+                control1.Text = 0
+            End If
+
+            ' Only the count was defaulted above, so a blank rate box reaches CDbl unchanged.
+            control3.Text = CDbl(control1.Text) * CDbl(Control2.Text)
+        Catch Excep As Exception
+
+        End Try
+    End Function
+#End Region
+
+#Region "Text Changed"
+    Private Sub txtPervInt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervInt.TextChanged
+        ' mBlnClearData is set before the recalculation. Outside page load it is cleared again
+        ' before Sub_UpdateData runs, so during page load it is still True when the save is
+        ' called. Handlers raised from inside AdditionRow set and clear the same flag in the same
+        ' way.
+        mBlnClearData = True
+        AdditionRow(txtPervInt, txtPervLimited, txtPervExt, txtPervPerv, txtPervTotal)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        ' This saves after every change, and each handler raised by the recalculation above also
+        ' saves, so one keystroke can lead to several calls here.
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervLimited_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervLimited.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtPervInt, txtPervLimited, txtPervExt, txtPervPerv, txtPervTotal)
+        Sub_UpdateData()
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervExt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervExt.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtPervInt, txtPervLimited, txtPervExt, txtPervPerv, txtPervTotal)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervPerv_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervPerv.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtPervInt, txtPervLimited, txtPervExt, txtPervPerv, txtPervTotal)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    ''' <summary>
+    ''' The product row for a column depends on the count in that column and the rate in the same
+    ''' column, with matching suffixes for period and column. The Limited column's rate box is named
+    ''' txtDirectRateLim rather than txtDirectRateLimited.
+    ''' </summary>
+    Private Sub txtMedInt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedInt.TextChanged
+        ' While the shared restore flag is set, this handler returns before filling blanks,
+        ' recalculating or saving. In this file only the period 0 Int count handler and the Ext
+        ' count handlers of all four periods test the flag. The other handlers run their chain
+        ' regardless.
+        If clsCommonFunction.strRestoreFlag = True Then
+            Exit Sub
+        End If
+        mBlnClearData = True
+        ' This write to txtMedTotal raises txtMedTotal_TextChanged, which sets
+        ' txtTotDirectRateTotal to the total count times txtDirectRateTotal. The AdditionRow two
+        ' lines down then overwrites that box with the sum of the four column products, so the
+        ' summed figure is the one that remains. Moving this call after that step could leave the
+        ' count-times-total-rate figure in place instead.
+        AdditionRow(txtMedInt, txtMedLimited, txtMedExt, txtMedPerv, txtMedTotal)
+        ' The product goes into txtTotDirectRateInt, whose own handler re-sums the product row
+        ' when the value changes.
+        MultiplyRow(txtMedInt, txtDirectRateInt, txtTotDirectRateInt)
+        ' This runs after both steps above so that txtTotDirectRateTotal ends with the sum of the
+        ' column products. The product write just above already re-sums through
+        ' txtTotDirectRateInt's handler, but only when the product text actually changes. This
+        ' explicit call covers the case where it did not.
+        AdditionRow(txtTotDirectRateInt, txtTotDirectRateLimited, txtTotDirectRateExt, txtTotDirectRatePerv, txtTotDirectRateTotal)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedLimited_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedLimited.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtMedInt, txtMedLimited, txtMedExt, txtMedPerv, txtMedTotal)
+        MultiplyRow(txtMedLimited, txtDirectRateLim, txtTotDirectRateLimited)
+        AdditionRow(txtTotDirectRateInt, txtTotDirectRateLimited, txtTotDirectRateExt, txtTotDirectRatePerv, txtTotDirectRateTotal)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedExt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedExt.TextChanged
+        If clsCommonFunction.strRestoreFlag = True Then
+            Exit Sub
+        End If
+        mBlnClearData = True
+        AdditionRow(txtMedInt, txtMedLimited, txtMedExt, txtMedPerv, txtMedTotal)
+        MultiplyRow(txtMedExt, txtDirectRateExt, txtTotDirectRateExt)
+        AdditionRow(txtTotDirectRateInt, txtTotDirectRateLimited, txtTotDirectRateExt, txtTotDirectRatePerv, txtTotDirectRateTotal)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedPerv_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedPerv.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtMedInt, txtMedLimited, txtMedExt, txtMedPerv, txtMedTotal)
+        MultiplyRow(txtMedPerv, txtDirectRatePerv, txtTotDirectRatePerv)
+        AdditionRow(txtTotDirectRateInt, txtTotDirectRateLimited, txtTotDirectRateExt, txtTotDirectRatePerv, txtTotDirectRateTotal)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    ''' <summary>
+    ''' Reached both when the count total is typed into and when AdditionRow rewrites it. It sets
+    ''' the product total from the total count times txtDirectRateTotal. While a per-column count
+    ''' handler is running, that handler's later AdditionRow replaces this figure with the sum of
+    ''' the column products.
+    ''' </summary>
+    Private Sub txtMedTotal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedTotal.TextChanged
+        mBlnClearData = True
+        MultiplyRow(txtMedTotal, txtDirectRateTotal, txtTotDirectRateTotal)
+
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    ''' <summary>
+    ''' Editing a product box directly only re-sums the product row. Nothing here recomputes it from
+    ''' count and rate, so a typed product stands until the count in its column changes.
+    ''' </summary>
+    Private Sub txtTotDirectRateInt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateInt.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtTotDirectRateInt, txtTotDirectRateLimited, txtTotDirectRateExt, txtTotDirectRatePerv, txtTotDirectRateTotal)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRateLimited_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateLimited.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtTotDirectRateInt, txtTotDirectRateLimited, txtTotDirectRateExt, txtTotDirectRatePerv, txtTotDirectRateTotal)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRateExt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateExt.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtTotDirectRateInt, txtTotDirectRateLimited, txtTotDirectRateExt, txtTotDirectRatePerv, txtTotDirectRateTotal)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRatePerv_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRatePerv.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtTotDirectRateInt, txtTotDirectRateLimited, txtTotDirectRateExt, txtTotDirectRatePerv, txtTotDirectRateTotal)
+
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    ''' <summary>
+    ''' Every write to the product total lands here, whether it comes from AdditionRow or from the
+    ''' MultiplyRow in txtMedTotal's handler. Each one refreshes txtTotalMedicaid, so that box
+    ''' always follows the last value written to the product total.
+    ''' </summary>
+    Private Sub txtTotDirectRateTotal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateTotal.TextChanged
+        mBlnClearData = True
+        ComputeLine6(txtTotDirectRateTotal, txtPervPlusrevenue, txtTotalMedicaid)
+
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    ''' <summary>
+    ''' Either input of ComputeLine6 triggers the same recomputation, so txtTotalMedicaid stays the
+    ''' sum of both whichever one is edited.
+    ''' </summary>
+    Private Sub txtPervPlusrevenue_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervPlusrevenue.TextChanged
+        mBlnClearData = True
+        ComputeLine6(txtTotDirectRateTotal, txtPervPlusrevenue, txtTotalMedicaid)
+
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    ''' <summary>
+    ''' Periods 1 to 3 repeat the period 0 handlers with suffixed box names. Any change to the chain
+    ''' of calls has to be repeated for each period, or the periods will total differently.
+    ''' </summary>
+    Private Sub txtPervInt1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervInt1.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtPervInt1, txtPervLimited1, txtPervExt1, txtPervPerv1, txtPervTotal1)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervLimited1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervLimited1.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtPervInt1, txtPervLimited1, txtPervExt1, txtPervPerv1, txtPervTotal1)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervExt1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervExt1.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtPervInt1, txtPervLimited1, txtPervExt1, txtPervPerv1, txtPervTotal1)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervPerv1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervPerv1.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtPervInt1, txtPervLimited1, txtPervExt1, txtPervPerv1, txtPervTotal1)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    ''' <summary>
+    ''' The same order as period 0 applies here: count row sum first, then this column's product,
+    ''' then the product row sum last, so the summed products remain in the total.
+    ''' </summary>
+    Private Sub txtMedInt1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedInt1.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtMedInt1, txtMedLimited1, txtMedExt1, txtMedPerv1, txtMedTotal1)
+        MultiplyRow(txtMedInt1, txtDirectRateInt1, txtTotDirectRateInt1)
+        AdditionRow(txtTotDirectRateInt1, txtTotDirectRateLimited1, txtTotDirectRateExt1, txtTotDirectRatePerv1, txtTotDirectRateTotal1)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedLimited1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedLimited1.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtMedInt1, txtMedLimited1, txtMedExt1, txtMedPerv1, txtMedTotal1)
+        MultiplyRow(txtMedLimited1, txtDirectRateLim1, txtTotDirectRateLimited1)
+        AdditionRow(txtTotDirectRateInt1, txtTotDirectRateLimited1, txtTotDirectRateExt1, txtTotDirectRatePerv1, txtTotDirectRateTotal1)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedExt1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedExt1.TextChanged
+        If clsCommonFunction.strRestoreFlag = True Then
+            Exit Sub
+        End If
+        mBlnClearData = True
+        AdditionRow(txtMedInt1, txtMedLimited1, txtMedExt1, txtMedPerv1, txtMedTotal1)
+        MultiplyRow(txtMedExt1, txtDirectRateExt1, txtTotDirectRateExt1)
+        AdditionRow(txtTotDirectRateInt1, txtTotDirectRateLimited1, txtTotDirectRateExt1, txtTotDirectRatePerv1, txtTotDirectRateTotal1)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedPerv1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedPerv1.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtMedInt1, txtMedLimited1, txtMedExt1, txtMedPerv1, txtMedTotal1)
+        MultiplyRow(txtMedPerv1, txtDirectRatePerv1, txtTotDirectRatePerv1)
+        AdditionRow(txtTotDirectRateInt1, txtTotDirectRateLimited1, txtTotDirectRateExt1, txtTotDirectRatePerv1, txtTotDirectRateTotal1)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedTotal1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedTotal1.TextChanged
+        mBlnClearData = True
+        MultiplyRow(txtMedTotal1, txtDirectRateTotal1, txtTotDirectRateTotal1)
+
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRateInt1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateInt1.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtTotDirectRateInt1, txtTotDirectRateLimited1, txtTotDirectRateExt1, txtTotDirectRatePerv1, txtTotDirectRateTotal1)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRateLimited1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateLimited1.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtTotDirectRateInt1, txtTotDirectRateLimited1, txtTotDirectRateExt1, txtTotDirectRatePerv1, txtTotDirectRateTotal1)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRateExt1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateExt1.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtTotDirectRateInt1, txtTotDirectRateLimited1, txtTotDirectRateExt1, txtTotDirectRatePerv1, txtTotDirectRateTotal1)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRatePerv1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRatePerv1.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtTotDirectRateInt1, txtTotDirectRateLimited1, txtTotDirectRateExt1, txtTotDirectRatePerv1, txtTotDirectRateTotal1)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    ''' <summary>
+    ''' This feeds txtTotalMedicaid1 from the period 1 product total and revenue. The suffixes must
+    ''' match, or one period's figure would be added into another's result.
+    ''' </summary>
+    Private Sub txtTotDirectRateTotal1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateTotal1.TextChanged
+        mBlnClearData = True
+        ComputeLine6(txtTotDirectRateTotal1, txtPervPlusrevenue1, txtTotalMedicaid1)
+
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervPlusrevenue1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervPlusrevenue1.TextChanged
+        mBlnClearData = True
+        ComputeLine6(txtTotDirectRateTotal1, txtPervPlusrevenue1, txtTotalMedicaid1)
+
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervInt2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervInt2.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtPervInt2, txtPervLimited2, txtPervExt2, txtPervPerv2, txtPervTotal2)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervLimited2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervLimited2.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtPervInt2, txtPervLimited2, txtPervExt2, txtPervPerv2, txtPervTotal2)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervExt2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervExt2.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtPervInt2, txtPervLimited2, txtPervExt2, txtPervPerv2, txtPervTotal2)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervPerv2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervPerv2.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtPervInt2, txtPervLimited2, txtPervExt2, txtPervPerv2, txtPervTotal2)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedInt2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedInt2.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtMedInt2, txtMedLimited2, txtMedExt2, txtMedPerv2, txtMedTotal2)
+        MultiplyRow(txtMedInt2, txtDirectRateInt2, txtTotDirectRateInt2)
+        AdditionRow(txtTotDirectRateInt2, txtTotDirectRateLimited2, txtTotDirectRateExt2, txtTotDirectRatePerv2, txtTotDirectRateTotal2)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedLimited2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedLimited2.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtMedInt2, txtMedLimited2, txtMedExt2, txtMedPerv2, txtMedTotal2)
+        MultiplyRow(txtMedLimited2, txtDirectRateLim2, txtTotDirectRateLimited2)
+        AdditionRow(txtTotDirectRateInt2, txtTotDirectRateLimited2, txtTotDirectRateExt2, txtTotDirectRatePerv2, txtTotDirectRateTotal2)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedExt2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedExt2.TextChanged
+        If clsCommonFunction.strRestoreFlag = True Then
+            Exit Sub
+        End If
+        mBlnClearData = True
+        AdditionRow(txtMedInt2, txtMedLimited2, txtMedExt2, txtMedPerv2, txtMedTotal2)
+        MultiplyRow(txtMedExt2, txtDirectRateExt2, txtTotDirectRateExt2)
+        AdditionRow(txtTotDirectRateInt2, txtTotDirectRateLimited2, txtTotDirectRateExt2, txtTotDirectRatePerv2, txtTotDirectRateTotal2)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedPerv2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedPerv2.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtMedInt2, txtMedLimited2, txtMedExt2, txtMedPerv2, txtMedTotal2)
+        MultiplyRow(txtMedPerv2, txtDirectRatePerv2, txtTotDirectRatePerv2)
+        AdditionRow(txtTotDirectRateInt2, txtTotDirectRateLimited2, txtTotDirectRateExt2, txtTotDirectRatePerv2, txtTotDirectRateTotal2)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedTotal2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedTotal2.TextChanged
+        mBlnClearData = True
+        MultiplyRow(txtMedTotal2, txtDirectRateTotal2, txtTotDirectRateTotal2)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRateInt2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateInt2.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtTotDirectRateInt2, txtTotDirectRateLimited2, txtTotDirectRateExt2, txtTotDirectRatePerv2, txtTotDirectRateTotal2)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRateLimited2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateLimited2.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtTotDirectRateInt2, txtTotDirectRateLimited2, txtTotDirectRateExt2, txtTotDirectRatePerv2, txtTotDirectRateTotal2)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRateExt2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateExt2.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtTotDirectRateInt2, txtTotDirectRateLimited2, txtTotDirectRateExt2, txtTotDirectRatePerv2, txtTotDirectRateTotal2)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRatePerv2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRatePerv2.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtTotDirectRateInt2, txtTotDirectRateLimited2, txtTotDirectRateExt2, txtTotDirectRatePerv2, txtTotDirectRateTotal2)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRateTotal2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateTotal2.TextChanged
+        mBlnClearData = True
+        ComputeLine6(txtTotDirectRateTotal2, txtPervPlusrevenue2, txtTotalMedicaid2)
+
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervPlusrevenue2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervPlusrevenue2.TextChanged
+        mBlnClearData = True
+        ComputeLine6(txtTotDirectRateTotal2, txtPervPlusrevenue2, txtTotalMedicaid2)
+
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervInt3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervInt3.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtPervInt3, txtPervLimited3, txtPervExt3, txtPervPerv3, txtPervTotal3)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervLimited3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervLimited3.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtPervInt3, txtPervLimited3, txtPervExt3, txtPervPerv3, txtPervTotal3)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervExt3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervExt3.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtPervInt3, txtPervLimited3, txtPervExt3, txtPervPerv3, txtPervTotal3)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervPerv3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervPerv3.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtPervInt3, txtPervLimited3, txtPervExt3, txtPervPerv3, txtPervTotal3)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedInt3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedInt3.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtMedInt3, txtMedLimited3, txtMedExt3, txtMedPerv3, txtMedTotal3)
+        MultiplyRow(txtMedInt3, txtDirectRateInt3, txtTotDirectRateInt3)
+        AdditionRow(txtTotDirectRateInt3, txtTotDirectRateLimited3, txtTotDirectRateExt3, txtTotDirectRatePerv3, txtTotDirectRateTotal3)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedLimited3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedLimited3.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtMedInt3, txtMedLimited3, txtMedExt3, txtMedPerv3, txtMedTotal3)
+        MultiplyRow(txtMedLimited3, txtDirectRateLim3, txtTotDirectRateLimited3)
+        AdditionRow(txtTotDirectRateInt3, txtTotDirectRateLimited3, txtTotDirectRateExt3, txtTotDirectRatePerv3, txtTotDirectRateTotal3)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedExt3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedExt3.TextChanged
+        If clsCommonFunction.strRestoreFlag = True Then
+            Exit Sub
+        End If
+        mBlnClearData = True
+        AdditionRow(txtMedInt3, txtMedLimited3, txtMedExt3, txtMedPerv3, txtMedTotal3)
+        MultiplyRow(txtMedExt3, txtDirectRateExt3, txtTotDirectRateExt3)
+        AdditionRow(txtTotDirectRateInt3, txtTotDirectRateLimited3, txtTotDirectRateExt3, txtTotDirectRatePerv3, txtTotDirectRateTotal3)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedPerv3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedPerv3.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtMedInt3, txtMedLimited3, txtMedExt3, txtMedPerv3, txtMedTotal3)
+        MultiplyRow(txtMedPerv3, txtDirectRatePerv3, txtTotDirectRatePerv3)
+        AdditionRow(txtTotDirectRateInt3, txtTotDirectRateLimited3, txtTotDirectRateExt3, txtTotDirectRatePerv3, txtTotDirectRateTotal3)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtMedTotal3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedTotal3.TextChanged
+        mBlnClearData = True
+        MultiplyRow(txtMedTotal3, txtDirectRateTotal3, txtTotDirectRateTotal3)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRateInt3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateInt3.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtTotDirectRateInt3, txtTotDirectRateLimited3, txtTotDirectRateExt3, txtTotDirectRatePerv3, txtTotDirectRateTotal3)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRateLimited3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateLimited3.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtTotDirectRateInt3, txtTotDirectRateLimited3, txtTotDirectRateExt3, txtTotDirectRatePerv3, txtTotDirectRateTotal3)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRateExt3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateExt3.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtTotDirectRateInt3, txtTotDirectRateLimited3, txtTotDirectRateExt3, txtTotDirectRatePerv3, txtTotDirectRateTotal3)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRatePerv3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRatePerv3.TextChanged
+        mBlnClearData = True
+        AdditionRow(txtTotDirectRateInt3, txtTotDirectRateLimited3, txtTotDirectRateExt3, txtTotDirectRatePerv3, txtTotDirectRateTotal3)
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtTotDirectRateTotal3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateTotal3.TextChanged
+        mBlnClearData = True
+        ComputeLine6(txtTotDirectRateTotal3, txtPervPlusrevenue3, txtTotalMedicaid3)
+
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtPervPlusrevenue3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervPlusrevenue3.TextChanged
+        mBlnClearData = True
+        ComputeLine6(txtTotDirectRateTotal3, txtPervPlusrevenue3, txtTotalMedicaid3)
+
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    ''' <summary>
+    ''' Sets control3 to the summed product total plus the revenue box, writing any blank input back
+    ''' as 0. Example: 1803 and 200 give 2003. A conversion error is caught without a message, and
+    ''' control3 keeps its previous value.
+    ''' </summary>
+    Private Function ComputeLine6(ByVal control1 As TextBox, ByVal Control2 As TextBox, ByVal control3 As TextBox)
+        Try
+            ' The 0 written here raises that box's handler, and both possible callers' handlers
+            ' call ComputeLine6 again before this one finishes.
+            If control1.Text.ToString() = "" Then
+                control1.Text = 0
+            End If
+            If Control2.Text.ToString() = "" Then
+                Control2.Text = 0
+            End If
+
+            ' Both operands have already been defaulted, so an empty box cannot reach CDbl here.
+            ' Only text that does not parse as a number can fail.
+            control3.Text = CDbl(control1.Text) + CDbl(Control2.Text)
+
+        Catch Excep As Exception
+
+        End Try
+    End Function
+    ''' <summary>
+    ''' A rate edit only saves. The product for this column is recomputed from this rate the next
+    ''' time the count in the same column changes.
+    ''' </summary>
+    Private Sub txtDirectRateExt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDirectRateExt.TextChanged
+        mBlnClearData = True
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtDirectRateExt1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDirectRateExt1.TextChanged
+        mBlnClearData = True
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtDirectRateExt2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDirectRateExt2.TextChanged
+        mBlnClearData = True
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    Private Sub txtDirectRateExt3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDirectRateExt3.TextChanged
+        mBlnClearData = True
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+
+    ''' <summary>
+    ''' As with the Ext rate, this saves without recomputing txtTotDirectRateInt. That product picks
+    ''' up the new rate on the next txtMedInt change.
+    ''' </summary>
+    Private Sub txtDirectRateInt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDirectRateInt.TextChanged
+        mBlnClearData = True
+        If mBlnPageLoad = False Then
+            mBlnClearData = False
+        End If
+        Sub_UpdateData()
+    End Sub
+#End Region
+End Class
