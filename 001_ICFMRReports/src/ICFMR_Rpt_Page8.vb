@@ -1,0 +1,20 @@
+Imports CrystalDecisions.CrystalReports.Engine
+
+''' <summary>
+''' Typed report for page 8. The layout comes from the embedded resource named in ResourceName.
+''' </summary>
+Public Class ICFMR_Rpt_Page8
+    Inherits ReportClass
+
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "ICFMR_Rpt_Page8.rpt"
+        End Get
+        Set(ByVal value As String)
+            ' Do nothing
+        End Set
+    End Property
+
+    Public Sub New()
+    End Sub
+End Class

@@ -1,0 +1,118 @@
+' Stand-in for the Crystal Reports renderer, which can't be had here: lays a report out for the PDF file and
+' the viewer. A report shows its name, the texts set on its text objects, its bound rows (the column names,
+' then the values) and then each of its subreports in the same way.
+Imports System.IO
+Imports System.Text
+Imports iTextSharp.text
+Imports iTextSharp.text.pdf
+Imports CrystalDecisions.Shared
+
+Namespace CrystalDecisions.CrystalReports.Engine
+
+    Friend Enum PartKind
+        Heading
+        Text
+        Table
+    End Enum
+
+    ''' <summary>
+    ''' One part of a laid-out report. A heading or a text is one row of one cell; a table's first row
+    ''' holds the column names.
+    ''' </summary>
+    Friend Class ReportPart
+        Friend ReadOnly Kind As PartKind
+        Friend ReadOnly Rows As New List(Of String())
+
+        Friend Sub New(ByVal enmKind As PartKind, ByVal ParamArray strCells() As String)
+            Kind = enmKind
+            If strCells.Length > 0 Then Rows.Add(strCells)
+        End Sub
+    End Class
+
+    Friend Module ReportRenderer
+
+        ' A wide table is cut into tables of at most this many columns, so that each fits the page.
+        Private Const ColumnsPerTable As Integer = 6
+
+        Friend Function Layout(ByVal report As ReportDocument) As List(Of ReportPart)
+            Dim lstParts As New List(Of ReportPart)
+            AddReport(lstParts, report)
+            Return lstParts
+        End Function
+
+        Private Sub AddReport(ByVal lstParts As List(Of ReportPart), ByVal report As ReportDocument)
+            lstParts.Add(New ReportPart(PartKind.Heading, report.Name))
+            For Each objItem As ReportObject In report.ReportDefinition.ReportObjects
+                If TypeOf objItem Is TextObject AndAlso CType(objItem, TextObject).Text.Trim() <> "" Then
+                    lstParts.Add(New ReportPart(PartKind.Text, CType(objItem, TextObject).Text))
+                End If
+            Next
+            For Each objTable As DataTable In report.BoundTables
+                For intFirst As Integer = 0 To objTable.Columns.Count - 1 Step ColumnsPerTable
+                    Dim objPart As New ReportPart(PartKind.Table)
+                    Dim strCells(Math.Min(ColumnsPerTable, objTable.Columns.Count - intFirst) - 1) As String
+                    For intColumn As Integer = 0 To strCells.Length - 1
+                        strCells(intColumn) = objTable.Columns(intFirst + intColumn).ColumnName
+                    Next
+                    objPart.Rows.Add(strCells)
+                    For Each objRow As DataRow In objTable.Rows
+                        strCells = CType(strCells.Clone(), String())
+                        For intColumn As Integer = 0 To strCells.Length - 1
+                            strCells(intColumn) = Convert.ToString(objRow(intFirst + intColumn))
+                        Next
+                        objPart.Rows.Add(strCells)
+                    Next
+                    lstParts.Add(objPart)
+                Next
+            Next
+            For Each objItem As ReportObject In report.ReportDefinition.ReportObjects
+                If objItem.Kind = ReportObjectKind.SubreportObject Then
+                    AddReport(lstParts, report.OpenSubreport(CType(objItem, SubreportObject).SubreportName))
+                End If
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' Writes the report as a PDF file, strNote (if any) on top.
+        ''' </summary>
+        Friend Sub WritePdf(ByVal report As ReportDocument, ByVal fileName As String, ByVal strNote As String)
+            Dim objDocument As New Document(PageSize.LETTER)
+            PdfWriter.GetInstance(objDocument, New FileStream(fileName, FileMode.Create))
+            objDocument.Open()
+            If strNote IsNot Nothing Then objDocument.Add(New Paragraph(strNote, New Font(Font.HELVETICA, 9)))
+            For Each objPart As ReportPart In Layout(report)
+                If objPart.Kind = PartKind.Table Then
+                    Dim objTable As New PdfPTable(objPart.Rows(0).Length)
+                    objTable.WidthPercentage = 100
+                    objTable.SpacingBefore = 4
+                    objTable.SpacingAfter = 4
+                    For intRow As Integer = 0 To objPart.Rows.Count - 1
+                        For Each strCell As String In objPart.Rows(intRow)
+                            objTable.AddCell(New Phrase(strCell, New Font(Font.HELVETICA, 7, If(intRow = 0, Font.BOLD, Font.NORMAL))))
+                        Next
+                    Next
+                    objDocument.Add(objTable)
+                ElseIf objPart.Kind = PartKind.Heading Then
+                    objDocument.Add(New Paragraph(objPart.Rows(0)(0), New Font(Font.HELVETICA, 12, Font.BOLD)))
+                Else
+                    objDocument.Add(New Paragraph(objPart.Rows(0)(0), New Font(Font.HELVETICA, 9)))
+                End If
+            Next
+            objDocument.Close()
+        End Sub
+
+        ''' <summary>
+        ''' The report as plain text for the viewer: one line a row, cells apart by " | ".
+        ''' </summary>
+        Friend Function ToText(ByVal report As ReportDocument) As String
+            Dim objText As New StringBuilder
+            For Each objPart As ReportPart In Layout(report)
+                If objPart.Kind <> PartKind.Text Then objText.AppendLine()
+                For Each strCells As String() In objPart.Rows
+                    objText.AppendLine(String.Join(" | ", strCells))
+                Next
+            Next
+            Return objText.ToString()
+        End Function
+    End Module
+End Namespace
