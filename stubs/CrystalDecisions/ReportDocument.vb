@@ -102,7 +102,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
             While File.Exists(Path.Combine(strFolder, Name & "_" & intNumber & ".pdf"))
                 intNumber += 1
             End While
-            ReportRenderer.WritePdf(Me, Path.Combine(strFolder, Name & "_" & intNumber & ".pdf"), "Printer: " & PrintOptions.PrinterName)
+            ReportRenderer.WritePdf(Me, Path.Combine(strFolder, Name & "_" & intNumber & ".pdf"), "Printer: " & If(PrintOptions.PrinterName = "", "(default)", PrintOptions.PrinterName))
         End Sub
 
         ''' <summary>

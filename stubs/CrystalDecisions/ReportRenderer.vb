@@ -43,7 +43,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Private Sub AddReport(ByVal lstParts As List(Of ReportPart), ByVal report As ReportDocument)
             lstParts.Add(New ReportPart(PartKind.Heading, report.Name))
             For Each objItem As ReportObject In report.ReportDefinition.ReportObjects
-                If TypeOf objItem Is TextObject AndAlso CType(objItem, TextObject).Text.Trim() <> "" Then
+                If TypeOf objItem Is TextObject AndAlso Trim(CType(objItem, TextObject).Text) <> "" Then
                     lstParts.Add(New ReportPart(PartKind.Text, CType(objItem, TextObject).Text))
                 End If
             Next
@@ -84,6 +84,8 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 If objPart.Kind = PartKind.Table Then
                     Dim objTable As New PdfPTable(objPart.Rows(0).Length)
                     objTable.WidthPercentage = 100
+                    ' The column names repeat on each page (iTextSharp writes no table that has only header rows).
+                    If objPart.Rows.Count > 1 Then objTable.HeaderRows = 1
                     objTable.SpacingBefore = 4
                     objTable.SpacingAfter = 4
                     For intRow As Integer = 0 To objPart.Rows.Count - 1
