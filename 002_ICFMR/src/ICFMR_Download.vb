@@ -76,7 +76,7 @@ Public Class ICFMR_Download
         Dim FilesinFolder() As String = System.IO.Directory.GetFiles(strCurrentDataFolderName)
         Dim CurrentFile As String
         Dim i, j As Integer
-        Dim crc As ICSharpCode.SharpZipLib.Checksums.Crc32 = New ICSharpCode.SharpZipLib.Checksums.Crc32()
+        Dim crc As ICSharpCode.SharpZipLib.Checksum.Crc32 = New ICSharpCode.SharpZipLib.Checksum.Crc32()
         Dim s As String()
         Dim strDriveName As String = Cmb_Drive.SelectedItem.ToString()
         Dim zStream As ZipOutputStream
