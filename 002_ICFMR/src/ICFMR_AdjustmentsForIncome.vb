@@ -1,11 +1,12 @@
-' Placeholder: the page is written under issue 8/9; only the members its callers use.
+''' <summary>
+''' Page 18, Schedule E, the income adjustments (table Page18a), the main part of the page 18
+''' report.
+''' </summary>
 Public Class ICFMR_AdjustmentsForIncome
-    Inherits System.Windows.Forms.Form
-    Public LastDataSelected As String
-    Public Sub New(ByVal width As Integer, ByVal height As Integer)
-    End Sub
-    Public Sub Show_GridData()
-    End Sub
-    Public Sub Deactive()
+    Inherits ICFMR_TablePage
+
+    Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
+        MyBase.New(width1, height1, "Select * from Page18a order by Pg18a_Page18a_PK")
+        mObjNumKeyPress = AddressOf ClsCommonValidation.Sub_DgAdjIncomeKeyPress
     End Sub
 End Class

@@ -1,11 +1,13 @@
-' Placeholder: the page is written under issue 8/9; only the members its callers use.
+''' <summary>
+''' Page 10, income statement: the lines of table Page10 and, on a second tab, the miscellaneous
+''' income of table Page10Misc.
+''' </summary>
 Public Class ICFMR_Page10
-    Inherits System.Windows.Forms.Form
-    Public LastDataSelected As String
-    Public Sub New(ByVal width As Integer, ByVal height As Integer)
-    End Sub
-    Public Sub Show_GridData()
-    End Sub
-    Public Sub Deactive()
+    Inherits ICFMR_TablePage
+
+    Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
+        MyBase.New(width1, height1, "Select * from Page10 order by Pg10_Page10_PK", "select * FROM Page10Misc")
+        mStrTabCaptions = New String() {"Income Statement", "Miscellaneous"}
+        mBlnAddRows = New Boolean() {False, True}
     End Sub
 End Class

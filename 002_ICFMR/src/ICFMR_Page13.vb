@@ -1,11 +1,11 @@
-' Placeholder: the page is written under issue 8/9; only the members its callers use.
+''' <summary>
+''' Page 13, Schedule B, care related costs: the lines of table Page13, their adjustments from page 18 and their totals.
+''' </summary>
 Public Class ICFMR_Page13
-    Inherits System.Windows.Forms.Form
-    Public LastDataSelected As String
-    Public Sub New(ByVal width As Integer, ByVal height As Integer)
-    End Sub
-    Public Sub Show_GridData()
-    End Sub
-    Public Sub Deactive()
+    Inherits ICFMR_TablePage
+
+    Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
+        MyBase.New(width1, height1, "Select * from Page13 order by Pg13_Page13_PK")
+        mIntSchedulePage = 13
     End Sub
 End Class

@@ -1,11 +1,11 @@
-' Placeholder: the page is written under issue 8/9; only the members its callers use.
+''' <summary>
+''' Page 14, Schedule C, administrative and operating costs, lines 1-21: the lines of table Page14, their adjustments from page 18 and their totals.
+''' </summary>
 Public Class ICFMR_Page14
-    Inherits System.Windows.Forms.Form
-    Public LastDataSelected As String
-    Public Sub New(ByVal width As Integer, ByVal height As Integer)
-    End Sub
-    Public Sub Show_GridData()
-    End Sub
-    Public Sub Deactive()
+    Inherits ICFMR_TablePage
+
+    Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
+        MyBase.New(width1, height1, "Select * from Page14 order by Pg14_Page14_PK")
+        mIntSchedulePage = 14
     End Sub
 End Class

@@ -1,9 +1,11 @@
-' Placeholder: the page is written under issue 8/9; only the members its callers use.
+''' <summary>
+''' Page 17, Schedule D, capital assets costs: the lines of table Page17, their adjustments from page 18 and their totals.
+''' </summary>
 Public Class ICFMR_Page17
-    Inherits System.Windows.Forms.Form
-    Public LastDataSelected As String
-    Public Sub New(ByVal width As Integer, ByVal height As Integer)
-    End Sub
-    Public Sub Show_GridData()
+    Inherits ICFMR_TablePage
+
+    Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
+        MyBase.New(width1, height1, "Select * from Page17 order by Pg17_Page17_PK")
+        mIntSchedulePage = 17
     End Sub
 End Class

@@ -1,9 +1,10 @@
-' Placeholder: the page is written under issue 8/9; only the members its callers use.
+''' <summary>
+''' Page 19, Schedule F, costs per day by category: the lines of table Page19 (its report computes the figures from pages 2, 11, 12, 13 and 17).
+''' </summary>
 Public Class ICFMR_Page19
-    Inherits System.Windows.Forms.Form
-    Public LastDataSelected As String
-    Public Sub New(ByVal width As Integer, ByVal height As Integer)
-    End Sub
-    Public Sub Show_GridData()
+    Inherits ICFMR_TablePage
+
+    Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
+        MyBase.New(width1, height1, "Select * from Page19 order by Pg19_Page19_PK")
     End Sub
 End Class

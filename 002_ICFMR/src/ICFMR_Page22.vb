@@ -1,11 +1,12 @@
-' Placeholder: the page is written under issue 8/9; only the members its callers use.
+''' <summary>
+''' Page 22, Schedule I, depreciation schedule for client care related assets: one row an asset,
+''' rows added and deleted by the user.
+''' </summary>
 Public Class ICFMR_Page22
-    Inherits System.Windows.Forms.Form
-    Public LastDataSelected As String
-    Public Sub New(ByVal width As Integer, ByVal height As Integer)
-    End Sub
-    Public Sub Show_GridData()
-    End Sub
-    Public Sub Deactive()
+    Inherits ICFMR_TablePage
+
+    Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
+        MyBase.New(width1, height1, "Select * from Page22")
+        mBlnAddRows = New Boolean() {True}
     End Sub
 End Class

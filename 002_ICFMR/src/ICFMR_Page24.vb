@@ -1,9 +1,10 @@
-' Placeholder: the page is written under issue 8/9; only the members its callers use.
+''' <summary>
+''' Page 24, Schedule K, direct care floor limitation: the lines of table Page24.
+''' </summary>
 Public Class ICFMR_Page24
-    Inherits System.Windows.Forms.Form
-    Public LastDataSelected As String
-    Public Sub New(ByVal width As Integer, ByVal height As Integer)
-    End Sub
-    Public Sub Show_GridData()
+    Inherits ICFMR_TablePage
+
+    Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
+        MyBase.New(width1, height1, "Select * from Page24 order by Pg24_Page24_PK")
     End Sub
 End Class

@@ -1,11 +1,14 @@
-' Placeholder: the page is written under issue 8/9; only the members its callers use.
+''' <summary>
+''' Page 4, ownership (continued): the questions of table Page4, answered Yes or No in Pg4_YesNo,
+''' and the rows of tables Page4a and Page4b, each on its own tab.
+''' </summary>
 Public Class ICFMR_Page4
-    Inherits System.Windows.Forms.Form
-    Public LastDataSelected As String
-    Public Sub New(ByVal width As Integer, ByVal height As Integer)
-    End Sub
-    Public Sub Show_GridData()
-    End Sub
-    Public Sub Deactive()
+    Inherits ICFMR_TablePage
+
+    Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
+        MyBase.New(width1, height1, "Select * from Page4 order by Pg4_Page4_PK", "Select * from Page4a", "Select * from Page4b")
+        mStrTabCaptions = New String() {"Ownership (Cont'd)", "Page 4a", "Page 4b"}
+        mBlnAddRows = New Boolean() {False, True, True}
+        mStrCaptions.Add("Pg4_YesNo", "Yes")
     End Sub
 End Class

@@ -1,11 +1,15 @@
-' Placeholder: the page is written under issue 8/9; only the members its callers use.
+''' <summary>
+''' Page 9, balance sheet, liabilities and capital: the lines of table Page9 with their balance
+''' sheet amounts, as page 8 shows the assets.
+''' </summary>
 Public Class ICFMR_Page9
-    Inherits System.Windows.Forms.Form
-    Public LastDataSelected As String
-    Public Sub New(ByVal width As Integer, ByVal height As Integer)
-    End Sub
-    Public Sub Show_GridData()
-    End Sub
-    Public Sub Deactive()
+    Inherits ICFMR_TablePage
+
+    Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
+        MyBase.New(width1, height1, "Select * from Page9 order by Pg9_Page9_PK")
+        mStrCaptions.Add("Pg9_SrNo", "No")
+        mStrCaptions.Add("Pg9_Description", "Accounts")
+        mStrCaptions.Add("Pg9_BalanceSheetAmt", "Balance Sheet Per Books")
+        mObjNumKeyPress = AddressOf ClsCommonValidation.Sub_DgSchCBalLiabilityKeyPress
     End Sub
 End Class

@@ -1,9 +1,17 @@
-' Placeholder: the page is written under issue 8/9; only the members its callers use.
+''' <summary>
+''' Page 25, Schedule L, certification statement: the one row of table Page25 (Pg25_State is added
+''' by UpdateDatabaseOnLoad).
+''' </summary>
 Public Class ICFMR_page25
-    Inherits System.Windows.Forms.Form
-    Public LastDataSelected As String
-    Public Sub New(ByVal width As Integer, ByVal height As Integer)
+    Inherits ICFMR_TablePage
+
+    Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
+        MyBase.New(width1, height1, "Select * from Page25")
+        mBlnOneRow = True
+        mStrCaptions.Add("Pg25_State", "State")
     End Sub
+
     Public Sub ShowData()
+        Show_GridData()
     End Sub
 End Class

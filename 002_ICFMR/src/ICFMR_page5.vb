@@ -1,9 +1,15 @@
-' Placeholder: the page is written under issue 8/9; only the members its callers use.
+''' <summary>
+''' Page 5, staff and other information: the one row of table Page5.
+''' </summary>
 Public Class ICFMR_page5
-    Inherits System.Windows.Forms.Form
-    Public LastDataSelected As String
-    Public Sub New(ByVal width As Integer, ByVal height As Integer)
+    Inherits ICFMR_TablePage
+
+    Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
+        MyBase.New(width1, height1, "Select * from Page5")
+        mBlnOneRow = True
     End Sub
+
     Public Sub Show_FormData()
+        Show_GridData()
     End Sub
 End Class

@@ -1,0 +1,519 @@
+Option Strict Off
+Option Explicit On
+Imports System.Data.OleDb
+
+''' <summary>
+''' The plain page that pages 2, 4, 5, 7, 9 to 14, 16 to 22, 24 and 25 share. It reads each of the
+''' page's queries into a grid (one tab a table when there are several), or, for a one-row page,
+''' into one label and box a column; it saves what the user types through an OleDbDataAdapter and
+''' OleDbCommandBuilder when the current cell changes, when a box or grid is left, when the page
+''' loses activation and in Deactive; and it stays read-only while no cost report is open
+''' (clsCommonFunction.DataFileOpen False), as pages 3, 6 and 8 do. A page class says only what
+''' differs: its queries, captions, read-only columns, and whether rows can be added.
+''' </summary>
+Public Class ICFMR_TablePage
+    Inherits System.Windows.Forms.Form
+
+    Public LastDataSelected As String
+    Dim objheight As Integer
+    Dim objwidth As Integer
+    ''' <summary>
+    ''' Set by the page class. The first column of a query whose name ends in "_PK" is the line's
+    ''' key and is not shown. mBlnAddRows(i) lets the user add and delete rows of table i; in a
+    ''' table of fixed lines, a column whose name ends in one of mStrReadOnly (the line's number and
+    ''' description) is shown and not typed in; in any table, one ending in mStrComputed.
+    ''' </summary>
+    Protected mStrQueries() As String
+    Protected mStrTabCaptions() As String
+    Protected mBlnAddRows() As Boolean
+    Protected mBlnOneRow As Boolean
+    Protected mStrReadOnly() As String = {"_SrNo", "_Description"}
+    Protected mStrComputed() As String = {}
+    Protected mStrCaptions As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+    Protected mObjNumKeyPress As KeyPressEventHandler = AddressOf ClsCommonValidation.Sub_DgDecimalKeyPress
+    ''' <summary>
+    ''' A schedule page (11 to 14, 16 and 17) sets its page number. Its adjustments are the amounts
+    ''' that page 18 (Page18b) holds for its lines, its allowable expenses are expenses plus
+    ''' adjustments, and its totals show below the grid.
+    ''' </summary>
+    Protected mIntSchedulePage As Integer
+    Dim mAdapters As New List(Of OleDbDataAdapter)
+    Dim mTables As New List(Of DataTable)
+    Dim mGrids As New List(Of RalbeTia.SizableColumnHeaderDataGrid)
+    Dim mFields As New List(Of Control)
+    ''' <summary>
+    ''' True while the page loads or saves, so that the grid events this raises save nothing.
+    ''' </summary>
+    Dim mBlnBusy As Boolean
+
+    Protected Sub New(ByVal width1 As Integer, ByVal height1 As Integer, ByVal ParamArray strQueries() As String)
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        objheight = height1
+        objwidth = width1
+        mStrQueries = strQueries
+    End Sub
+
+    Private Sub ICFMR_TablePage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.Width = objwidth
+        Me.Height = objheight
+        ' The help file is expected in the application's startup folder.
+        HelpProvider1.HelpNamespace = Application.StartupPath.ToString & "\ICFMRv12.chm"
+        Me.HelpButton = True
+        HelpProvider1.SetHelpNavigator(Me, HelpNavigator.Topic)
+
+        Show_GridData()
+    End Sub
+
+    ''' <summary>
+    ''' Reads the page's tables again and rebuilds its grids or boxes, editable only while a cost
+    ''' report is open. A schedule page first brings its adjustments up to date from Page18b.
+    ''' </summary>
+    Public Sub Show_GridData()
+        Dim i As Integer
+        Dim tbMain As TabControl = Nothing
+        Try
+            mBlnBusy = True
+            If DataFileOpen And mIntSchedulePage > 0 Then Sub_PostAdjustments(mIntSchedulePage)
+            Do While pnlPage.Controls.Count > 0
+                pnlPage.Controls(0).Dispose()
+            Loop
+            mAdapters.Clear()
+            mTables.Clear()
+            mGrids.Clear()
+            mFields.Clear()
+            If mStrQueries.Length > 1 Then
+                tbMain = New TabControl
+                tbMain.Dock = DockStyle.Fill
+                pnlPage.Controls.Add(tbMain)
+            End If
+            For i = 0 To mStrQueries.Length - 1
+                Dim adap As New OleDbDataAdapter(mStrQueries(i), clsCommonFunction.con)
+                Dim dt As New DataTable("Page")
+                adap.Fill(dt)
+                mAdapters.Add(adap)
+                mTables.Add(dt)
+                Dim ctlShow As Control
+                If mBlnOneRow Then
+                    ctlShow = Func_Fields(dt)
+                Else
+                    ctlShow = Func_Grid(dt, Not mBlnAddRows Is Nothing AndAlso mBlnAddRows(i))
+                End If
+                ctlShow.Dock = DockStyle.Fill
+                If tbMain Is Nothing Then
+                    pnlPage.Controls.Add(ctlShow)
+                Else
+                    tbMain.TabPages.Add(New TabPage(mStrTabCaptions(i)))
+                    tbMain.TabPages(i).Controls.Add(ctlShow)
+                End If
+            Next
+            If mIntSchedulePage > 0 Then AddHandler mTables(0).ColumnChanged, AddressOf Sub_ColumnChanged
+            pnlTotals.Visible = mIntSchedulePage > 0
+            Sub_ShowTotals()
+        Catch ex As Exception
+            MessageBox.Show("Error Occurred in 'Show_GridData' method" & ex.Message.ToString)
+        Finally
+            mBlnBusy = False
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A grid over the table with a column style a shown column: a check box for a Yes/No
+    ''' column, else the project's DataGridEnableTextBoxColumn, which greys the read-only ones.
+    ''' </summary>
+    Private Function Func_Grid(ByVal dt As DataTable, ByVal blnAddRows As Boolean) As Control
+        Dim dg As New RalbeTia.SizableColumnHeaderDataGrid
+        Dim ts As New DataGridTableStyle
+        Dim col As DataColumn
+        Dim cs As DataGridColumnStyle
+        ts.MappingName = dt.TableName
+        For Each col In dt.Columns
+            If Func_IsKey(col) Then Continue For
+            If col.DataType Is GetType(Boolean) Then
+                cs = New DataGridBoolColumn
+                CType(cs, DataGridBoolColumn).AllowNull = False
+                cs.Width = 60
+            Else
+                Dim blnNumber As Boolean = Not col.DataType Is GetType(String) And Not col.DataType Is GetType(Date)
+                cs = New DataGridEnableTextBoxColumn(ts.GridColumnStyles.Count, blnNumber, 106, IIf(blnNumber, "#,#.##", ""))
+                cs.Width = 110
+                If col.ColumnName.EndsWith("_SrNo", StringComparison.OrdinalIgnoreCase) Then cs.Width = 40
+                If col.ColumnName.EndsWith("_Description", StringComparison.OrdinalIgnoreCase) Or col.ColumnName.EndsWith("_Explanation", StringComparison.OrdinalIgnoreCase) Then cs.Width = 300
+                CType(cs, DataGridEnableTextBoxColumn).NullText = ""
+                AddHandler CType(cs, DataGridEnableTextBoxColumn).CheckCellEnabled, AddressOf SetEnableValues
+                If blnNumber Then AddHandler CType(cs, DataGridEnableTextBoxColumn).TextBox.KeyPress, mObjNumKeyPress
+            End If
+            cs.MappingName = col.ColumnName
+            cs.HeaderText = Func_Caption(col.ColumnName)
+            cs.ReadOnly = Func_IsReadOnly(col.ColumnName, blnAddRows)
+            ts.GridColumnStyles.Add(cs)
+        Next
+        ' Sorting stays off and the grid follows the query's order of lines.
+        ts.AllowSorting = False
+        ts.RowHeadersVisible = blnAddRows
+        ts.BackColor = Color.LightYellow
+        ts.AlternatingBackColor = Color.LightYellow
+        ts.GridLineColor = Color.Gray
+        ts.HeaderForeColor = Color.Brown
+        ts.PreferredRowHeight = 22
+        ts.ReadOnly = Not DataFileOpen
+        dt.DefaultView.AllowNew = blnAddRows
+        dt.DefaultView.AllowDelete = blnAddRows
+        dg.CaptionVisible = False
+        dg.ColumnHeaderHeight = 45
+        dg.DataSource = dt.DefaultView
+        dg.TableStyles.Add(ts)
+        dg.Enabled = DataFileOpen
+        AddHandler dg.CurrentCellChanged, AddressOf Sub_SaveOnEvent
+        AddHandler dg.Leave, AddressOf Sub_SaveOnEvent
+        mGrids.Add(dg)
+        Return dg
+    End Function
+
+    ''' <summary>
+    ''' One label and one box (a check box for a Yes/No column) a shown column of the table's first
+    ''' row, for a one-row page.
+    ''' </summary>
+    Private Function Func_Fields(ByVal dt As DataTable) As Control
+        Dim pnlFields As New Panel
+        Dim col As DataColumn
+        Dim intTop As Integer = 10
+        pnlFields.AutoScroll = True
+        For Each col In dt.Columns
+            If Func_IsKey(col) Then Continue For
+            Dim lbl As New Label
+            Dim ctl As Control
+            lbl.Text = Func_Caption(col.ColumnName)
+            lbl.SetBounds(10, intTop + 3, 400, 20)
+            If col.DataType Is GetType(Boolean) Then
+                ctl = New CheckBox
+                CType(ctl, CheckBox).Checked = dt.Rows.Count > 0 AndAlso dt.Rows(0)(col).ToString = "True"
+            Else
+                ctl = New TextBox
+                If dt.Rows.Count > 0 Then ctl.Text = dt.Rows(0)(col).ToString
+                If col.DataType Is GetType(Date) And ctl.Text <> "" Then ctl.Text = CDate(dt.Rows(0)(col)).ToShortDateString
+                If Not col.DataType Is GetType(String) And Not col.DataType Is GetType(Date) Then
+                    CType(ctl, TextBox).TextAlign = HorizontalAlignment.Right
+                    AddHandler ctl.KeyPress, mObjNumKeyPress
+                End If
+                CType(ctl, TextBox).ReadOnly = Func_IsReadOnly(col.ColumnName, True)
+            End If
+            ctl.SetBounds(420, intTop, 150, 20)
+            ctl.Tag = col.ColumnName
+            ctl.Enabled = DataFileOpen
+            If DataFileOpen Then ctl.BackColor = Color.LightYellow
+            AddHandler ctl.Leave, AddressOf Sub_SaveOnEvent
+            pnlFields.Controls.Add(lbl)
+            pnlFields.Controls.Add(ctl)
+            mFields.Add(ctl)
+            intTop += 26
+        Next
+        Return pnlFields
+    End Function
+
+    Private Function Func_IsKey(ByVal col As DataColumn) As Boolean
+        Return col.Ordinal = 0 And col.ColumnName.EndsWith("_PK", StringComparison.OrdinalIgnoreCase)
+    End Function
+
+    Private Function Func_IsReadOnly(ByVal strColumn As String, ByVal blnAddRows As Boolean) As Boolean
+        Dim strEnd As String
+        If mIntSchedulePage > 0 And (strColumn.EndsWith("_Adjustments", StringComparison.OrdinalIgnoreCase) Or strColumn.EndsWith("_AllowableExpenses", StringComparison.OrdinalIgnoreCase)) Then Return True
+        For Each strEnd In mStrComputed
+            If strColumn.EndsWith(strEnd, StringComparison.OrdinalIgnoreCase) Then Return True
+        Next
+        If Not blnAddRows Then
+            For Each strEnd In mStrReadOnly
+                If strColumn.EndsWith(strEnd, StringComparison.OrdinalIgnoreCase) Then Return True
+            Next
+        End If
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' The page's caption for the column, else a schedule heading, else the column's name without
+    ''' its "PgN_" prefix and with a space before each capital: "Pg7_NoOfStaff" gives "No Of Staff".
+    ''' </summary>
+    Private Function Func_Caption(ByVal strColumn As String) As String
+        Dim strName As String = Mid(strColumn, InStr(strColumn, "_") + 1)
+        If mStrCaptions.ContainsKey(strColumn) Then Return mStrCaptions(strColumn)
+        Select Case strName.ToLower
+            Case "srno" : Return "Ln #"
+            Case "expenseperbooks" : Return "Expenses Per Books (a)"
+            Case "adjustments" : Return "Adjustments (b)"
+            Case "allowableexpenses" : Return "Allowable Expenses (c)"
+        End Select
+        Return System.Text.RegularExpressions.Regex.Replace(strName, "(?<=[a-z])(?=[A-Z0-9])", " ")
+    End Function
+
+    ''' <summary>
+    ''' Cells of read-only columns are greyed and take no edit.
+    ''' </summary>
+    Public Sub SetEnableValues(ByVal sender As Object, ByVal e As DataGridEnableEventArgs)
+        e.EnableValue = Not CType(sender, DataGridColumnStyle).ReadOnly
+    End Sub
+
+    ''' <summary>
+    ''' Saves the page's pending edits: the cell being typed in or the boxes, rows added, changed
+    ''' and deleted.
+    ''' </summary>
+    Public Sub Deactive()
+        Sub_SaveData()
+    End Sub
+
+    Private Sub Sub_SaveOnEvent(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Deactivate
+        Sub_SaveData()
+    End Sub
+
+    Private Sub Sub_SaveData()
+        Dim i As Integer
+        Dim dr As DataRow
+        Dim blnSaved As Boolean
+        ' Nothing is saved while no report is open, nor once the main window has let go of con.
+        If mBlnBusy Or Not DataFileOpen Or clsCommonFunction.con Is Nothing Then Exit Sub
+        Try
+            mBlnBusy = True
+            For i = 0 To mTables.Count - 1
+                If mBlnOneRow Then
+                    Sub_FieldsToRow(mTables(i))
+                Else
+                    ' The text being typed in the current cell is written into its row.
+                    Dim dg As DataGrid = mGrids(i)
+                    If dg.CurrentRowIndex >= 0 And dg.TableStyles(0).GridColumnStyles.Count > dg.CurrentCell.ColumnNumber Then
+                        Dim cs As DataGridColumnStyle = dg.TableStyles(0).GridColumnStyles(dg.CurrentCell.ColumnNumber)
+                        If TypeOf cs Is DataGridTextBoxColumn AndAlso CType(cs, DataGridTextBoxColumn).TextBox.Visible Then dg.EndEdit(cs, dg.CurrentRowIndex, False)
+                        dg.BindingContext(dg.DataSource).EndCurrentEdit()
+                    End If
+                End If
+                ' A new row left empty is dropped, not saved.
+                For Each dr In mTables(i).Select("", "", DataViewRowState.Added)
+                    If Func_IsEmpty(dr) Then dr.Delete()
+                Next
+                Sub_BeforeSave(mTables(i))
+                If Not mTables(i).GetChanges() Is Nothing Then
+                    Dim blnAdded As Boolean = Not mTables(i).GetChanges(DataRowState.Added) Is Nothing
+                    Dim cb As New OleDbCommandBuilder(mAdapters(i))
+                    mAdapters(i).Update(mTables(i))
+                    blnSaved = True
+                    ' Added rows are read again so that they carry the keys the database gave them.
+                    If blnAdded Then
+                        mTables(i).Clear()
+                        mAdapters(i).Fill(mTables(i))
+                    End If
+                End If
+            Next
+            If blnSaved Then
+                Sub_AfterSave()
+                Sub_ShowTotals()
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error occurred while saving the page " & ex.Message.ToString)
+        Finally
+            mBlnBusy = False
+        End Try
+    End Sub
+
+    Private Function Func_IsEmpty(ByVal dr As DataRow) As Boolean
+        Dim col As DataColumn
+        For Each col In dr.Table.Columns
+            If Not IsDBNull(dr(col)) AndAlso dr(col).ToString <> "" AndAlso dr(col).ToString <> "False" Then Return False
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Writes the boxes of a one-row page into the table's row, adding the row if there is none:
+    ''' an empty box as null, a number without its commas.
+    ''' </summary>
+    Private Sub Sub_FieldsToRow(ByVal dt As DataTable)
+        Dim ctl As Control
+        Dim objValue As Object
+        If dt.Rows.Count = 0 Then dt.Rows.Add(dt.NewRow())
+        For Each ctl In mFields
+            Dim col As DataColumn = dt.Columns(ctl.Tag)
+            If TypeOf ctl Is CheckBox Then
+                objValue = CType(ctl, CheckBox).Checked
+            ElseIf ctl.Text = "" Then
+                objValue = DBNull.Value
+            ElseIf col.DataType Is GetType(String) Or col.DataType Is GetType(Date) Then
+                objValue = ctl.Text
+            Else
+                objValue = Val(Replace(ctl.Text, ",", ""))
+            End If
+            If col.DataType Is GetType(Date) And Not IsDBNull(objValue) Then objValue = CDate(objValue)
+            If objValue.ToString <> dt.Rows(0)(col).ToString Then dt.Rows(0)(col) = objValue
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Runs before each table of the page is saved; a page fills here the columns it computes.
+    ''' </summary>
+    Protected Overridable Sub Sub_BeforeSave(ByVal dt As DataTable)
+    End Sub
+
+    ''' <summary>
+    ''' Runs after the page saved something.
+    ''' </summary>
+    Protected Overridable Sub Sub_AfterSave()
+    End Sub
+
+    ''' <summary>
+    ''' A schedule line's allowable expenses follow its expenses as they are typed.
+    ''' </summary>
+    Private Sub Sub_ColumnChanged(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
+        If e.Column.ColumnName.EndsWith("_ExpensePerBooks", StringComparison.OrdinalIgnoreCase) Then Sub_SetAllowable(e.Row, mIntSchedulePage)
+    End Sub
+
+    ''' <summary>
+    ''' Allowable expenses (c) = expenses per books (a) + adjustments (b); null while both are null.
+    ''' </summary>
+    Private Shared Sub Sub_SetAllowable(ByVal dr As DataRow, ByVal intPage As Integer)
+        Dim strPg As String = "Pg" & intPage & "_"
+        Dim objValue As Object = DBNull.Value
+        If Not IsDBNull(dr(strPg & "ExpensePerBooks")) Or Not IsDBNull(dr(strPg & "Adjustments")) Then
+            objValue = Val(dr(strPg & "ExpensePerBooks") & "") + Val(dr(strPg & "Adjustments") & "")
+        End If
+        If objValue.ToString <> dr(strPg & "AllowableExpenses").ToString Then dr(strPg & "AllowableExpenses") = objValue
+    End Sub
+
+    ''' <summary>
+    ''' Writes into each line of schedule page intPage the sum of the Page18b amounts entered for
+    ''' it (through the LEFT JOIN that GetTotalsofAdjustments uses) as its adjustments, and its
+    ''' allowable expenses again, so that the page, its report and the totals read them.
+    ''' </summary>
+    Public Shared Sub Sub_PostAdjustments(ByVal intPage As Integer)
+        Dim strKey As String = "Pg" & intPage & "_Page" & intPage & "_PK"
+        Dim strAdjustments As String = "Pg" & intPage & "_Adjustments"
+        Dim adap As New OleDbDataAdapter("Select * from Page" & intPage & " order by " & strKey, clsCommonFunction.con)
+        Dim dt As New DataTable
+        Dim dtAdjustments As New DataTable
+        Dim cmd As New OleDbCommand("SELECT b." & strKey & ", Sum(a.Pg18b_Amount) AS " & strAdjustments & " FROM Page" & intPage & " AS b LEFT JOIN page18b AS a ON (b." & strKey & " = a.Pg18b_ScheduleID and a.Pg18b_PageNo=?) GROUP BY b." & strKey & " Order By b." & strKey, clsCommonFunction.con)
+        Dim i As Integer
+        cmd.Parameters.AddWithValue("?", intPage)
+        adap.Fill(dt)
+        Dim adapAdjustments As New OleDbDataAdapter(cmd)
+        adapAdjustments.Fill(dtAdjustments)
+        ' Both queries hold each line once, in key order.
+        For i = 0 To dt.Rows.Count - 1
+            If dtAdjustments.Rows(i)(1).ToString <> dt.Rows(i)(strAdjustments).ToString Then dt.Rows(i)(strAdjustments) = dtAdjustments.Rows(i)(1)
+            Sub_SetAllowable(dt.Rows(i), intPage)
+        Next
+        If Not dt.GetChanges() Is Nothing Then
+            Dim cb As New OleDbCommandBuilder(adap)
+            adap.Update(dt)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The totals of expenses, adjustments and allowable expenses that a schedule page shows.
+    ''' </summary>
+    Protected Overridable Function Func_GetTotals() As Double()
+        Dim strPg As String = "Pg" & mIntSchedulePage & "_"
+        Return New Double() {Val(mTables(0).Compute("Sum(" & strPg & "ExpensePerBooks)", "") & ""), _
+                             Val(mTables(0).Compute("Sum(" & strPg & "Adjustments)", "") & ""), _
+                             Val(mTables(0).Compute("Sum(" & strPg & "AllowableExpenses)", "") & "")}
+    End Function
+
+    Private Sub Sub_ShowTotals()
+        If mIntSchedulePage = 0 Or Not DataFileOpen Then Exit Sub
+        Dim dblTotals() As Double = Func_GetTotals()
+        txtTotExpPerBk.Text = dblTotals(0).ToString("#,0")
+        txtTotAdjustments.Text = dblTotals(1).ToString("#,0")
+        txtTotAllowableExpenses.Text = dblTotals(2).ToString("#,0")
+    End Sub
+
+#Region " Windows Form Designer generated code "
+    Friend WithEvents pnlPage As System.Windows.Forms.Panel
+    Friend WithEvents pnlTotals As System.Windows.Forms.Panel
+    Friend WithEvents lblTotal As System.Windows.Forms.Label
+    Friend WithEvents txtTotExpPerBk As System.Windows.Forms.TextBox
+    Friend WithEvents txtTotAdjustments As System.Windows.Forms.TextBox
+    Friend WithEvents txtTotAllowableExpenses As System.Windows.Forms.TextBox
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.pnlPage = New System.Windows.Forms.Panel
+        Me.pnlTotals = New System.Windows.Forms.Panel
+        Me.lblTotal = New System.Windows.Forms.Label
+        Me.txtTotExpPerBk = New System.Windows.Forms.TextBox
+        Me.txtTotAdjustments = New System.Windows.Forms.TextBox
+        Me.txtTotAllowableExpenses = New System.Windows.Forms.TextBox
+        Me.HelpProvider1 = New System.Windows.Forms.HelpProvider
+        Me.pnlTotals.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'pnlPage
+        '
+        Me.pnlPage.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlPage.Name = "pnlPage"
+        Me.pnlPage.TabIndex = 0
+        '
+        'pnlTotals: the three totals sit under the expense, adjustment and allowable columns.
+        '
+        Me.pnlTotals.Controls.Add(Me.lblTotal)
+        Me.pnlTotals.Controls.Add(Me.txtTotExpPerBk)
+        Me.pnlTotals.Controls.Add(Me.txtTotAdjustments)
+        Me.pnlTotals.Controls.Add(Me.txtTotAllowableExpenses)
+        Me.pnlTotals.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.pnlTotals.Name = "pnlTotals"
+        Me.pnlTotals.Size = New System.Drawing.Size(790, 28)
+        Me.pnlTotals.TabIndex = 1
+        Me.pnlTotals.Visible = False
+        '
+        'lblTotal
+        '
+        Me.lblTotal.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold)
+        Me.lblTotal.Location = New System.Drawing.Point(40, 7)
+        Me.lblTotal.Name = "lblTotal"
+        Me.lblTotal.Size = New System.Drawing.Size(300, 16)
+        Me.lblTotal.Text = "TOTAL"
+        '
+        'txtTotExpPerBk
+        '
+        Me.txtTotExpPerBk.BackColor = System.Drawing.Color.Silver
+        Me.txtTotExpPerBk.Location = New System.Drawing.Point(340, 4)
+        Me.txtTotExpPerBk.Name = "txtTotExpPerBk"
+        Me.txtTotExpPerBk.ReadOnly = True
+        Me.txtTotExpPerBk.Size = New System.Drawing.Size(110, 20)
+        Me.txtTotExpPerBk.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'txtTotAdjustments
+        '
+        Me.txtTotAdjustments.BackColor = System.Drawing.Color.Silver
+        Me.txtTotAdjustments.Location = New System.Drawing.Point(450, 4)
+        Me.txtTotAdjustments.Name = "txtTotAdjustments"
+        Me.txtTotAdjustments.ReadOnly = True
+        Me.txtTotAdjustments.Size = New System.Drawing.Size(110, 20)
+        Me.txtTotAdjustments.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'txtTotAllowableExpenses
+        '
+        Me.txtTotAllowableExpenses.BackColor = System.Drawing.Color.Silver
+        Me.txtTotAllowableExpenses.Location = New System.Drawing.Point(560, 4)
+        Me.txtTotAllowableExpenses.Name = "txtTotAllowableExpenses"
+        Me.txtTotAllowableExpenses.ReadOnly = True
+        Me.txtTotAllowableExpenses.Size = New System.Drawing.Size(110, 20)
+        Me.txtTotAllowableExpenses.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'ICFMR_TablePage
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(790, 470)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.pnlPage)
+        Me.Controls.Add(Me.pnlTotals)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "ICFMR_TablePage"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.pnlTotals.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+#End Region
+
+End Class
