@@ -14,6 +14,7 @@ Namespace CrystalDecisions.Windows.Forms
             [ReadOnly] = True
             ScrollBars = System.Windows.Forms.ScrollBars.Both
             WordWrap = False
+            TabStop = False
             Font = New System.Drawing.Font(System.Drawing.FontFamily.GenericMonospace, 9)
         End Sub
 
