@@ -6,5 +6,6 @@ Public Class ICFMR_Page7
 
     Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
         MyBase.New(width1, height1, "Select * from Page7 order by Pg7_Page7_PK")
+        mStrReadOnly = New String() {"_SrNo", "_Position"}
     End Sub
 End Class

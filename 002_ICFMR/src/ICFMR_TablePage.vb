@@ -167,7 +167,7 @@ Public Class ICFMR_TablePage
         dg.DataSource = dt.DefaultView
         dg.TableStyles.Add(ts)
         dg.Enabled = DataFileOpen
-        AddHandler dg.CurrentCellChanged, AddressOf Sub_SaveOnEvent
+        AddHandler dg.CurrentCellChanged, AddressOf Sub_CellChanged
         AddHandler dg.Leave, AddressOf Sub_SaveOnEvent
         mGrids.Add(dg)
         Return dg
@@ -265,6 +265,16 @@ Public Class ICFMR_TablePage
 
     Private Sub Sub_SaveOnEvent(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Deactivate
         Sub_SaveData()
+    End Sub
+
+    ''' <summary>
+    ''' A grid saves when the user leaves a row, so that a new row is saved once it is filled in.
+    ''' The grid's Tag keeps the row last saved from.
+    ''' </summary>
+    Private Sub Sub_CellChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Dim dg As DataGrid = sender
+        If Not dg.CurrentRowIndex.Equals(dg.Tag) Then Sub_SaveData()
+        dg.Tag = dg.CurrentRowIndex
     End Sub
 
     Private Sub Sub_SaveData()

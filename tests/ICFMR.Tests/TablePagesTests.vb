@@ -1,0 +1,147 @@
+''' <summary>
+''' The plain pages (ICFMR_TablePage and the page classes on it), each test on its own copy of the
+''' cost-report template opened through clsCommonFunction.con as the program opens a report.
+''' </summary>
+Public Class TablePagesTests
+    Implements IDisposable
+
+    Private ReadOnly mStrFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
+    Private ReadOnly mPages As New List(Of Form)
+
+    Public Sub New()
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "AccessDB.mdb"), mStrFile)
+        Sub_OpenReport()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each objPage As Form In mPages
+            objPage.Dispose()
+        Next
+        clsCommonFunction.objPage16 = Nothing
+        clsCommonFunction.con.Close()
+        clsCommonFunction.DataFileOpen = False
+        File.Delete(mStrFile)
+    End Sub
+
+    ''' <summary>Opens the copy again on a new connection, as opening a cost report does.</summary>
+    Private Sub Sub_OpenReport()
+        If Not clsCommonFunction.con Is Nothing Then clsCommonFunction.con.Close()
+        clsCommonFunction.con = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & mStrFile)
+        clsCommonFunction.con.Open()
+        clsCommonFunction.DataFileOpen = True
+    End Sub
+
+    Private Function Func_Show(Of T As Form)(ByVal objPage As T) As T
+        mPages.Add(objPage)
+        objPage.Show()
+        Application.DoEvents()
+        Return objPage
+    End Function
+
+    Private Shared Function Func_Find(Of T As Control)(ByVal ctlParent As Control, Optional ByVal strTag As String = Nothing) As T
+        For Each ctl As Control In ctlParent.Controls
+            If TypeOf ctl Is T AndAlso (strTag Is Nothing OrElse strTag.Equals(ctl.Tag)) Then Return CType(ctl, T)
+            Dim ctlFound As T = Func_Find(Of T)(ctl, strTag)
+            If Not ctlFound Is Nothing Then Return ctlFound
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Puts the cell in edit and types the text into its box, not yet committed.</summary>
+    Private Shared Sub Sub_Type(ByVal dg As DataGrid, ByVal intRow As Integer, ByVal intCol As Integer, ByVal strText As String)
+        dg.Focus()
+        dg.CurrentCell = New DataGridCell(intRow, intCol)
+        Application.DoEvents()
+        CType(dg.TableStyles(0).GridColumnStyles(intCol), DataGridTextBoxColumn).TextBox.Text = strText
+    End Sub
+
+    Private Shared Function Func_Value(ByVal strSql As String) As Object
+        Return New OleDb.OleDbCommand(strSql, clsCommonFunction.con).ExecuteScalar()
+    End Function
+
+    <Fact>
+    Public Sub GridPageSavesTheCellLeftAndShowsItWhenTheReportIsOpenedAgain()
+        Dim dg As DataGrid = Func_Find(Of DataGrid)(Func_Show(New ICFMR_Page9(800, 600)))
+        ' Line 31, accounts payable: grid row 1, the balance sheet amount in column 2.
+        Sub_Type(dg, 1, 2, "1234")
+        dg.CurrentCell = New DataGridCell(2, 2)
+
+        Sub_OpenReport()
+        clsCommonFunction.objPage9 = Func_Show(New ICFMR_Page9(800, 600))
+        clsCommonFunction.objfrmName = "ICFMR_Page9"
+        clsCommonFunction.Page_ShowGridData()
+
+        Assert.Equal(1234.0, CDbl(Func_Find(Of DataGrid)(clsCommonFunction.objPage9)(1, 2)))
+        clsCommonFunction.objPage9 = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub OneRowPageSavesItsBoxesAndShowsThemWhenTheReportIsOpenedAgain()
+        Dim objPage As ICFMR_Page2 = Func_Show(New ICFMR_Page2(800, 600))
+        Func_Find(Of TextBox)(objPage, "Pg2_TotClientDaysPaidAndPayable").Text = "36,500"
+        objPage.Deactive()
+
+        Sub_OpenReport()
+        objPage = Func_Show(New ICFMR_Page2(800, 600))
+
+        Assert.Equal("36500", Func_Find(Of TextBox)(objPage, "Pg2_TotClientDaysPaidAndPayable").Text)
+    End Sub
+
+    <Fact>
+    Public Sub DeactiveSavesTheCellBeingTypedAndItsAllowableExpenses()
+        Dim objPage As ICFMR_Page11 = Func_Show(New ICFMR_Page11(800, 600))
+        ' Line 1, QMRP: grid row 1, expenses per books in column 2.
+        Sub_Type(Func_Find(Of DataGrid)(objPage), 1, 2, "5000")
+        objPage.Deactive()
+
+        Assert.Equal(5000.0, CDbl(Func_Value("Select Pg11_ExpensePerBooks from Page11 where Pg11_Page11_PK = 2")))
+        Assert.Equal(5000.0, CDbl(Func_Value("Select Pg11_AllowableExpenses from Page11 where Pg11_Page11_PK = 2")))
+    End Sub
+
+    <Fact>
+    Public Sub Page18AdjustmentShowsInTheScheduleLineItsTotalsAndTheTableTheReportReads()
+        clsCommonFunction.objPage16 = Func_Show(New ICFMR_Page16(800, 600))
+        Dim dg16 As DataGrid = Func_Find(Of DataGrid)(clsCommonFunction.objPage16)
+        ' Line 38: grid row 0; expenses in column 2, adjustments in 3, allowable expenses in 4.
+        Sub_Type(dg16, 0, 2, "1000")
+        clsCommonFunction.objPage16.Deactive()
+
+        Dim objPage18 As ICFMR_Page18 = Func_Show(New ICFMR_Page18(800, 600))
+        Dim dv As DataView = CType(Func_Find(Of DataGrid)(objPage18).DataSource, DataView)
+        Dim drv As DataRowView = dv.AddNew()
+        drv("Pg18b_PageNo") = 16
+        drv("Pg18b_SchedLineRef") = "38"
+        drv("Pg18b_Explanation") = "Non-allowable interest"
+        drv("Pg18b_Amount") = -400
+        drv.EndEdit()
+        objPage18.Deactive()
+
+        Assert.Equal(-400.0, CDbl(dg16(0, 3)))
+        Assert.Equal(600.0, CDbl(dg16(0, 4)))
+        Assert.Equal("-400", clsCommonFunction.objPage16.Controls.Find("txtTotAdjustments", True)(0).Text)
+        Assert.Equal(-400.0, CDbl(Func_Value("Select Pg16_Adjustments from Page16 where Pg16_Page16_PK = 1")))
+        Assert.Equal("C", Func_Value("Select Pg18b_Schedule from Page18b"))
+
+        ' Deleting the adjustment takes it off the line again.
+        dv(0).Delete()
+        objPage18.Deactive()
+        Assert.Equal(1000.0, CDbl(dg16(0, 4)))
+    End Sub
+
+    <Fact>
+    Public Sub PagesAreReadOnlyWhileNoReportIsOpen()
+        clsCommonFunction.DataFileOpen = False
+        Dim objPage11 As ICFMR_Page11 = Func_Show(New ICFMR_Page11(800, 600))
+        Dim dg As DataGrid = Func_Find(Of DataGrid)(objPage11)
+        Dim txtDays As TextBox = Func_Find(Of TextBox)(Func_Show(New ICFMR_Page2(800, 600)), "Pg2_TotClientDaysPaidAndPayable")
+
+        ' The lines show, and nothing takes an edit.
+        Assert.Equal("QMRP", dg(1, 1))
+        Assert.False(dg.Enabled)
+        Assert.True(dg.TableStyles(0).ReadOnly)
+        Assert.False(txtDays.Enabled)
+        dg(1, 2) = 99
+        objPage11.Deactive()
+        Assert.True(IsDBNull(Func_Value("Select Pg11_ExpensePerBooks from Page11 where Pg11_Page11_PK = 2")))
+    End Sub
+End Class
