@@ -74,14 +74,14 @@ Public Class ICFMR_pageRestore
         ' keeps whatever maximum was reached so far.
         Try
             For intFilesCount = 0 To strDirectories.Length - 1
-                If strDirectories(intFilesCount).Length > 9 Then
-                    ' Assumes a root of three characters such as "E:\". For "E:\BACKUP12",
-                    ' characters 3 to 8 give "BACKUP" and the rest gives 12. The length check
-                    ' above ensures at least one character follows "BACKUP".
-                    If UCase(strDirectories(intFilesCount).Substring(3, 6)) = "BACKUP" Then
-                        If IsNumeric(strDirectories(intFilesCount).Substring(9, strDirectories(intFilesCount).Length - 9)) Then
-                            If intmax < CInt(strDirectories(intFilesCount).Substring(9, strDirectories(intFilesCount).Length - 9)) Then
-                                intmax = CInt(strDirectories(intFilesCount).Substring(9, strDirectories(intFilesCount).Length - 9))
+                If strDirectories(intFilesCount).Length > strSelectedDrive.Length + 6 Then
+                    ' "BACKUP" follows the drive root ("E:\" or "/"). For "E:\BACKUP12", characters
+                    ' 3 to 8 give "BACKUP" and the rest gives 12. The length check above ensures
+                    ' at least one character follows "BACKUP".
+                    If UCase(strDirectories(intFilesCount).Substring(strSelectedDrive.Length, 6)) = "BACKUP" Then
+                        If IsNumeric(strDirectories(intFilesCount).Substring(strSelectedDrive.Length + 6)) Then
+                            If intmax < CInt(strDirectories(intFilesCount).Substring(strSelectedDrive.Length + 6)) Then
+                                intmax = CInt(strDirectories(intFilesCount).Substring(strSelectedDrive.Length + 6))
                             End If
 
                         End If
@@ -109,7 +109,7 @@ Public Class ICFMR_pageRestore
                 If strtempFileName = "" Then
                     Exit For
                 End If
-                strRestoreProviderFileName = strtempFileName.Substring(strtempFileName.LastIndexOf("\") + 1)
+                strRestoreProviderFileName = System.IO.Path.GetFileName(strtempFileName)
                 Exit For
             End If
         Next
@@ -134,7 +134,7 @@ Public Class ICFMR_pageRestore
             blnError = False
             Exit Sub
         End If
-        blnRetVals = MessageBox.Show("Ready to begin upload (restore). If using diskette media," & vbCrLf & "please insert and ready diskette before proceeding. Based on" & vbCrLf & "drive selection, 'BACKUPx' folder will be used from drive " & strSelectedDrive.Substring(0, 2) & ".", "Information", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
+        blnRetVals = MessageBox.Show("Ready to begin upload (restore). If using diskette media," & vbCrLf & "please insert and ready diskette before proceeding. Based on" & vbCrLf & "drive selection, 'BACKUPx' folder will be used from drive " & strSelectedDrive.TrimEnd("\"c) & ".", "Information", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
 
         If blnRetVals = MsgBoxResult.Cancel Then
             Exit Sub
@@ -161,7 +161,7 @@ Public Class ICFMR_pageRestore
                         Exit For
                     End If
                 Next
-                Dim ZipFile As String = FilesList(FilesList_Count).Substring(FilesList(FilesList_Count).LastIndexOf("\") + 1)
+                Dim ZipFile As String = System.IO.Path.GetFileName(FilesList(FilesList_Count))
 
                 ' Compares the archive name with the current provider's folder name plus ".zip".
                 If strFileName <> ZipFile Then
@@ -170,7 +170,7 @@ Public Class ICFMR_pageRestore
                         Exit Sub
                     End If
                 End If
-                blnRetVals = MessageBox.Show("Uploading (restoring) from media folder  " & strFullZipDataPath.Substring(3, strFullZipDataPath.Length - 3) & " for this provider." & vbCrLf & vbCrLf & "Restoring To: " & strPath & strRestoreProviderFileName.Replace(".zip", "") & vbCrLf & "Using: LanraLor Technologies, ICF/MR v12 " & clsCommonFunction.StrCreateDate & ".", "Confirm", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
+                blnRetVals = MessageBox.Show("Uploading (restoring) from media folder  " & strFullZipDataPath.Substring(strSelectedDrive.Length) & " for this provider." & vbCrLf & vbCrLf & "Restoring To: " & strPath & strRestoreProviderFileName.Replace(".zip", "") & vbCrLf & "Using: LanraLor Technologies, ICF/MR v12 " & clsCommonFunction.StrCreateDate & ".", "Confirm", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
                 If blnRetVals = MsgBoxResult.Cancel Then
                     Exit Sub
                 End If

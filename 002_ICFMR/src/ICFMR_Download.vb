@@ -13,8 +13,8 @@ Public Class ICFMR_Download
 
     Private Sub ICFMR_Download_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' If the base directory is "C:\App\bin\", this becomes "C:\App\data\" followed by the
-        ' folder name. A path with no "\bin\" is left unchanged.
-        strCurrentDataFolderName = System.AppDomain.CurrentDomain.BaseDirectory.Replace("\bin\", "\data\") & clsCommonFunction.CurrentDataFolderName
+        ' folder name. A path with no "\bin\" gets "data\" appended, as in ICFMR_pageRestore.
+        strCurrentDataFolderName = System.AppDomain.CurrentDomain.BaseDirectory.Replace("\bin\", "\data\") & IIf(System.AppDomain.CurrentDomain.BaseDirectory.IndexOf("\bin\") < 0, "data\", "") & clsCommonFunction.CurrentDataFolderName
         Call Sub_FillCombo()
     End Sub
 
@@ -87,17 +87,16 @@ Public Class ICFMR_Download
             j = 1
             s = Directory.GetDirectories(strDriveName)
             For i = 0 To s.Length - 1
-                ' A length over 9 keeps both Substring calls in range and leaves at least one
-                ' character for the number.
-                If s(i).Length > 9 Then
-                    ' Drive roots are three characters, such as "A:\", so the name "BACKUP" starts
-                    ' at index 3 and the number starts at index 9. For example, "E:\BACKUP12"
-                    ' gives 12.
-                    If UCase(s(i).Substring(3, 6)) = "BACKUP" Then
-                        If IsNumeric(s(i).Substring(9, s(i).Length - 9)) Then
-                            If intMax < CInt(s(i).Substring(9, s(i).Length - 9)) Then
+                ' A length over the root's plus 6 keeps both Substring calls in range and leaves at
+                ' least one character for the number.
+                If s(i).Length > strDriveName.Length + 6 Then
+                    ' The name "BACKUP" starts right after the drive root ("A:\" or "/") and the
+                    ' number 6 characters later. For example, "E:\BACKUP12" gives 12.
+                    If UCase(s(i).Substring(strDriveName.Length, 6)) = "BACKUP" Then
+                        If IsNumeric(s(i).Substring(strDriveName.Length + 6)) Then
+                            If intMax < CInt(s(i).Substring(strDriveName.Length + 6)) Then
 
-                                intMax = CInt(s(i).Substring(9, s(i).Length - 9))
+                                intMax = CInt(s(i).Substring(strDriveName.Length + 6))
                             End If
                         End If
                         ' intMax is a form field and is never reset, so j never drops below a
@@ -152,6 +151,8 @@ Public Class ICFMR_Download
             Next
             zStream.Finish()
             zStream.Close()
+            ' The marker ICFMR_pageRestore requires before it restores from this folder.
+            File.WriteAllText(NewDir & "\ICFMR.ID", zipfilename)
 
             MessageBox.Show(" Download completed successfully!")
 

@@ -1,0 +1,221 @@
+Imports System.Data.OleDb
+
+''' <summary>
+''' Utilities > Empty Entries: lists, page by page, the schedule lines of the open cost report that
+''' hold no entry. Refresh lists them again, so a line filled in the meantime drops out.
+''' </summary>
+Public Class ICFMR_EmptyEntries
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents LvwEmpty As System.Windows.Forms.ListView
+    Friend WithEvents ColPage As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColLine As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColDescription As System.Windows.Forms.ColumnHeader
+    Friend WithEvents LblResult As System.Windows.Forms.Label
+    Friend WithEvents BtnRefresh As System.Windows.Forms.Button
+    Friend WithEvents BtnClose As System.Windows.Forms.Button
+
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.LvwEmpty = New System.Windows.Forms.ListView
+        Me.ColPage = New System.Windows.Forms.ColumnHeader
+        Me.ColLine = New System.Windows.Forms.ColumnHeader
+        Me.ColDescription = New System.Windows.Forms.ColumnHeader
+        Me.LblResult = New System.Windows.Forms.Label
+        Me.BtnRefresh = New System.Windows.Forms.Button
+        Me.BtnClose = New System.Windows.Forms.Button
+        Me.SuspendLayout()
+        '
+        'Label1
+        '
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.ForeColor = System.Drawing.Color.Brown
+        Me.Label1.Location = New System.Drawing.Point(8, 8)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(520, 20)
+        Me.Label1.TabIndex = 0
+        Me.Label1.Text = "Schedule lines of the open cost report that have no entry, page by page:"
+        '
+        'LvwEmpty
+        '
+        Me.LvwEmpty.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColPage, Me.ColLine, Me.ColDescription})
+        Me.LvwEmpty.FullRowSelect = True
+        Me.LvwEmpty.Location = New System.Drawing.Point(8, 32)
+        Me.LvwEmpty.Name = "LvwEmpty"
+        Me.LvwEmpty.Size = New System.Drawing.Size(520, 320)
+        Me.LvwEmpty.TabIndex = 1
+        Me.LvwEmpty.View = System.Windows.Forms.View.Details
+        '
+        'ColPage
+        '
+        Me.ColPage.Text = "Page"
+        Me.ColPage.Width = 60
+        '
+        'ColLine
+        '
+        Me.ColLine.Text = "Line"
+        Me.ColLine.Width = 60
+        '
+        'ColDescription
+        '
+        Me.ColDescription.Text = "Description"
+        Me.ColDescription.Width = 380
+        '
+        'LblResult
+        '
+        Me.LblResult.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LblResult.ForeColor = System.Drawing.Color.Brown
+        Me.LblResult.Location = New System.Drawing.Point(8, 360)
+        Me.LblResult.Name = "LblResult"
+        Me.LblResult.Size = New System.Drawing.Size(300, 20)
+        Me.LblResult.TabIndex = 2
+        '
+        'BtnRefresh
+        '
+        Me.BtnRefresh.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.BtnRefresh.ForeColor = System.Drawing.Color.Brown
+        Me.BtnRefresh.Location = New System.Drawing.Point(344, 360)
+        Me.BtnRefresh.Name = "BtnRefresh"
+        Me.BtnRefresh.Size = New System.Drawing.Size(88, 23)
+        Me.BtnRefresh.TabIndex = 3
+        Me.BtnRefresh.Text = "&Refresh"
+        '
+        'BtnClose
+        '
+        Me.BtnClose.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.BtnClose.ForeColor = System.Drawing.Color.Brown
+        Me.BtnClose.Location = New System.Drawing.Point(440, 360)
+        Me.BtnClose.Name = "BtnClose"
+        Me.BtnClose.Size = New System.Drawing.Size(88, 23)
+        Me.BtnClose.TabIndex = 4
+        Me.BtnClose.Text = "&Close"
+        '
+        'ICFMR_EmptyEntries
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(230, Byte), Integer), CType(CType(220, Byte), Integer), CType(CType(200, Byte), Integer))
+        Me.ClientSize = New System.Drawing.Size(536, 393)
+        Me.Controls.Add(Me.BtnClose)
+        Me.Controls.Add(Me.BtnRefresh)
+        Me.Controls.Add(Me.LblResult)
+        Me.Controls.Add(Me.LvwEmpty)
+        Me.Controls.Add(Me.Label1)
+        Me.Location = New System.Drawing.Point(220, 220)
+        Me.Name = "ICFMR_EmptyEntries"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.Text = "Empty Entries"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+#End Region
+
+    ''' <summary>
+    ''' The lines of schedule page intPage (table PageN, columns PgN_): Nothing when the report has
+    ''' no such table or the table has no numbered, described lines (PgN_SrNo, PgN_Description).
+    ''' </summary>
+    Public Shared Function Func_GetScheduleLines(ByVal conn As OleDbConnection, ByVal intPage As Integer) As DataTable
+        Dim dtLines As New DataTable
+        Try
+            Dim daLines As New OleDbDataAdapter("Select * from Page" & intPage, conn)
+            daLines.Fill(dtLines)
+        Catch ex As OleDbException
+            Return Nothing
+        End Try
+        If Not (dtLines.Columns.Contains("Pg" & intPage & "_SrNo") And dtLines.Columns.Contains("Pg" & intPage & "_Description")) Then
+            Return Nothing
+        End If
+        Return dtLines
+    End Function
+
+    ''' <summary>
+    ''' A column the user fills in: one of the page's PgN_ columns other than its key, line number
+    ''' and description.
+    ''' </summary>
+    Public Shared Function Func_IsEntryColumn(ByVal strColumn As String, ByVal intPage As Integer) As Boolean
+        strColumn = UCase(strColumn)
+        Return strColumn.StartsWith(UCase("Pg" & intPage & "_")) And Not strColumn.EndsWith("_PK") _
+            And Not strColumn.EndsWith("_SRNO") And Not strColumn.EndsWith("_DESCRIPTION")
+    End Function
+
+    ''' <summary>
+    ''' A line has no entry when every entry column is empty or zero.
+    ''' </summary>
+    Public Shared Function Func_IsEmptyLine(ByVal drLine As DataRow, ByVal intPage As Integer) As Boolean
+        Dim dcColumn As DataColumn
+        For Each dcColumn In drLine.Table.Columns
+            If Func_IsEntryColumn(dcColumn.ColumnName, intPage) Then
+                If Not IsDBNull(drLine(dcColumn)) AndAlso Trim(CStr(drLine(dcColumn))) <> "" _
+                    AndAlso Not (IsNumeric(drLine(dcColumn)) AndAlso Val(drLine(dcColumn)) = 0) Then
+                    Return False
+                End If
+            End If
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Fills the list from the open report: pages 1 to 25, lines with a number and no entry.
+    ''' </summary>
+    Public Sub Sub_ListEmptyEntries()
+        Dim intPage As Integer
+        Dim dtLines As DataTable
+        Dim drLine As DataRow
+        LvwEmpty.Items.Clear()
+        If clsCommonFunction.DataFileOpen = False Then
+            LblResult.Text = "No cost report is open."
+            Exit Sub
+        End If
+        For intPage = 1 To 25
+            dtLines = Func_GetScheduleLines(clsCommonFunction.con, intPage)
+            If Not dtLines Is Nothing Then
+                For Each drLine In dtLines.Rows
+                    If Trim(drLine("Pg" & intPage & "_SrNo").ToString()) <> "" AndAlso Func_IsEmptyLine(drLine, intPage) Then
+                        LvwEmpty.Items.Add(New ListViewItem(New String() {CStr(intPage), drLine("Pg" & intPage & "_SrNo").ToString(), _
+                            drLine("Pg" & intPage & "_Description").ToString()}))
+                    End If
+                Next
+            End If
+        Next
+        LblResult.Text = LvwEmpty.Items.Count & " empty line(s) in " & clsCommonFunction.CurrentDataFolderName
+    End Sub
+
+    Private Sub ICFMR_EmptyEntries_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Sub_ListEmptyEntries()
+    End Sub
+
+    Private Sub BtnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRefresh.Click
+        Sub_ListEmptyEntries()
+    End Sub
+
+    Private Sub BtnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnClose.Click
+        Me.Close()
+    End Sub
+
+End Class
