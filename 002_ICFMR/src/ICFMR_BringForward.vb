@@ -141,7 +141,7 @@ Public Class ICFMR_BringForward
     ''' the open report (the entry columns both reports have). Returns the number of lines copied.
     ''' </summary>
     Public Function Func_BringForward(ByVal strFolder As String) As Integer
-        Dim conFrom As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strDataPath & strFolder & "\" & strFolder & ".mdb")
+        Dim conFrom As New OleDbConnection
         Dim intPage, intCopied As Integer
         Dim dtFrom, dtTo As DataTable
         Dim drLine As DataRow
@@ -149,6 +149,7 @@ Public Class ICFMR_BringForward
         Dim strKey, strColumn As String
         Dim lstColumns As List(Of String)
         Dim cmdUpdate As OleDbCommand
+        conFrom.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strDataPath & strFolder & "\" & strFolder & ".mdb"
         conFrom.Open()
         Try
             For intPage = 1 To 25
@@ -160,14 +161,16 @@ Public Class ICFMR_BringForward
                     For Each dcColumn In dtTo.Columns
                         If UCase(dcColumn.ColumnName).EndsWith("_PK") Then
                             strKey = dcColumn.ColumnName
-                        ElseIf ICFMR_EmptyEntries.Func_IsEntryColumn(dcColumn.ColumnName, intPage) And dtFrom.Columns.Contains(dcColumn.ColumnName) Then
+                        ElseIf ICFMR_EmptyEntries.Func_IsEntryColumn(dcColumn, intPage) And dtFrom.Columns.Contains(dcColumn.ColumnName) Then
                             lstColumns.Add(dcColumn.ColumnName)
                         End If
                     Next
                     If strKey <> "" And lstColumns.Count > 0 Then
                         For Each drLine In dtFrom.Rows
                             If Not ICFMR_EmptyEntries.Func_IsEmptyLine(drLine, intPage) Then
-                                cmdUpdate = New OleDbCommand("UPDATE Page" & intPage & " SET " & String.Join(" = ?, ", lstColumns.ToArray()) & " = ? WHERE " & strKey & " = ?", clsCommonFunction.con)
+                                cmdUpdate = New OleDbCommand
+                                cmdUpdate.CommandText = "UPDATE Page" & intPage & " SET " & String.Join(" = ?, ", lstColumns.ToArray()) & " = ? WHERE " & strKey & " = ?"
+                                cmdUpdate.Connection = clsCommonFunction.con
                                 For Each strColumn In lstColumns
                                     cmdUpdate.Parameters.AddWithValue("?", drLine(strColumn))
                                 Next

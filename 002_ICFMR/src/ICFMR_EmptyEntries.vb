@@ -138,55 +138,58 @@ Public Class ICFMR_EmptyEntries
 
     ''' <summary>
     ''' The lines of schedule page intPage (table PageN, columns PgN_): Nothing when the report has
-    ''' no such table or the table has no numbered, described lines (PgN_SrNo, PgN_Description).
+    ''' no such table or the table has no line numbers (PgN_SrNo).
     ''' </summary>
     Public Shared Function Func_GetScheduleLines(ByVal conn As OleDbConnection, ByVal intPage As Integer) As DataTable
-        Dim dtLines As New DataTable
+        Dim dsLines As New DataSet
         Try
             Dim daLines As New OleDbDataAdapter("Select * from Page" & intPage, conn)
-            daLines.Fill(dtLines)
+            daLines.Fill(dsLines)
         Catch ex As OleDbException
             Return Nothing
         End Try
-        If Not (dtLines.Columns.Contains("Pg" & intPage & "_SrNo") And dtLines.Columns.Contains("Pg" & intPage & "_Description")) Then
+        If Not dsLines.Tables(0).Columns.Contains("Pg" & intPage & "_SrNo") Then
             Return Nothing
         End If
-        Return dtLines
+        Return dsLines.Tables(0)
     End Function
 
     ''' <summary>
-    ''' A column the user fills in: one of the page's PgN_ columns other than its key, line number
-    ''' and description.
+    ''' A column the user fills in: one of the page's PgN_ columns, other than its key and line
+    ''' number, that holds an amount, a count, a date or a yes/no (the text columns name the line).
     ''' </summary>
-    Public Shared Function Func_IsEntryColumn(ByVal strColumn As String, ByVal intPage As Integer) As Boolean
-        strColumn = UCase(strColumn)
+    Public Shared Function Func_IsEntryColumn(ByVal dcColumn As DataColumn, ByVal intPage As Integer) As Boolean
+        Dim strColumn As String = UCase(dcColumn.ColumnName)
         Return strColumn.StartsWith(UCase("Pg" & intPage & "_")) And Not strColumn.EndsWith("_PK") _
-            And Not strColumn.EndsWith("_SRNO") And Not strColumn.EndsWith("_DESCRIPTION")
+            And Not strColumn.EndsWith("_SRNO") And Not dcColumn.DataType Is GetType(String)
     End Function
 
     ''' <summary>
-    ''' A line has no entry when every entry column is empty or zero.
+    ''' A line has no entry when it has entry columns and every one is empty or zero.
     ''' </summary>
     Public Shared Function Func_IsEmptyLine(ByVal drLine As DataRow, ByVal intPage As Integer) As Boolean
         Dim dcColumn As DataColumn
+        Dim intEntries As Integer = 0
         For Each dcColumn In drLine.Table.Columns
-            If Func_IsEntryColumn(dcColumn.ColumnName, intPage) Then
-                If Not IsDBNull(drLine(dcColumn)) AndAlso Trim(CStr(drLine(dcColumn))) <> "" _
-                    AndAlso Not (IsNumeric(drLine(dcColumn)) AndAlso Val(drLine(dcColumn)) = 0) Then
+            If Func_IsEntryColumn(dcColumn, intPage) Then
+                If Not IsDBNull(drLine(dcColumn)) AndAlso Not (IsNumeric(drLine(dcColumn)) AndAlso CDbl(drLine(dcColumn)) = 0) Then
                     Return False
                 End If
+                intEntries = intEntries + 1
             End If
         Next
-        Return True
+        Return intEntries > 0
     End Function
 
     ''' <summary>
-    ''' Fills the list from the open report: pages 1 to 25, lines with a number and no entry.
+    ''' Fills the list from the open report: pages 1 to 25, lines with a number and no entry, each
+    ''' shown with its first text column (its description).
     ''' </summary>
     Public Sub Sub_ListEmptyEntries()
         Dim intPage As Integer
         Dim dtLines As DataTable
         Dim drLine As DataRow
+        Dim dcColumn, dcDescription As DataColumn
         LvwEmpty.Items.Clear()
         If clsCommonFunction.DataFileOpen = False Then
             LblResult.Text = "No cost report is open."
@@ -195,10 +198,16 @@ Public Class ICFMR_EmptyEntries
         For intPage = 1 To 25
             dtLines = Func_GetScheduleLines(clsCommonFunction.con, intPage)
             If Not dtLines Is Nothing Then
+                dcDescription = Nothing
+                For Each dcColumn In dtLines.Columns
+                    If dcDescription Is Nothing And dcColumn.DataType Is GetType(String) And Not UCase(dcColumn.ColumnName).EndsWith("_SRNO") Then
+                        dcDescription = dcColumn
+                    End If
+                Next
                 For Each drLine In dtLines.Rows
                     If Trim(drLine("Pg" & intPage & "_SrNo").ToString()) <> "" AndAlso Func_IsEmptyLine(drLine, intPage) Then
                         LvwEmpty.Items.Add(New ListViewItem(New String() {CStr(intPage), drLine("Pg" & intPage & "_SrNo").ToString(), _
-                            drLine("Pg" & intPage & "_Description").ToString()}))
+                            IIf(dcDescription Is Nothing, "", drLine(dcDescription).ToString())}))
                     End If
                 Next
             End If

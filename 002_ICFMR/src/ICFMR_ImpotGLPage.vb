@@ -137,7 +137,9 @@ Public Class ICFMR_ImpotGLPage
                 strFields = Split(strRow.Replace("""", ""), ",")
                 blnWritten = False
                 If UBound(strFields) = 2 AndAlso Integer.TryParse(Trim(strFields(0)), intPage) AndAlso IsNumeric(Trim(strFields(2))) Then
-                    cmdUpdate = New OleDbCommand("UPDATE Page" & intPage & " SET Pg" & intPage & "_ExpensePerBooks = ? WHERE Pg" & intPage & "_SrNo = ?", clsCommonFunction.con)
+                    cmdUpdate = New OleDbCommand
+                    cmdUpdate.CommandText = "UPDATE Page" & intPage & " SET Pg" & intPage & "_ExpensePerBooks = ? WHERE Pg" & intPage & "_SrNo = ?"
+                    cmdUpdate.Connection = clsCommonFunction.con
                     cmdUpdate.Parameters.AddWithValue("?", CDbl(Trim(strFields(2))))
                     cmdUpdate.Parameters.AddWithValue("?", Trim(strFields(1)))
                     Try
