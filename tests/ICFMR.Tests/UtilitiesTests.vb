@@ -8,7 +8,12 @@ Imports System.Reflection
 Public Class UtilitiesTests
     Implements IDisposable
 
+    ''' <summary>
+    ''' The program's data folder is its base directory & "data\"; under the test runner the base
+    ''' directory has no closing "/", so the reports go to tests-outdata/ beside tests-out/.
+    ''' </summary>
     Private ReadOnly strBase As String = AppDomain.CurrentDomain.BaseDirectory
+    Private ReadOnly strTemplate As String = Path.Combine(strBase, "data", "AccessDB.mdb")
     Private ReadOnly lstFolders As New List(Of String)
 
     ''' <summary>
@@ -18,7 +23,7 @@ Public Class UtilitiesTests
         Dim strFolder As String = "Util" & Guid.NewGuid().ToString("N").Substring(0, 8)
         lstFolders.Add(strBase & "data/" & strFolder)
         Directory.CreateDirectory(strBase & "data/" & strFolder)
-        File.Copy(strBase & "data/AccessDB.mdb", strBase & "data/" & strFolder & "/" & strFolder & ".mdb")
+        File.Copy(strTemplate, strBase & "data/" & strFolder & "/" & strFolder & ".mdb")
         clsCommonFunction.con.Close()
         clsCommonFunction.con.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strBase & "data\" & strFolder & "\" & strFolder & ".mdb"
         clsCommonFunction.con.Open()
@@ -34,8 +39,12 @@ Public Class UtilitiesTests
         Return strRoot
     End Function
 
+    ''' <summary>
+    ''' Runs SQL on the open report through the program's OleDb command (late bound: the name is
+    ''' also System.Data's).
+    ''' </summary>
     Private Shared Function Sql(ByVal strText As String, ByVal ParamArray values() As Object) As Object
-        Dim cmd As New OleDb.OleDbCommand
+        Dim cmd As Object = Activator.CreateInstance(clsCommonFunction.con.GetType().Assembly.GetType("System.Data.OleDb.OleDbCommand"))
         cmd.CommandText = strText
         cmd.Connection = clsCommonFunction.con
         For Each value As Object In values
@@ -216,7 +225,7 @@ Public Class UtilitiesTests
         Dim strFolder As String = OpenReport()
         Dim strRoot As String = NewRoot()
         Directory.CreateDirectory(strRoot & "BACKUP1")
-        File.Copy(strBase & "data/AccessDB.mdb", strRoot & "BACKUP1/" & strFolder & ".zip")
+        File.Copy(strTemplate, strRoot & "BACKUP1/" & strFolder & ".zip")
         SetAmount(16, "38", 5)
         Assert.StartsWith("This media can not be used for uploading data.", RunOnDrive(New ICFMR_pageRestore, strRoot).Last())
         Assert.Equal(5.0, Amount(16, "38"))
@@ -228,5 +237,8 @@ Public Class UtilitiesTests
         For Each strFolder As String In lstFolders
             Directory.Delete(strFolder, True)
         Next
+        If Directory.Exists(strBase & "data") AndAlso Directory.GetFileSystemEntries(strBase & "data").Length = 0 Then
+            Directory.Delete(strBase & "data")
+        End If
     End Sub
 End Class
