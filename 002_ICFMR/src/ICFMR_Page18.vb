@@ -37,7 +37,9 @@ Public Class ICFMR_Page18
                     dr("Pg18b_Schedule") = DBNull.Value
             End Select
             If Not IsDBNull(dr("Pg18b_Schedule")) Then
-                Dim cmd As New OleDbCommand("Select Pg" & intPage & "_Page" & intPage & "_PK from Page" & intPage & " where Pg" & intPage & "_SrNo = ?", clsCommonFunction.con)
+                Dim cmd As New OleDbCommand
+                cmd.CommandText = "Select Pg" & intPage & "_Page" & intPage & "_PK from Page" & intPage & " where Pg" & intPage & "_SrNo = ?"
+                cmd.Connection = clsCommonFunction.con
                 cmd.Parameters.AddWithValue("?", dr("Pg18b_SchedLineRef") & "")
                 objKey = cmd.ExecuteScalar()
             End If

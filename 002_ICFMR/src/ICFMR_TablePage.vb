@@ -92,8 +92,9 @@ Public Class ICFMR_TablePage
             End If
             For i = 0 To mStrQueries.Length - 1
                 Dim adap As New OleDbDataAdapter(mStrQueries(i), clsCommonFunction.con)
-                Dim dt As New DataTable("Page")
-                adap.Fill(dt)
+                Dim ds As New DataSet
+                adap.Fill(ds, "Page")
+                Dim dt As DataTable = ds.Tables(0)
                 mAdapters.Add(adap)
                 mTables.Add(dt)
                 Dim ctlShow As Control
@@ -305,12 +306,12 @@ Public Class ICFMR_TablePage
                 If Not mTables(i).GetChanges() Is Nothing Then
                     Dim blnAdded As Boolean = Not mTables(i).GetChanges(DataRowState.Added) Is Nothing
                     Dim cb As New OleDbCommandBuilder(mAdapters(i))
-                    mAdapters(i).Update(mTables(i))
+                    mAdapters(i).Update(mTables(i).DataSet, "Page")
                     blnSaved = True
                     ' Added rows are read again so that they carry the keys the database gave them.
                     If blnAdded Then
                         mTables(i).Clear()
-                        mAdapters(i).Fill(mTables(i))
+                        mAdapters(i).Fill(mTables(i).DataSet, "Page")
                     End If
                 End If
             Next
@@ -397,14 +398,19 @@ Public Class ICFMR_TablePage
         Dim strKey As String = "Pg" & intPage & "_Page" & intPage & "_PK"
         Dim strAdjustments As String = "Pg" & intPage & "_Adjustments"
         Dim adap As New OleDbDataAdapter("Select * from Page" & intPage & " order by " & strKey, clsCommonFunction.con)
-        Dim dt As New DataTable
-        Dim dtAdjustments As New DataTable
-        Dim cmd As New OleDbCommand("SELECT b." & strKey & ", Sum(a.Pg18b_Amount) AS " & strAdjustments & " FROM Page" & intPage & " AS b LEFT JOIN page18b AS a ON (b." & strKey & " = a.Pg18b_ScheduleID and a.Pg18b_PageNo=?) GROUP BY b." & strKey & " Order By b." & strKey, clsCommonFunction.con)
+        Dim ds As New DataSet
+        Dim dsAdjustments As New DataSet
+        Dim adapAdjustments As New OleDbDataAdapter
+        Dim cmd As New OleDbCommand
         Dim i As Integer
+        cmd.CommandText = "SELECT b." & strKey & ", Sum(a.Pg18b_Amount) AS " & strAdjustments & " FROM Page" & intPage & " AS b LEFT JOIN page18b AS a ON (b." & strKey & " = a.Pg18b_ScheduleID and a.Pg18b_PageNo=?) GROUP BY b." & strKey & " Order By b." & strKey
+        cmd.Connection = clsCommonFunction.con
         cmd.Parameters.AddWithValue("?", intPage)
-        adap.Fill(dt)
-        Dim adapAdjustments As New OleDbDataAdapter(cmd)
-        adapAdjustments.Fill(dtAdjustments)
+        adapAdjustments.SelectCommand = cmd
+        adap.Fill(ds)
+        adapAdjustments.Fill(dsAdjustments)
+        Dim dt As DataTable = ds.Tables(0)
+        Dim dtAdjustments As DataTable = dsAdjustments.Tables(0)
         ' Both queries hold each line once, in key order.
         For i = 0 To dt.Rows.Count - 1
             If dtAdjustments.Rows(i)(1).ToString <> dt.Rows(i)(strAdjustments).ToString Then dt.Rows(i)(strAdjustments) = dtAdjustments.Rows(i)(1)
@@ -412,7 +418,7 @@ Public Class ICFMR_TablePage
         Next
         If Not dt.GetChanges() Is Nothing Then
             Dim cb As New OleDbCommandBuilder(adap)
-            adap.Update(dt)
+            adap.Update(ds)
         End If
     End Sub
 

@@ -23,10 +23,10 @@ Public Class TablePagesTests
         File.Delete(mStrFile)
     End Sub
 
-    ''' <summary>Opens the copy again on a new connection, as opening a cost report does.</summary>
+    ''' <summary>Opens the copy (again) as the program's cost report.</summary>
     Private Sub Sub_OpenReport()
-        If Not clsCommonFunction.con Is Nothing Then clsCommonFunction.con.Close()
-        clsCommonFunction.con = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & mStrFile)
+        clsCommonFunction.con.Close()
+        clsCommonFunction.con.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & mStrFile
         clsCommonFunction.con.Open()
         clsCommonFunction.DataFileOpen = True
     End Sub
@@ -55,8 +55,12 @@ Public Class TablePagesTests
         CType(dg.TableStyles(0).GridColumnStyles(intCol), DataGridTextBoxColumn).TextBox.Text = strText
     End Sub
 
-    Private Shared Function Func_Value(ByVal strSql As String) As Object
-        Return New OleDb.OleDbCommand(strSql, clsCommonFunction.con).ExecuteScalar()
+    ''' <summary>Reads a value from the file itself.</summary>
+    Private Function Func_Value(ByVal strSql As String) As Object
+        Using conFile As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & mStrFile)
+            conFile.Open()
+            Return New Mono.Data.Sqlite.SqliteCommand(strSql, conFile).ExecuteScalar()
+        End Using
     End Function
 
     <Fact>
@@ -116,6 +120,8 @@ Public Class TablePagesTests
         drv.EndEdit()
         objPage18.Deactive()
 
+        ' Page 16, open, was shown again.
+        dg16 = Func_Find(Of DataGrid)(clsCommonFunction.objPage16)
         Assert.Equal(-400.0, CDbl(dg16(0, 3)))
         Assert.Equal(600.0, CDbl(dg16(0, 4)))
         Assert.Equal("-400", clsCommonFunction.objPage16.Controls.Find("txtTotAdjustments", True)(0).Text)
@@ -125,7 +131,7 @@ Public Class TablePagesTests
         ' Deleting the adjustment takes it off the line again.
         dv(0).Delete()
         objPage18.Deactive()
-        Assert.Equal(1000.0, CDbl(dg16(0, 4)))
+        Assert.Equal(1000.0, CDbl(Func_Find(Of DataGrid)(clsCommonFunction.objPage16)(0, 4)))
     End Sub
 
     <Fact>
