@@ -153,6 +153,8 @@ INSERT INTO Page15 (Pg15_Page15_PK, Pg15_SrNo, Pg15_Description) VALUES (1, NULL
   (14, '32', 'Seminars and conventions'), (15, '33', 'Contributions'), (16, '34', 'Bad debts'),
   (17, '35', 'Vehicle operating costs'), (18, '36', 'Penalties and fines'), (19, '37a', NULL), (20, '37b', NULL),
   (21, '37c', NULL), (22, '37d', NULL), (23, '37', 'Total miscellaneous');
+-- The page 15 report reads the total's expense per books as a number.
+UPDATE Page15 SET Pg15_ExpensePerBooks = 0, Pg15_Adjustments = 0, Pg15_AllowableExpenses = 0 WHERE Pg15_Page15_PK = 23;
 CREATE TABLE Page16 (Pg16_Page16_PK INTEGER PRIMARY KEY, Pg16_SrNo TEXT, Pg16_Description TEXT,
   Pg16_ExpensePerBooks DOUBLE, Pg16_Adjustments DOUBLE, Pg16_AllowableExpenses DOUBLE);
 INSERT INTO Page16 (Pg16_Page16_PK, Pg16_SrNo, Pg16_Description) VALUES (1, '38', 'Interest - working capital'),
