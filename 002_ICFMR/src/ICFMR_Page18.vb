@@ -4,8 +4,8 @@ Imports System.Data.OleDb
 ''' Page 18, Schedule E, the expense adjustments to schedules A-D (table Page18b): one row an
 ''' adjustment, with the page (11 to 17) and the line number on it that it adjusts, its explanation
 ''' and its amount; rows are added and deleted by the user. The schedule letter and the key of the
-''' line are filled in from the page and line; the schedule pages add the amounts into their
-''' adjustments.
+''' line (not shown) are filled in from the page and line; the schedule pages add the amounts into
+''' their adjustments.
 ''' </summary>
 Public Class ICFMR_Page18
     Inherits ICFMR_TablePage
@@ -13,7 +13,8 @@ Public Class ICFMR_Page18
     Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
         MyBase.New(width1, height1, "Select * from Page18b")
         mBlnAddRows = New Boolean() {True}
-        mStrComputed = New String() {"_ScheduleID", "_Schedule"}
+        mStrComputed = New String() {"_Schedule"}
+        mStrHidden = New String() {"_ScheduleID"}
         mStrCaptions.Add("Pg18b_PageNo", "Page")
         mStrCaptions.Add("Pg18b_SchedLineRef", "Line")
         mObjNumKeyPress = AddressOf ClsCommonValidation.Sub_DgNumPostiveNegativeKeyPress

@@ -21,7 +21,8 @@ Public Class ICFMR_TablePage
     ''' Set by the page class. The first column of a query whose name ends in "_PK" is the line's
     ''' key and is not shown. mBlnAddRows(i) lets the user add and delete rows of table i; in a
     ''' table of fixed lines, a column whose name ends in one of mStrReadOnly (the line's number and
-    ''' description) is shown and not typed in; in any table, one ending in mStrComputed.
+    ''' description) is shown and not typed in; in any table, one ending in mStrComputed; one ending
+    ''' in mStrHidden is not shown.
     ''' </summary>
     Protected mStrQueries() As String
     Protected mStrTabCaptions() As String
@@ -29,6 +30,7 @@ Public Class ICFMR_TablePage
     Protected mBlnOneRow As Boolean
     Protected mStrReadOnly() As String = {"_SrNo", "_Description"}
     Protected mStrComputed() As String = {}
+    Protected mStrHidden() As String = {}
     Protected mStrCaptions As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
     Protected mObjNumKeyPress As KeyPressEventHandler = AddressOf ClsCommonValidation.Sub_DgDecimalKeyPress
     ''' <summary>
@@ -97,6 +99,7 @@ Public Class ICFMR_TablePage
                 Dim dt As DataTable = ds.Tables(0)
                 mAdapters.Add(adap)
                 mTables.Add(dt)
+                Sub_AddEmptyRow(i)
                 Dim ctlShow As Control
                 If mBlnOneRow Then
                     ctlShow = Func_Fields(dt)
@@ -132,17 +135,17 @@ Public Class ICFMR_TablePage
         Dim cs As DataGridColumnStyle
         ts.MappingName = dt.TableName
         For Each col In dt.Columns
-            If Func_IsKey(col) Then Continue For
+            If Func_IsKey(col) Or Func_EndsWith(col.ColumnName, mStrHidden) Then Continue For
             If col.DataType Is GetType(Boolean) Then
                 cs = New DataGridBoolColumn
                 CType(cs, DataGridBoolColumn).AllowNull = False
                 cs.Width = 60
             Else
                 Dim blnNumber As Boolean = Not col.DataType Is GetType(String) And Not col.DataType Is GetType(Date)
-                cs = New DataGridEnableTextBoxColumn(ts.GridColumnStyles.Count, blnNumber, 106, IIf(blnNumber, "#,#.##", ""))
-                cs.Width = 110
+                cs = New DataGridEnableTextBoxColumn(ts.GridColumnStyles.Count, blnNumber, 136, IIf(blnNumber, "#,#.##", ""))
+                cs.Width = 140
                 If col.ColumnName.EndsWith("_SrNo", StringComparison.OrdinalIgnoreCase) Then cs.Width = 40
-                If col.ColumnName.EndsWith("_Description", StringComparison.OrdinalIgnoreCase) Or col.ColumnName.EndsWith("_Explanation", StringComparison.OrdinalIgnoreCase) Then cs.Width = 300
+                If System.Text.RegularExpressions.Regex.IsMatch(col.ColumnName, "_(Description|Explanation|Question)$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then cs.Width = 300
                 CType(cs, DataGridEnableTextBoxColumn).NullText = ""
                 AddHandler CType(cs, DataGridEnableTextBoxColumn).CheckCellEnabled, AddressOf SetEnableValues
                 If blnNumber Then AddHandler CType(cs, DataGridEnableTextBoxColumn).TextBox.KeyPress, mObjNumKeyPress
@@ -161,9 +164,10 @@ Public Class ICFMR_TablePage
         ts.HeaderForeColor = Color.Brown
         ts.PreferredRowHeight = 22
         ts.ReadOnly = Not DataFileOpen
-        dt.DefaultView.AllowNew = blnAddRows
+        dt.DefaultView.AllowNew = False
         dt.DefaultView.AllowDelete = blnAddRows
         dg.CaptionVisible = False
+        dg.BackColor = Color.LightYellow
         dg.ColumnHeaderHeight = 45
         dg.DataSource = dt.DefaultView
         dg.TableStyles.Add(ts)
@@ -220,16 +224,15 @@ Public Class ICFMR_TablePage
     End Function
 
     Private Function Func_IsReadOnly(ByVal strColumn As String, ByVal blnAddRows As Boolean) As Boolean
+        If mIntSchedulePage > 0 And Func_EndsWith(strColumn, New String() {"_Adjustments", "_AllowableExpenses"}) Then Return True
+        Return Func_EndsWith(strColumn, mStrComputed) Or (Not blnAddRows And Func_EndsWith(strColumn, mStrReadOnly))
+    End Function
+
+    Private Shared Function Func_EndsWith(ByVal strColumn As String, ByVal strEnds() As String) As Boolean
         Dim strEnd As String
-        If mIntSchedulePage > 0 And (strColumn.EndsWith("_Adjustments", StringComparison.OrdinalIgnoreCase) Or strColumn.EndsWith("_AllowableExpenses", StringComparison.OrdinalIgnoreCase)) Then Return True
-        For Each strEnd In mStrComputed
+        For Each strEnd In strEnds
             If strColumn.EndsWith(strEnd, StringComparison.OrdinalIgnoreCase) Then Return True
         Next
-        If Not blnAddRows Then
-            For Each strEnd In mStrReadOnly
-                If strColumn.EndsWith(strEnd, StringComparison.OrdinalIgnoreCase) Then Return True
-            Next
-        End If
         Return False
     End Function
 
@@ -269,13 +272,35 @@ Public Class ICFMR_TablePage
     End Sub
 
     ''' <summary>
-    ''' A grid saves when the user leaves a row, so that a new row is saved once it is filled in.
-    ''' The grid's Tag keeps the row last saved from.
+    ''' A greyed cell takes no edit, so the cursor goes on to the next cell that does, as Tab would.
+    ''' A grid saves when the user leaves a row, so that a new row is saved once it is filled in;
+    ''' the grid's Tag keeps the row last saved from.
     ''' </summary>
     Private Sub Sub_CellChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim dg As DataGrid = sender
+        Dim gcs As GridColumnStylesCollection = dg.TableStyles(0).GridColumnStyles
+        Dim intRow As Integer = dg.CurrentCell.RowNumber
+        Dim intCol As Integer = dg.CurrentCell.ColumnNumber
+        Do While intCol < gcs.Count AndAlso gcs(intCol).ReadOnly
+            intCol += 1
+            If intCol = gcs.Count And intRow + 1 < CType(dg.DataSource, DataView).Count Then
+                intCol = 0
+                intRow += 1
+            End If
+        Loop
+        If intCol < gcs.Count And intCol <> dg.CurrentCell.ColumnNumber Then
+            Sub_MoveTo(dg, New DataGridCell(intRow, intCol))
+            Exit Sub
+        End If
         If Not dg.CurrentRowIndex.Equals(dg.Tag) Then Sub_SaveData()
         dg.Tag = dg.CurrentRowIndex
+    End Sub
+
+    ''' <summary>
+    ''' The grid takes no new current cell while it raises its own events, so the move waits for them.
+    ''' </summary>
+    Private Sub Sub_MoveTo(ByVal dg As DataGrid, ByVal cell As DataGridCell)
+        If dg.IsHandleCreated Then dg.BeginInvoke(New MethodInvoker(Sub() dg.CurrentCell = cell))
     End Sub
 
     Private Sub Sub_SaveData()
@@ -298,21 +323,26 @@ Public Class ICFMR_TablePage
                         dg.BindingContext(dg.DataSource).EndCurrentEdit()
                     End If
                 End If
-                ' A new row left empty is dropped, not saved.
-                For Each dr In mTables(i).Select("", "", DataViewRowState.Added)
-                    If Func_IsEmpty(dr) Then dr.Delete()
-                Next
-                Sub_BeforeSave(mTables(i))
-                If Not mTables(i).GetChanges() Is Nothing Then
-                    Dim blnAdded As Boolean = Not mTables(i).GetChanges(DataRowState.Added) Is Nothing
+                ' The empty row at the end of a table that takes new rows is not saved.
+                Dim dtChanges As DataTable = mTables(i).GetChanges()
+                If Not dtChanges Is Nothing AndAlso Not (dtChanges.Rows.Count = 1 AndAlso dtChanges.Rows(0).RowState = DataRowState.Added AndAlso Func_IsEmpty(dtChanges.Rows(0))) Then
+                    For Each dr In mTables(i).Select("", "", DataViewRowState.Added)
+                        If Func_IsEmpty(dr) Then dr.Delete()
+                    Next
+                    Sub_BeforeSave(mTables(i))
                     Dim cb As New OleDbCommandBuilder(mAdapters(i))
                     mAdapters(i).Update(mTables(i).DataSet, "Page")
                     blnSaved = True
-                    ' Added rows are read again so that they carry the keys the database gave them.
-                    If blnAdded Then
+                    ' Added rows are read again so that they carry the keys the database gave them; the
+                    ' cursor stays where it was.
+                    If dtChanges.Select("", "", DataViewRowState.Added).Length > 0 Then
+                        Dim objCell As Object = Nothing
+                        If Not mBlnOneRow Then objCell = mGrids(i).CurrentCell
                         mTables(i).Clear()
                         mAdapters(i).Fill(mTables(i).DataSet, "Page")
+                        If Not mBlnOneRow Then Sub_MoveTo(mGrids(i), objCell)
                     End If
+                    Sub_AddEmptyRow(i)
                 End If
             Next
             If blnSaved Then
@@ -324,6 +354,15 @@ Public Class ICFMR_TablePage
         Finally
             mBlnBusy = False
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' A table that takes new rows keeps an empty row at its end for the next one, which the user
+    ''' types into as into any other row. (Mono's DataGrid loses the first cell typed in its own
+    ''' new row.)
+    ''' </summary>
+    Private Sub Sub_AddEmptyRow(ByVal i As Integer)
+        If Not mBlnAddRows Is Nothing AndAlso mBlnAddRows(i) And DataFileOpen Then mTables(i).Rows.Add(mTables(i).NewRow())
     End Sub
 
     Private Function Func_IsEmpty(ByVal dr As DataRow) As Boolean
@@ -492,30 +531,29 @@ Public Class ICFMR_TablePage
         Me.txtTotExpPerBk.Location = New System.Drawing.Point(340, 4)
         Me.txtTotExpPerBk.Name = "txtTotExpPerBk"
         Me.txtTotExpPerBk.ReadOnly = True
-        Me.txtTotExpPerBk.Size = New System.Drawing.Size(110, 20)
+        Me.txtTotExpPerBk.Size = New System.Drawing.Size(140, 20)
         Me.txtTotExpPerBk.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'txtTotAdjustments
         '
         Me.txtTotAdjustments.BackColor = System.Drawing.Color.Silver
-        Me.txtTotAdjustments.Location = New System.Drawing.Point(450, 4)
+        Me.txtTotAdjustments.Location = New System.Drawing.Point(480, 4)
         Me.txtTotAdjustments.Name = "txtTotAdjustments"
         Me.txtTotAdjustments.ReadOnly = True
-        Me.txtTotAdjustments.Size = New System.Drawing.Size(110, 20)
+        Me.txtTotAdjustments.Size = New System.Drawing.Size(140, 20)
         Me.txtTotAdjustments.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'txtTotAllowableExpenses
         '
         Me.txtTotAllowableExpenses.BackColor = System.Drawing.Color.Silver
-        Me.txtTotAllowableExpenses.Location = New System.Drawing.Point(560, 4)
+        Me.txtTotAllowableExpenses.Location = New System.Drawing.Point(620, 4)
         Me.txtTotAllowableExpenses.Name = "txtTotAllowableExpenses"
         Me.txtTotAllowableExpenses.ReadOnly = True
-        Me.txtTotAllowableExpenses.Size = New System.Drawing.Size(110, 20)
+        Me.txtTotAllowableExpenses.Size = New System.Drawing.Size(140, 20)
         Me.txtTotAllowableExpenses.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'ICFMR_TablePage
         '
-        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(790, 470)
         Me.ControlBox = False
         Me.Controls.Add(Me.pnlPage)

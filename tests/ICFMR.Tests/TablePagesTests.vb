@@ -112,7 +112,8 @@ Public Class TablePagesTests
 
         Dim objPage18 As ICFMR_Page18 = Func_Show(New ICFMR_Page18(800, 600))
         Dim dv As DataView = CType(Func_Find(Of DataGrid)(objPage18).DataSource, DataView)
-        Dim drv As DataRowView = dv.AddNew()
+        ' The user types into the empty row at the end.
+        Dim drv As DataRowView = dv(dv.Count - 1)
         drv("Pg18b_PageNo") = 16
         drv("Pg18b_SchedLineRef") = "38"
         drv("Pg18b_Explanation") = "Non-allowable interest"
