@@ -72,6 +72,78 @@ Partial Public Class ICFMR_Page1
             cmd.Parameters.Clear()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Saves one Page1 column as the user types or checks a box. Nothing is written while
+    ''' dataselected fills the controls (mBlnLoadData).
+    ''' </summary>
+    Private Sub lfocus(ByVal strColumn As String, ByVal objValue As Object)
+        If mBlnLoadData = True Then Exit Sub
+        Try
+            ExecutePage1Update("update Page1 set " & strColumn & " = ?", objValue)
+        Catch ex As Exception
+            MsgBox("error in update" + ex.Message.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A new start of the period is saved only while its check box says the date is in use.
+    ''' </summary>
+    Private Sub DateChagedfrom()
+        If Chkdatefrom.Checked = True Then
+            lfocus("Pg1_PeriodForm", Dtpfrom.Value.Date)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Fills the page from the single Page1 row and makes it editable; each input's Tag names its
+    ''' column. mBlnLoadData holds off the saves that filling would start. The end of the period is
+    ''' only shown: it is set when the provider is created.
+    ''' </summary>
+    Public Sub dataselected()
+        Dim ctlParent As Control
+        Dim ctl As Control
+        mBlnLoadData = True
+        Try
+            ds.Tables.Clear()
+            da = New OleDb.OleDbDataAdapter("select * from Page1", clsCommonFunction.con)
+            da.Fill(ds)
+            If ds.Tables(0).Rows.Count > 0 Then
+                dr = ds.Tables(0).Rows(0)
+                For Each ctlParent In New Control() {Me, Grpnonprofit, Grpproprietary, Grpgovernmental}
+                    For Each ctl In ctlParent.Controls
+                        If Not ctl.Tag Is Nothing Then
+                            ctl.Enabled = True
+                            If TypeOf ctl Is CheckBox Then
+                                CType(ctl, CheckBox).Checked = Not IsDBNull(dr(ctl.Tag)) AndAlso CBool(dr(ctl.Tag))
+                            Else
+                                ctl.BackColor = Color.LightYellow
+                                If TypeOf ctl Is AxMSMask.AxMaskEdBox Then
+                                    CType(ctl, AxMSMask.AxMaskEdBox).CtlText = dr(ctl.Tag).ToString
+                                Else
+                                    ctl.Text = dr(ctl.Tag).ToString
+                                End If
+                            End If
+                        End If
+                    Next
+                Next
+
+                ' Each date's value is set before its check box, so the check box's own save
+                ' writes back the stored date.
+                Chkdatefrom.Enabled = True
+                If IsDBNull(dr("Pg1_PeriodForm")) = False Then Dtpfrom.Value = dr("Pg1_PeriodForm")
+                Chkdatefrom.Checked = Not IsDBNull(dr("Pg1_PeriodForm"))
+                Chkdate2.Enabled = True
+                If IsDBNull(dr("Pg1_DeteCompleted")) = False Then Dtpdatecmp.Value = dr("Pg1_DeteCompleted")
+                Chkdate2.Checked = Not IsDBNull(dr("Pg1_DeteCompleted"))
+                If IsDBNull(dr("Pg1_PeriodTo")) = False Then Dtpto.Value = dr("Pg1_PeriodTo")
+                txtToDate.Visible = IsDBNull(dr("Pg1_PeriodTo"))
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error Occurred in 'dataselected' method" & ex.Message.ToString)
+        End Try
+        mBlnLoadData = False
+    End Sub
 #End Region
 
 #Region "Events lostfocus"
@@ -154,8 +226,22 @@ Partial Public Class ICFMR_Page1
         lfocus("Pg1_FacilityName", Txtfacilityname.Text)
     End Sub
 
-    Private Sub Dtpfrom_TextChanged1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpfrom.TextChanged
+    ' Mono's DateTimePicker raises ValueChanged, not TextChanged, when its date changes.
+    Private Sub Dtpfrom_TextChanged1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpfrom.TextChanged, Dtpfrom.ValueChanged
         DateChagedfrom()
+    End Sub
+
+    Private Sub Dtpdatecmp_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpdatecmp.TextChanged, Dtpdatecmp.ValueChanged
+        If Chkdate2.Checked = True Then
+            lfocus("Pg1_DeteCompleted", Dtpdatecmp.Value.Date)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The text boxes whose Tag names their Page1 column are saved on every keystroke.
+    ''' </summary>
+    Private Sub Txt_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtContactPerson.TextChanged, TxtICFVN.TextChanged, TxtOtherID.TextChanged, TxtVN.TextChanged, Txtcity.TextChanged, Txtcpname.TextChanged, Txtother.TextChanged, Txtstaddress.TextChanged, Txtzip.TextChanged, txtfax.TextChanged, txtgovother.TextChanged, txtnonprofitother.TextChanged, Txtstate2.TextChanged
+        lfocus(sender.Tag, sender.Text)
     End Sub
 
     Private Sub Dtpfrom_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpfrom.ValueChanged
@@ -176,6 +262,13 @@ Partial Public Class ICFMR_Page1
 
 #Region "Events checked"
 
+
+    ''' <summary>
+    ''' Each type-of-control box saves its own Page1 column, named by its Tag.
+    ''' </summary>
+    Private Sub Chk_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChkCorporation.CheckedChanged, Chkchurchrelated.CheckedChanged, Chkcity.CheckedChanged, Chkcityparish.CheckedChanged, Chkgother.CheckedChanged, Chkindividual.CheckedChanged, Chkother.CheckedChanged, Chkparish.CheckedChanged, Chkpartnership.CheckedChanged, Chkprivate.CheckedChanged, Chkstate.CheckedChanged
+        lfocus(sender.Tag, sender.Checked)
+    End Sub
 
     Private Sub Chkother_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkother.Click
         ' Any ownership or type choice clears the flag.
@@ -234,6 +327,37 @@ Partial Public Class ICFMR_Page1
             ' value is trimmed.
             If Txtfacilityname.Text <> "" Then
                 ExecutePage1Update("update Page1 set Pg1_FacilityName = ?", Trim(Txtfacilityname.Text))
+            End If
+        Catch ex As Exception
+            MsgBox("error in update" + ex.Message.ToString)
+        End Try
+    End Sub
+
+    Private Sub Txt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtContactPerson.LostFocus, TxtICFVN.LostFocus, TxtOtherID.LostFocus, TxtVN.LostFocus, Txtcity.LostFocus, Txtcpname.LostFocus, Txtother.LostFocus, Txtstaddress.LostFocus, txtgovother.LostFocus, txtnonprofitother.LostFocus
+        Try
+            ' As for the facility name, an empty box is not written and the saved value is trimmed.
+            If sender.Text <> "" Then
+                ExecutePage1Update("update Page1 set " & sender.Tag & " = ?", Trim(sender.Text))
+            End If
+        Catch ex As Exception
+            MsgBox("error in update" + ex.Message.ToString)
+        End Try
+    End Sub
+
+    Private Sub TxtChecked_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txtzip.LostFocus, txtfax.LostFocus, Txtemailid.LostFocus
+        Dim blnValid As Boolean
+        Try
+            Select Case sender.Name
+                Case "Txtzip"
+                    blnValid = IsValidZip(sender.Text)
+                Case "txtfax"
+                    blnValid = IsValidFax(sender.Text)
+                Case Else
+                    blnValid = IsValidEmail(sender.Text)
+            End Select
+            ' As with the masks, an empty box is saved and a value that fails its check is not.
+            If sender.Text = "" Or blnValid = True Then
+                ExecutePage1Update("update Page1 set " & sender.Tag & " = ?", Trim(sender.Text))
             End If
         Catch ex As Exception
             MsgBox("error in update" + ex.Message.ToString)

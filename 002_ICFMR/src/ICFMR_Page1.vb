@@ -23,8 +23,7 @@ Partial Public Class ICFMR_Page1
 
     End Sub
     ''' <summary>
-    ''' The requested width and height go into objwidth and objheight only. This constructor still
-    ''' gives the form whatever size InitializeComponent sets.
+    ''' The requested width and height go into objwidth and objheight, which Load applies.
     ''' </summary>
     Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
         MyBase.New()
@@ -33,6 +32,18 @@ Partial Public Class ICFMR_Page1
         'This call is required by the Windows Form Designer.
         InitializeComponent()
 
+    End Sub
+
+    ''' <summary>
+    ''' Applies the size given to the constructor and names the help file, as the other pages do.
+    ''' The data is already filled by dataselected before Show.
+    ''' </summary>
+    Private Sub ICFMR_Page1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.Width = objwidth
+        Me.Height = objheight
+        HelpProvider1.HelpNamespace = Application.StartupPath.ToString + "\ICFMRv12.chm"
+        Me.HelpButton = True
+        HelpProvider1.SetHelpNavigator(Me, HelpNavigator.Topic)
     End Sub
 
 #Region " Windows Form Designer generated code "

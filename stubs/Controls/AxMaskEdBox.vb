@@ -1,16 +1,16 @@
 ' Stand-in for the MSMask ActiveX masked edit box (AxMSMask.AxMaskEdBox), which can't be had here:
-' a MaskedTextBox whose CtlText, like the ActiveX control's text, holds the literals and the prompts.
+' a MaskedTextBox whose CtlText, like the ActiveX control's text, holds the literals and the prompts,
+' e.g. "(___) ___-____" when empty. Setting CtlText fills the mask; prompt characters stay empty.
 Namespace Global.AxMSMask
     Public Class AxMaskEdBox
         Inherits System.Windows.Forms.MaskedTextBox
 
-        Public Sub New()
-            TextMaskFormat = System.Windows.Forms.MaskFormat.IncludePromptAndLiterals
-        End Sub
-
         Public Property CtlText() As String
             Get
-                Return Text
+                ' Under Mono, Text ignores TextMaskFormat and gives spaces for the prompts, so the
+                ' mask's own provider gives the text.
+                If Mask = "" Then Return Text
+                Return MaskedTextProvider.ToString(True, True)
             End Get
             Set(ByVal value As String)
                 Text = value
