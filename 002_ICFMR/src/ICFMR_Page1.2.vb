@@ -97,8 +97,9 @@ Partial Public Class ICFMR_Page1
 
     ''' <summary>
     ''' Fills the page from the single Page1 row and makes it editable; each input's Tag names its
-    ''' column. mBlnLoadData holds off the saves that filling would start. The end of the period is
-    ''' only shown: it is set when the provider is created.
+    ''' column (a type-of-control box's Tag is its value). mBlnLoadData holds off the saves that
+    ''' filling would start. The end of the period is only shown: it is set when the provider is
+    ''' created.
     ''' </summary>
     Public Sub dataselected()
         Dim ctlParent As Control
@@ -115,7 +116,7 @@ Partial Public Class ICFMR_Page1
                         If Not ctl.Tag Is Nothing Then
                             ctl.Enabled = True
                             If TypeOf ctl Is CheckBox Then
-                                CType(ctl, CheckBox).Checked = Not IsDBNull(dr(ctl.Tag)) AndAlso CBool(dr(ctl.Tag))
+                                CType(ctl, CheckBox).Checked = (dr("Pg1_TypeOfControl").ToString = ctl.Tag)
                             Else
                                 ctl.BackColor = Color.LightYellow
                                 If TypeOf ctl Is AxMSMask.AxMaskEdBox Then
@@ -264,10 +265,22 @@ Partial Public Class ICFMR_Page1
 
 
     ''' <summary>
-    ''' Each type-of-control box saves its own Page1 column, named by its Tag.
+    ''' The type of control is one Page1 column holding the Tag of the checked box: checking a box
+    ''' clears the others, and a box unchecked leaves no type (Null) until another is checked.
     ''' </summary>
     Private Sub Chk_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChkCorporation.CheckedChanged, Chkchurchrelated.CheckedChanged, Chkcity.CheckedChanged, Chkcityparish.CheckedChanged, Chkgother.CheckedChanged, Chkindividual.CheckedChanged, Chkother.CheckedChanged, Chkparish.CheckedChanged, Chkpartnership.CheckedChanged, Chkprivate.CheckedChanged, Chkstate.CheckedChanged
-        lfocus(sender.Tag, sender.Checked)
+        Dim grp As Control
+        Dim ctl As Control
+        If sender.Checked = True Then
+            For Each grp In New Control() {Grpnonprofit, Grpproprietary, Grpgovernmental}
+                For Each ctl In grp.Controls
+                    If TypeOf ctl Is CheckBox And Not ctl Is sender Then CType(ctl, CheckBox).Checked = False
+                Next
+            Next
+            lfocus("Pg1_TypeOfControl", sender.Tag)
+        Else
+            lfocus("Pg1_TypeOfControl", DBNull.Value)
+        End If
     End Sub
 
     Private Sub Chkother_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chkother.Click

@@ -612,7 +612,7 @@ Partial Class ICFMR_Page1
         Me.Chkchurchrelated.Name = "Chkchurchrelated"
         Me.Chkchurchrelated.Size = New System.Drawing.Size(120, 20)
         Me.Chkchurchrelated.TabIndex = 0
-        Me.Chkchurchrelated.Tag = "Pg1_ChurchRelated"
+        Me.Chkchurchrelated.Tag = "Church related"
         Me.Chkchurchrelated.Text = "Church related"
         '
         'Chkprivate
@@ -622,7 +622,7 @@ Partial Class ICFMR_Page1
         Me.Chkprivate.Name = "Chkprivate"
         Me.Chkprivate.Size = New System.Drawing.Size(120, 20)
         Me.Chkprivate.TabIndex = 1
-        Me.Chkprivate.Tag = "Pg1_Private"
+        Me.Chkprivate.Tag = "Private"
         Me.Chkprivate.Text = "Private"
         '
         'Chkother
@@ -632,7 +632,7 @@ Partial Class ICFMR_Page1
         Me.Chkother.Name = "Chkother"
         Me.Chkother.Size = New System.Drawing.Size(60, 20)
         Me.Chkother.TabIndex = 2
-        Me.Chkother.Tag = "Pg1_NonProfitOther"
+        Me.Chkother.Tag = "Other non-profit"
         Me.Chkother.Text = "Other"
         '
         'txtnonprofitother
@@ -644,7 +644,7 @@ Partial Class ICFMR_Page1
         Me.txtnonprofitother.Name = "txtnonprofitother"
         Me.txtnonprofitother.Size = New System.Drawing.Size(124, 20)
         Me.txtnonprofitother.TabIndex = 3
-        Me.txtnonprofitother.Tag = "Pg1_NonProfitOtherText"
+        Me.txtnonprofitother.Tag = "Pg1_NonProfitOther"
         '
         'Label20
         '
@@ -671,7 +671,7 @@ Partial Class ICFMR_Page1
         Me.Chkindividual.Name = "Chkindividual"
         Me.Chkindividual.Size = New System.Drawing.Size(116, 20)
         Me.Chkindividual.TabIndex = 0
-        Me.Chkindividual.Tag = "Pg1_Individual"
+        Me.Chkindividual.Tag = "Individual"
         Me.Chkindividual.Text = "Individual"
         '
         'Chkpartnership
@@ -681,7 +681,7 @@ Partial Class ICFMR_Page1
         Me.Chkpartnership.Name = "Chkpartnership"
         Me.Chkpartnership.Size = New System.Drawing.Size(116, 20)
         Me.Chkpartnership.TabIndex = 1
-        Me.Chkpartnership.Tag = "Pg1_Partnership"
+        Me.Chkpartnership.Tag = "Partnership"
         Me.Chkpartnership.Text = "Partnership"
         '
         'ChkCorporation
@@ -691,7 +691,7 @@ Partial Class ICFMR_Page1
         Me.ChkCorporation.Name = "ChkCorporation"
         Me.ChkCorporation.Size = New System.Drawing.Size(116, 20)
         Me.ChkCorporation.TabIndex = 2
-        Me.ChkCorporation.Tag = "Pg1_Corporation"
+        Me.ChkCorporation.Tag = "Corporation"
         Me.ChkCorporation.Text = "Corporation"
         '
         'Grpgovernmental
@@ -716,7 +716,7 @@ Partial Class ICFMR_Page1
         Me.Chkstate.Name = "Chkstate"
         Me.Chkstate.Size = New System.Drawing.Size(80, 20)
         Me.Chkstate.TabIndex = 0
-        Me.Chkstate.Tag = "Pg1_GovState"
+        Me.Chkstate.Tag = "State"
         Me.Chkstate.Text = "State"
         '
         'Chkparish
@@ -726,7 +726,7 @@ Partial Class ICFMR_Page1
         Me.Chkparish.Name = "Chkparish"
         Me.Chkparish.Size = New System.Drawing.Size(80, 20)
         Me.Chkparish.TabIndex = 1
-        Me.Chkparish.Tag = "Pg1_Parish"
+        Me.Chkparish.Tag = "Parish"
         Me.Chkparish.Text = "Parish"
         '
         'Chkcity
@@ -736,7 +736,7 @@ Partial Class ICFMR_Page1
         Me.Chkcity.Name = "Chkcity"
         Me.Chkcity.Size = New System.Drawing.Size(80, 20)
         Me.Chkcity.TabIndex = 2
-        Me.Chkcity.Tag = "Pg1_GovCity"
+        Me.Chkcity.Tag = "City"
         Me.Chkcity.Text = "City"
         '
         'Chkcityparish
@@ -746,7 +746,7 @@ Partial Class ICFMR_Page1
         Me.Chkcityparish.Name = "Chkcityparish"
         Me.Chkcityparish.Size = New System.Drawing.Size(96, 20)
         Me.Chkcityparish.TabIndex = 3
-        Me.Chkcityparish.Tag = "Pg1_CityParish"
+        Me.Chkcityparish.Tag = "City-parish"
         Me.Chkcityparish.Text = "City-parish"
         '
         'Chkgother
@@ -756,7 +756,7 @@ Partial Class ICFMR_Page1
         Me.Chkgother.Name = "Chkgother"
         Me.Chkgother.Size = New System.Drawing.Size(96, 20)
         Me.Chkgother.TabIndex = 4
-        Me.Chkgother.Tag = "Pg1_GovOther"
+        Me.Chkgother.Tag = "Other governmental"
         Me.Chkgother.Text = "Other"
         '
         'txtgovother
@@ -768,7 +768,7 @@ Partial Class ICFMR_Page1
         Me.txtgovother.Name = "txtgovother"
         Me.txtgovother.Size = New System.Drawing.Size(92, 20)
         Me.txtgovother.TabIndex = 5
-        Me.txtgovother.Tag = "Pg1_GovOtherText"
+        Me.txtgovother.Tag = "Pg1_GovOther"
         '
         'Label21
         '
