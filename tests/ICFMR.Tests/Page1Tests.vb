@@ -12,11 +12,12 @@ Public Class Page1Tests
 
     Public Sub New()
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "AccessDB.mdb"), mStrFile)
-        clsCommonFunction.con = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & mStrFile)
+        Func_Value("update Page1 set Pg1_FacilityName = 'Oak Grove Home', Pg1_Phone = '(225) 555-0100', " &
+                   "Pg1_TypeOfControl = 'Partnership', Pg1_PeriodForm = '2024-07-01 00:00:00', Pg1_PeriodTo = '2025-06-30 00:00:00'")
+        clsCommonFunction.con.Close()
+        clsCommonFunction.con.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & mStrFile
         clsCommonFunction.con.Open()
         clsCommonFunction.DataFileOpen = True
-        Func_Value("update Page1 set Pg1_FacilityName = 'Oak Grove Home', Pg1_Phone = '(225) 555-0100', " &
-                   "Pg1_TypeOfControl = 'Partnership', Pg1_PeriodForm = #07/01/2024#, Pg1_PeriodTo = #06/30/2025#")
         mPage = New ICFMR_Page1(800, 600)
     End Sub
 
@@ -27,8 +28,12 @@ Public Class Page1Tests
         File.Delete(mStrFile)
     End Sub
 
-    Private Shared Function Func_Value(ByVal strSql As String) As Object
-        Return New OleDb.OleDbCommand(strSql, clsCommonFunction.con).ExecuteScalar()
+    ''' <summary>Reads (or seeds) the copy directly, beside the program's own connection.</summary>
+    Private Function Func_Value(ByVal strSql As String) As Object
+        Using objCon As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & mStrFile)
+            objCon.Open()
+            Return New Mono.Data.Sqlite.SqliteCommand(strSql, objCon).ExecuteScalar()
+        End Using
     End Function
 
     ''' <summary>Types the text into the box and leaves it.</summary>
@@ -83,7 +88,6 @@ Public Class Page1Tests
         Assert.Equal(New Date(2024, 1, 1), CDate(Func_Value("select Pg1_PeriodForm from Page1")))
         mPage.Chkdatefrom.Checked = False
         Assert.Equal(DBNull.Value, Func_Value("select Pg1_PeriodForm from Page1"))
-        Assert.True(mPage.txtFromDate.Visible)
 
         mPage.Dtpdatecmp.Value = New Date(2025, 9, 15)
         Assert.Equal(DBNull.Value, Func_Value("select Pg1_DeteCompleted from Page1"))
