@@ -216,6 +216,7 @@ Partial Class ICFMR_Page1
         '
         'Dtpto
         '
+        Me.Dtpto.BackColor = System.Drawing.SystemColors.InactiveBorder
         Me.Dtpto.Enabled = False
         Me.Dtpto.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.Dtpto.Location = New System.Drawing.Point(392, 16)
