@@ -25,6 +25,7 @@ Public Class Page1Tests
         mPage.Dispose()
         clsCommonFunction.con.Close()
         clsCommonFunction.DataFileOpen = False
+        clsCommonFunction.CurrentDataSelected = Nothing
         File.Delete(mStrFile)
     End Sub
 
@@ -94,6 +95,14 @@ Public Class Page1Tests
         mPage.Chkdate2.Checked = True
         mPage.Dtpdatecmp.Value = New Date(2025, 9, 16)
         Assert.Equal(New Date(2025, 9, 16), CDate(Func_Value("select Pg1_DeteCompleted from Page1")))
+    End Sub
+
+    <Fact>
+    Public Sub Save_IsDroppedOnceAnotherReportIsOpen()
+        mPage.dataselected()
+        clsCommonFunction.CurrentDataSelected = "7654321_06-30-2006"
+        Sub_TypeAndLeave(mPage.Txtcity, "Baton Rouge")
+        Assert.Equal(DBNull.Value, Func_Value("select Pg1_City from Page1"))
     End Sub
 
     <Fact>
