@@ -79,6 +79,7 @@ Public Class ICFMR_TablePage
         Dim tbMain As TabControl = Nothing
         Try
             mBlnBusy = True
+            LastDataSelected = CurrentDataSelected
             If DataFileOpen And mIntSchedulePage > 0 Then Sub_PostAdjustments(mIntSchedulePage)
             Do While pnlPage.Controls.Count > 0
                 pnlPage.Controls(0).Dispose()
@@ -307,8 +308,9 @@ Public Class ICFMR_TablePage
         Dim i As Integer
         Dim dr As DataRow
         Dim blnSaved As Boolean
-        ' Nothing is saved while no report is open, nor once the main window has let go of con.
-        If mBlnBusy Or Not DataFileOpen Or clsCommonFunction.con Is Nothing Then Exit Sub
+        ' Nothing is saved while no report is open, nor into a report other than the one the page
+        ' shows, nor once the main window has let go of con.
+        If mBlnBusy Or Not DataFileOpen Or LastDataSelected <> CurrentDataSelected Or clsCommonFunction.con Is Nothing Then Exit Sub
         Try
             mBlnBusy = True
             For i = 0 To mTables.Count - 1

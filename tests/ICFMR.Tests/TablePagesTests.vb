@@ -151,4 +151,15 @@ Public Class TablePagesTests
         objPage11.Deactive()
         Assert.True(IsDBNull(Func_Value("Select Pg11_ExpensePerBooks from Page11 where Pg11_Page11_PK = 2")))
     End Sub
+
+    <Fact>
+    Public Sub PageSavesNothingOnceAnotherReportIsOpen()
+        Dim objPage As ICFMR_Page11 = Func_Show(New ICFMR_Page11(800, 600))
+        Sub_Type(Func_Find(Of DataGrid)(objPage), 1, 2, "5000")
+        clsCommonFunction.CurrentDataSelected = "7654321_06-30-2006"
+        objPage.Deactive()
+        clsCommonFunction.CurrentDataSelected = Nothing
+
+        Assert.True(IsDBNull(Func_Value("Select Pg11_ExpensePerBooks from Page11 where Pg11_Page11_PK = 2")))
+    End Sub
 End Class
