@@ -146,7 +146,7 @@ Public Class ICFMR_TablePage
                 cs = New DataGridEnableTextBoxColumn(ts.GridColumnStyles.Count, blnNumber, 136, IIf(blnNumber, "#,#.##", ""))
                 cs.Width = 140
                 If col.ColumnName.EndsWith("_SrNo", StringComparison.OrdinalIgnoreCase) Then cs.Width = 40
-                If System.Text.RegularExpressions.Regex.IsMatch(col.ColumnName, "_(Description|Explanation|Question)$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then cs.Width = 300
+                If System.Text.RegularExpressions.Regex.IsMatch(col.ColumnName, "_(Description|Explanation|Question|Position)$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then cs.Width = 300
                 CType(cs, DataGridEnableTextBoxColumn).NullText = ""
                 AddHandler CType(cs, DataGridEnableTextBoxColumn).CheckCellEnabled, AddressOf SetEnableValues
                 If blnNumber Then AddHandler CType(cs, DataGridEnableTextBoxColumn).TextBox.KeyPress, mObjNumKeyPress
