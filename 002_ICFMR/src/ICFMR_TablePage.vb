@@ -6,8 +6,8 @@ Imports System.Data.OleDb
 ''' The plain page that pages 2, 4, 5, 7, 9 to 14, 16 to 22, 24 and 25 share. It reads each of the
 ''' page's queries into a grid (one tab a table when there are several), or, for a one-row page,
 ''' into one label and box a column; it saves what the user types through an OleDbDataAdapter and
-''' OleDbCommandBuilder when the current cell changes, when a box or grid is left, when the page
-''' loses activation and in Deactive; and it stays read-only while no cost report is open
+''' OleDbCommandBuilder when a grid row, a grid or a box is left, when the page loses activation
+''' and in Deactive; and it stays read-only while no cost report is open
 ''' (clsCommonFunction.DataFileOpen False), as pages 3, 6 and 8 do. A page class says only what
 ''' differs: its queries, captions, read-only columns, and whether rows can be added.
 ''' </summary>
@@ -105,7 +105,7 @@ Public Class ICFMR_TablePage
                 If mBlnOneRow Then
                     ctlShow = Func_Fields(dt)
                 Else
-                    ctlShow = Func_Grid(dt, Not mBlnAddRows Is Nothing AndAlso mBlnAddRows(i))
+                    ctlShow = Func_Grid(dt, Func_AddsRows(i))
                 End If
                 ctlShow.Dock = DockStyle.Fill
                 If tbMain Is Nothing Then
@@ -364,8 +364,12 @@ Public Class ICFMR_TablePage
     ''' new row.)
     ''' </summary>
     Private Sub Sub_AddEmptyRow(ByVal i As Integer)
-        If Not mBlnAddRows Is Nothing AndAlso mBlnAddRows(i) And DataFileOpen Then mTables(i).Rows.Add(mTables(i).NewRow())
+        If Func_AddsRows(i) And DataFileOpen Then mTables(i).Rows.Add(mTables(i).NewRow())
     End Sub
+
+    Private Function Func_AddsRows(ByVal i As Integer) As Boolean
+        Return Not mBlnAddRows Is Nothing AndAlso mBlnAddRows(i)
+    End Function
 
     Private Function Func_IsEmpty(ByVal dr As DataRow) As Boolean
         Dim col As DataColumn
