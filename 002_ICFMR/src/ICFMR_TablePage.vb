@@ -6,8 +6,8 @@ Imports System.Data.OleDb
 ''' The plain page that pages 2, 4, 5, 7, 9 to 14, 16 to 22, 24 and 25 share. It reads each of the
 ''' page's queries into a grid (one tab a table when there are several), or, for a one-row page,
 ''' into one label and box a column; it saves what the user types through an OleDbDataAdapter and
-''' OleDbCommandBuilder when a grid row, a grid or a box is left, when the page loses activation
-''' and in Deactive; and it stays read-only while no cost report is open
+''' OleDbCommandBuilder when a grid row is left, when the focus leaves the page and in Deactive;
+''' and it stays read-only while no cost report is open
 ''' (clsCommonFunction.DataFileOpen False), as pages 3, 6 and 8 do. A page class says only what
 ''' differs: its queries, captions, read-only columns, and whether rows can be added.
 ''' </summary>
@@ -143,13 +143,14 @@ Public Class ICFMR_TablePage
                 cs.Width = 60
             Else
                 Dim blnNumber As Boolean = Not col.DataType Is GetType(String) And Not col.DataType Is GetType(Date)
-                cs = New DataGridEnableTextBoxColumn(ts.GridColumnStyles.Count, blnNumber, 136, IIf(blnNumber, "#,#.##", ""))
-                cs.Width = 140
+                cs = New DataGridEnableTextBoxColumn(ts.GridColumnStyles.Count, blnNumber, 126, IIf(blnNumber, "#,#.##", ""))
+                cs.Width = 130
                 If col.ColumnName.EndsWith("_SrNo", StringComparison.OrdinalIgnoreCase) Then cs.Width = 40
-                If System.Text.RegularExpressions.Regex.IsMatch(col.ColumnName, "_(Description|Explanation|Question|Position)$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then cs.Width = 300
+                If System.Text.RegularExpressions.Regex.IsMatch(col.ColumnName, "_(Description|Explanation|Question|Position)$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then cs.Width = 280
                 CType(cs, DataGridEnableTextBoxColumn).NullText = ""
                 AddHandler CType(cs, DataGridEnableTextBoxColumn).CheckCellEnabled, AddressOf SetEnableValues
                 If blnNumber Then AddHandler CType(cs, DataGridEnableTextBoxColumn).TextBox.KeyPress, mObjNumKeyPress
+                AddHandler CType(cs, DataGridEnableTextBoxColumn).TextBox.LostFocus, AddressOf Sub_LostFocus
             End If
             cs.MappingName = col.ColumnName
             cs.HeaderText = Func_Caption(col.ColumnName)
@@ -174,7 +175,7 @@ Public Class ICFMR_TablePage
         dg.TableStyles.Add(ts)
         dg.Enabled = DataFileOpen
         AddHandler dg.CurrentCellChanged, AddressOf Sub_CellChanged
-        AddHandler dg.Leave, AddressOf Sub_SaveOnEvent
+        AddHandler dg.LostFocus, AddressOf Sub_LostFocus
         mGrids.Add(dg)
         Return dg
     End Function
@@ -211,7 +212,7 @@ Public Class ICFMR_TablePage
             ctl.Tag = col.ColumnName
             ctl.Enabled = DataFileOpen
             If DataFileOpen Then ctl.BackColor = Color.LightYellow
-            AddHandler ctl.Leave, AddressOf Sub_SaveOnEvent
+            AddHandler ctl.LostFocus, AddressOf Sub_LostFocus
             pnlFields.Controls.Add(lbl)
             pnlFields.Controls.Add(ctl)
             mFields.Add(ctl)
@@ -268,8 +269,12 @@ Public Class ICFMR_TablePage
         Sub_SaveData()
     End Sub
 
-    Private Sub Sub_SaveOnEvent(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Deactivate
-        Sub_SaveData()
+    ''' <summary>
+    ''' The page saves when the focus leaves it, as when the main window takes it on a click of a
+    ''' schedule label (calldeactivate); under Mono a page raises no Deactivate nor Leave then.
+    ''' </summary>
+    Private Sub Sub_LostFocus(ByVal sender As Object, ByVal e As EventArgs)
+        If Not Me.ContainsFocus Then Sub_SaveData()
     End Sub
 
     ''' <summary>
@@ -528,34 +533,34 @@ Public Class ICFMR_TablePage
         Me.lblTotal.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold)
         Me.lblTotal.Location = New System.Drawing.Point(40, 7)
         Me.lblTotal.Name = "lblTotal"
-        Me.lblTotal.Size = New System.Drawing.Size(300, 16)
+        Me.lblTotal.Size = New System.Drawing.Size(280, 16)
         Me.lblTotal.Text = "TOTAL"
         '
         'txtTotExpPerBk
         '
         Me.txtTotExpPerBk.BackColor = System.Drawing.Color.Silver
-        Me.txtTotExpPerBk.Location = New System.Drawing.Point(340, 4)
+        Me.txtTotExpPerBk.Location = New System.Drawing.Point(320, 4)
         Me.txtTotExpPerBk.Name = "txtTotExpPerBk"
         Me.txtTotExpPerBk.ReadOnly = True
-        Me.txtTotExpPerBk.Size = New System.Drawing.Size(140, 20)
+        Me.txtTotExpPerBk.Size = New System.Drawing.Size(130, 20)
         Me.txtTotExpPerBk.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'txtTotAdjustments
         '
         Me.txtTotAdjustments.BackColor = System.Drawing.Color.Silver
-        Me.txtTotAdjustments.Location = New System.Drawing.Point(480, 4)
+        Me.txtTotAdjustments.Location = New System.Drawing.Point(450, 4)
         Me.txtTotAdjustments.Name = "txtTotAdjustments"
         Me.txtTotAdjustments.ReadOnly = True
-        Me.txtTotAdjustments.Size = New System.Drawing.Size(140, 20)
+        Me.txtTotAdjustments.Size = New System.Drawing.Size(130, 20)
         Me.txtTotAdjustments.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'txtTotAllowableExpenses
         '
         Me.txtTotAllowableExpenses.BackColor = System.Drawing.Color.Silver
-        Me.txtTotAllowableExpenses.Location = New System.Drawing.Point(620, 4)
+        Me.txtTotAllowableExpenses.Location = New System.Drawing.Point(580, 4)
         Me.txtTotAllowableExpenses.Name = "txtTotAllowableExpenses"
         Me.txtTotAllowableExpenses.ReadOnly = True
-        Me.txtTotAllowableExpenses.Size = New System.Drawing.Size(140, 20)
+        Me.txtTotAllowableExpenses.Size = New System.Drawing.Size(130, 20)
         Me.txtTotAllowableExpenses.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'ICFMR_TablePage
