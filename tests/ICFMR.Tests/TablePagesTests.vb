@@ -92,6 +92,20 @@ Public Class TablePagesTests
     End Sub
 
     <Fact>
+    Public Sub PageSavesTheCellBeingTypedWhenTheMainWindowTakesTheFocus()
+        Dim frmMain As Form = Func_Show(New Form())
+        Dim objPage As New ICFMR_Page12(800, 600)
+        objPage.Owner = frmMain
+        Func_Show(objPage)
+        ' Line 13, payroll taxes: grid row 0, expenses per books in column 2.
+        Sub_Type(Func_Find(Of DataGrid)(objPage), 0, 2, "777")
+        frmMain.Focus()
+        Application.DoEvents()
+
+        Assert.Equal(777.0, CDbl(Func_Value("Select Pg12_ExpensePerBooks from Page12 where Pg12_Page12_PK = 1")))
+    End Sub
+
+    <Fact>
     Public Sub DeactiveSavesTheCellBeingTypedAndItsAllowableExpenses()
         Dim objPage As ICFMR_Page11 = Func_Show(New ICFMR_Page11(800, 600))
         ' Line 1, QMRP: grid row 1, expenses per books in column 2.
