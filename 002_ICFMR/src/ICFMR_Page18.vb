@@ -17,6 +17,8 @@ Public Class ICFMR_Page18
         mStrHidden = New String() {"_ScheduleID"}
         mStrCaptions.Add("Pg18b_PageNo", "Page")
         mStrCaptions.Add("Pg18b_SchedLineRef", "Line")
+        mIntWidths.Add("Pg18b_Schedule", 70)
+        mIntWidths.Add("Pg18b_SchedLineRef", 70)
         mObjNumKeyPress = AddressOf ClsCommonValidation.Sub_DgNumPostiveNegativeKeyPress
     End Sub
 

@@ -12,5 +12,6 @@ Public Class ICFMR_Page4
         mBlnAddRows = New Boolean() {False, True, True}
         mStrReadOnly = New String() {"_SrNo", "_Question"}
         mStrCaptions.Add("Pg4_YesNo", "Yes")
+        mIntWidths.Add("Pg4_Question", 560)
     End Sub
 End Class

@@ -22,7 +22,8 @@ Public Class ICFMR_TablePage
     ''' key and is not shown. mBlnAddRows(i) lets the user add and delete rows of table i; in a
     ''' table of fixed lines, a column whose name ends in one of mStrReadOnly (the line's number and
     ''' description) is shown and not typed in; in any table, one ending in mStrComputed; one ending
-    ''' in mStrHidden is not shown.
+    ''' in mStrHidden is not shown. A grid column is 280 wide for text, 130 for a number, unless
+''' mIntWidths says otherwise.
     ''' </summary>
     Protected mStrQueries() As String
     Protected mStrTabCaptions() As String
@@ -32,6 +33,7 @@ Public Class ICFMR_TablePage
     Protected mStrComputed() As String = {}
     Protected mStrHidden() As String = {}
     Protected mStrCaptions As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+    Protected mIntWidths As New Dictionary(Of String, Integer)(StringComparer.OrdinalIgnoreCase)
     Protected mObjNumKeyPress As KeyPressEventHandler = AddressOf ClsCommonValidation.Sub_DgDecimalKeyPress
     ''' <summary>
     ''' A schedule page (11 to 14, 16 and 17) sets its page number. Its adjustments are the amounts
@@ -101,18 +103,15 @@ Public Class ICFMR_TablePage
                 mAdapters.Add(adap)
                 mTables.Add(dt)
                 Sub_AddEmptyRow(i)
-                Dim ctlShow As Control
-                If mBlnOneRow Then
-                    ctlShow = Func_Fields(dt)
-                Else
-                    ctlShow = Func_Grid(dt, Func_AddsRows(i))
-                End If
-                ctlShow.Dock = DockStyle.Fill
-                If tbMain Is Nothing Then
-                    pnlPage.Controls.Add(ctlShow)
-                Else
+                Dim ctlParent As Control = pnlPage
+                If Not tbMain Is Nothing Then
                     tbMain.TabPages.Add(New TabPage(mStrTabCaptions(i)))
-                    tbMain.TabPages(i).Controls.Add(ctlShow)
+                    ctlParent = tbMain.TabPages(i)
+                End If
+                If mBlnOneRow Then
+                    Sub_ShowFields(dt, ctlParent)
+                Else
+                    Sub_ShowGrid(dt, Func_AddsRows(i), ctlParent)
                 End If
             Next
             If mIntSchedulePage > 0 Then AddHandler mTables(0).ColumnChanged, AddressOf Sub_ColumnChanged
@@ -129,11 +128,13 @@ Public Class ICFMR_TablePage
     ''' A grid over the table with a column style a shown column: a check box for a Yes/No
     ''' column, else the project's DataGridEnableTextBoxColumn, which greys the read-only ones.
     ''' </summary>
-    Private Function Func_Grid(ByVal dt As DataTable, ByVal blnAddRows As Boolean) As Control
+    Private Sub Sub_ShowGrid(ByVal dt As DataTable, ByVal blnAddRows As Boolean, ByVal ctlParent As Control)
         Dim dg As New RalbeTia.SizableColumnHeaderDataGrid
         Dim ts As New DataGridTableStyle
         Dim col As DataColumn
         Dim cs As DataGridColumnStyle
+        dg.Dock = DockStyle.Fill
+        ctlParent.Controls.Add(dg)
         ts.MappingName = dt.TableName
         For Each col In dt.Columns
             If Func_IsKey(col) Or Func_EndsWith(col.ColumnName, mStrHidden) Then Continue For
@@ -144,14 +145,14 @@ Public Class ICFMR_TablePage
             Else
                 Dim blnNumber As Boolean = Not col.DataType Is GetType(String) And Not col.DataType Is GetType(Date)
                 cs = New DataGridEnableTextBoxColumn(ts.GridColumnStyles.Count, blnNumber, 126, IIf(blnNumber, "#,#.##", ""))
-                cs.Width = 130
+                cs.Width = IIf(blnNumber, 130, 280)
                 If col.ColumnName.EndsWith("_SrNo", StringComparison.OrdinalIgnoreCase) Then cs.Width = 40
-                If System.Text.RegularExpressions.Regex.IsMatch(col.ColumnName, "_(Description|Explanation|Question|Position)$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then cs.Width = 280
                 CType(cs, DataGridEnableTextBoxColumn).NullText = ""
                 AddHandler CType(cs, DataGridEnableTextBoxColumn).CheckCellEnabled, AddressOf SetEnableValues
                 If blnNumber Then AddHandler CType(cs, DataGridEnableTextBoxColumn).TextBox.KeyPress, mObjNumKeyPress
                 AddHandler CType(cs, DataGridEnableTextBoxColumn).TextBox.LostFocus, AddressOf Sub_LostFocus
             End If
+            If mIntWidths.ContainsKey(col.ColumnName) Then cs.Width = mIntWidths(col.ColumnName)
             cs.MappingName = col.ColumnName
             cs.HeaderText = Func_Caption(col.ColumnName)
             cs.ReadOnly = Func_IsReadOnly(col.ColumnName, blnAddRows)
@@ -171,24 +172,30 @@ Public Class ICFMR_TablePage
         dg.CaptionVisible = False
         dg.BackColor = Color.LightYellow
         dg.ColumnHeaderHeight = 45
-        dg.DataSource = dt.DefaultView
         dg.TableStyles.Add(ts)
+        dg.DataSource = dt.DefaultView
+        ' Mono's DataGridBoolColumn starts as if it were editing row 0 and paints that row's box
+        ' empty; ending that edit paints it from its value.
+        For Each cs In ts.GridColumnStyles
+            If TypeOf cs Is DataGridBoolColumn And dt.Rows.Count > 0 Then dg.EndEdit(cs, 0, True)
+        Next
         dg.Enabled = DataFileOpen
         AddHandler dg.CurrentCellChanged, AddressOf Sub_CellChanged
         AddHandler dg.LostFocus, AddressOf Sub_LostFocus
         mGrids.Add(dg)
-        Return dg
-    End Function
+    End Sub
 
     ''' <summary>
     ''' One label and one box (a check box for a Yes/No column) a shown column of the table's first
     ''' row, for a one-row page.
     ''' </summary>
-    Private Function Func_Fields(ByVal dt As DataTable) As Control
+    Private Sub Sub_ShowFields(ByVal dt As DataTable, ByVal ctlParent As Control)
         Dim pnlFields As New Panel
         Dim col As DataColumn
         Dim intTop As Integer = 10
         pnlFields.AutoScroll = True
+        pnlFields.Dock = DockStyle.Fill
+        ctlParent.Controls.Add(pnlFields)
         For Each col In dt.Columns
             If Func_IsKey(col) Then Continue For
             Dim lbl As New Label
@@ -218,8 +225,7 @@ Public Class ICFMR_TablePage
             mFields.Add(ctl)
             intTop += 26
         Next
-        Return pnlFields
-    End Function
+    End Sub
 
     Private Function Func_IsKey(ByVal col As DataColumn) As Boolean
         Return col.Ordinal = 0 And col.ColumnName.EndsWith("_PK", StringComparison.OrdinalIgnoreCase)
@@ -322,11 +328,12 @@ Public Class ICFMR_TablePage
                 If mBlnOneRow Then
                     Sub_FieldsToRow(mTables(i))
                 Else
-                    ' The text being typed in the current cell is written into its row.
+                    ' The text being typed in the current cell (or the box just ticked) is written into
+                    ' its row.
                     Dim dg As DataGrid = mGrids(i)
                     If dg.CurrentRowIndex >= 0 And dg.TableStyles(0).GridColumnStyles.Count > dg.CurrentCell.ColumnNumber Then
                         Dim cs As DataGridColumnStyle = dg.TableStyles(0).GridColumnStyles(dg.CurrentCell.ColumnNumber)
-                        If TypeOf cs Is DataGridTextBoxColumn AndAlso CType(cs, DataGridTextBoxColumn).TextBox.Visible Then dg.EndEdit(cs, dg.CurrentRowIndex, False)
+                        If Not TypeOf cs Is DataGridTextBoxColumn OrElse CType(cs, DataGridTextBoxColumn).TextBox.Visible Then dg.EndEdit(cs, dg.CurrentRowIndex, False)
                         dg.BindingContext(dg.DataSource).EndCurrentEdit()
                     End If
                 End If
