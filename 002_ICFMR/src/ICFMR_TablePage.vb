@@ -181,6 +181,7 @@ Public Class ICFMR_TablePage
         Next
         dg.Enabled = DataFileOpen
         AddHandler dg.CurrentCellChanged, AddressOf Sub_CellChanged
+        AddHandler dt.DefaultView.ListChanged, AddressOf Sub_ListChanged
         AddHandler dg.LostFocus, AddressOf Sub_LostFocus
         mGrids.Add(dg)
     End Sub
@@ -309,6 +310,16 @@ Public Class ICFMR_TablePage
     End Sub
 
     ''' <summary>
+    ''' Rows the user deleted (Delete on rows selected by their headers) are saved once the grid is
+    ''' done with the key. That also puts back at once the empty row if it was deleted: Mono's grid
+    ''' keeps its cursor on the row it deleted and fails on the next click unless the rows are as
+    ''' many again.
+    ''' </summary>
+    Private Sub Sub_ListChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs)
+        If e.ListChangedType = System.ComponentModel.ListChangedType.ItemDeleted And Not mBlnBusy And Me.IsHandleCreated Then Me.BeginInvoke(New MethodInvoker(AddressOf Sub_SaveData))
+    End Sub
+
+    ''' <summary>
     ''' The grid takes no new current cell while it raises its own events, so the move waits for them.
     ''' </summary>
     Private Sub Sub_MoveTo(ByVal dg As DataGrid, ByVal cell As DataGridCell)
@@ -356,8 +367,8 @@ Public Class ICFMR_TablePage
                         mAdapters(i).Fill(mTables(i).DataSet, "Page")
                         If Not mBlnOneRow Then Sub_MoveTo(mGrids(i), objCell)
                     End If
-                    Sub_AddEmptyRow(i)
                 End If
+                Sub_AddEmptyRow(i)
             Next
             If blnSaved Then
                 Sub_AfterSave()
@@ -376,7 +387,10 @@ Public Class ICFMR_TablePage
     ''' new row.)
     ''' </summary>
     Private Sub Sub_AddEmptyRow(ByVal i As Integer)
-        If Func_AddsRows(i) And DataFileOpen Then mTables(i).Rows.Add(mTables(i).NewRow())
+        Dim dv As DataView = mTables(i).DefaultView
+        If Func_AddsRows(i) And DataFileOpen AndAlso (dv.Count = 0 OrElse Not Func_IsEmpty(dv(dv.Count - 1).Row)) Then
+            mTables(i).Rows.Add(mTables(i).NewRow())
+        End If
     End Sub
 
     Private Function Func_AddsRows(ByVal i As Integer) As Boolean
