@@ -207,7 +207,7 @@ End Class
 
 ''' <summary>
 ''' Asks CheckCellEnabled handlers for each cell. Disabled cells are painted grey and cannot be
-''' edited.
+''' edited. A column with SetCellFormat handlers is painted as they say and is read-only.
 ''' </summary>
 Public Class DataGridEnableTextBoxColumn
 
@@ -249,14 +249,11 @@ Public Class DataGridEnableTextBoxColumn
         ' An empty format string compares equal to Nothing, so raw cell text is drawn unformatted.
         If formatChar <> Nothing Then
             ' Logic to set up the format. If 0 entered. it give format '#,0' instead of '#,#'
-            If formatChar = "#,#" And cellValue = "0" Then
-                formatChar = "#,0"
-            End If
             ' Val stops at the first non-numeric character, so "1,234" becomes 1. 1234567 with
             ' "#,#" shows as "1,234,567".
             dblCellValue = Val(cellValue)
 
-            cellValue = dblCellValue.ToString(formatChar)
+            cellValue = dblCellValue.ToString(IIf(formatChar = "#,#" And cellValue = "0", "#,0", formatChar))
 
         End If
 
@@ -276,6 +273,13 @@ Public Class DataGridEnableTextBoxColumn
                 foreBrush = Brushes.Black
             End If
         End If
+        ' SetCellFormat's handlers may give the cell its own background, text brush and font; the
+        ' column is told by its place in the table style.
+        Dim fmtArgs As New DataGridFormatCellEventArgs(rowNum, DataGridTableStyle.GridColumnStyles.IndexOf(Me), cellValue)
+        RaiseEvent SetCellFormat(Me, fmtArgs)
+        If Not fmtArgs.backbrush Is Nothing Then backBrush = fmtArgs.backbrush
+        If Not fmtArgs.forebrush Is Nothing Then foreBrush = fmtArgs.forebrush
+        If Not fmtArgs.textfont Is Nothing Then args.textfont = fmtArgs.textfont
         MyBase.Paint(g, bounds, source, rowNum, backBrush, foreBrush, alignToRight) 'Paint Base
 
         'added code  for the right alligned text start
@@ -316,13 +320,13 @@ Public Class DataGridEnableTextBoxColumn
 
     ''' <summary>
     ''' The base edit starts only when handlers leave EnableValue True. Clicking a disabled cell
-    ''' does nothing.
+    ''' does nothing. A column painted through SetCellFormat only shows its text.
     ''' </summary>
     Protected Overloads Overrides Sub Edit(ByVal source As System.Windows.Forms.CurrencyManager, ByVal rowNum As Integer, ByVal bounds As System.Drawing.Rectangle, ByVal [readOnly] As Boolean, ByVal instantText As String, ByVal cellIsVisible As Boolean)
         Dim boolEnable As Boolean = True
         Dim args As New DataGridEnableEventArgs(rowNum, _col, boolEnable)
         RaiseEvent CheckCellEnabled(Me, args)
-        If args.EnableValue Then MyBase.Edit(source, rowNum, bounds, [readOnly], instantText, cellIsVisible)
+        If args.EnableValue And SetCellFormatEvent Is Nothing Then MyBase.Edit(source, rowNum, bounds, [readOnly], instantText, cellIsVisible)
     End Sub
 
 End Class

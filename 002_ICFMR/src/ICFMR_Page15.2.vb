@@ -6,8 +6,8 @@ Imports System.Data.OleDb
 Partial Public Class ICFMR_Page15
     Inherits System.Windows.Forms.Form
 
-    Dim dsData As DataSet
-    Dim daData As OleDbDataAdapter
+    Dim dsData As New DataSet
+    Dim daData As New OleDbDataAdapter
 
     ''' <summary>
     ''' Binds the grid to the Page15 lines whose key is above 18; keys 18 and below are saved
@@ -197,11 +197,11 @@ Partial Public Class ICFMR_Page15
                     dr(5) = grd.Item(IntrowNumber, 4)
                 Else
 
+                    ' With no pending edit there is nothing to save; a cleared expense cell ("")
+                    ' is saved as 0.
                     If valueChanged Is Nothing Then
-                        valueChanged = 0
+                        Exit Sub
                     End If
-                    ' Unset becomes "0" above and "" becomes 0 here, so a cleared expense cell is
-                    ' saved as 0.
                     dr(3) = IIf(valueChanged.Length = 0, 0, valueChanged)
                     dr(5) = grd.Item(IntrowNumber, 4)
                 End If
@@ -349,10 +349,11 @@ Partial Public Class ICFMR_Page15
 
                 dr.BeginEdit()
 
+                ' With no pending edit there is nothing to save.
                 If valueChangedmisc IsNot Nothing Then
 
                 Else
-                    valueChangedmisc = 0
+                    Exit Sub
                 End If
                 ' In the update path the line number in grid column 0 is not written back.
                 If IntcolNumber = 1 Then

@@ -142,7 +142,7 @@ Partial Public Class ICFMR_Page15
     End Sub
 #End Region
 #Region "Page15Grid"
-    Private Sub DgMiscPage15_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DgMiscPage15_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DgMiscPage15.MouseUp
         If e.Button = MouseButtons.Left Then
             Dim myhittestinfo As DataGrid.HitTestInfo
             Dim pt As Point = New Point(e.X, e.Y)
@@ -234,6 +234,59 @@ Partial Public Class ICFMR_Page15
 
         GetTotalofAdjustments = dSum
     End Function
+
+    ''' <summary>
+    ''' Shows d in T rounded to whole dollars, with thousands separators.
+    ''' </summary>
+    Private Sub RoundToDollars(ByVal T As TextBox, ByVal d As Double)
+        T.Text = Math.Round(d, MidpointRounding.AwayFromZero).ToString("#,0", New CultureInfo("en-US", False).NumberFormat)
+    End Sub
+
+    ''' <summary>
+    ''' Stores the miscellaneous totals of TextBox2-4 on key 23, the miscellaneous total line, and
+    ''' shows them in its row of DgPage15, row 18.
+    ''' </summary>
+    Private Sub Save_TotalMis()
+        Dim cmd As New OleDb.OleDbCommand
+        Dim txtTotals() As TextBox = {TextBox2, TextBox3, TextBox4}
+        Dim intCol As Integer
+        cmd.CommandText = "UPDATE Page15 SET Pg15_ExpensePerBooks = ?, Pg15_Adjustments = ?, Pg15_AllowableExpenses = ? WHERE Pg15_Page15_PK = 23"
+        cmd.Connection = con
+        For intCol = 2 To 4
+            DgPage15(18, intCol) = Val(Replace(txtTotals(intCol - 2).Text, ",", ""))
+            cmd.Parameters.AddWithValue("?", DgPage15(18, intCol))
+        Next
+        cmd.ExecuteNonQuery()
+    End Sub
+
+    ''' <summary>
+    ''' Brings the miscellaneous lines up to date: each line's adjustments are its page 15 amounts
+    ''' on Page18b and its allowable expense is expense plus adjustments, in DgMiscPage15 and in the
+    ''' database; then the totals below the grid and on key 23.
+    ''' </summary>
+    Private Sub updatepageMiscRow()
+        Dim cmdAdj As New OleDb.OleDbCommand
+        Dim cmdRow As New OleDb.OleDbCommand
+        Dim drvMisc As DataRowView
+        cmdAdj.CommandText = "SELECT Sum(Pg18b_Amount) FROM Page18b WHERE Pg18b_PageNo = 15 AND Pg18b_ScheduleID = ?"
+        cmdAdj.Connection = con
+        cmdRow.CommandText = "UPDATE Page15 SET Pg15_Adjustments = ?, Pg15_AllowableExpenses = ? WHERE Pg15_Page15_PK = ?"
+        cmdRow.Connection = con
+        For Each drvMisc In dsData.Tables(0).DefaultView
+            cmdAdj.Parameters.Clear()
+            cmdAdj.Parameters.AddWithValue("?", drvMisc("Pg15_Page15_PK"))
+            drvMisc.Row("Pg15_Adjustments") = Val(cmdAdj.ExecuteScalar() & "")
+            drvMisc.Row("Pg15_AllowableExpenses") = Val(drvMisc("Pg15_ExpensePerBooks") & "") + drvMisc.Row("Pg15_Adjustments")
+            cmdRow.Parameters.Clear()
+            cmdRow.Parameters.AddWithValue("?", drvMisc.Row("Pg15_Adjustments"))
+            cmdRow.Parameters.AddWithValue("?", drvMisc.Row("Pg15_AllowableExpenses"))
+            cmdRow.Parameters.AddWithValue("?", drvMisc("Pg15_Page15_PK"))
+            cmdRow.ExecuteNonQuery()
+        Next
+        ' The lines' own edits were saved as they were typed.
+        dsData.AcceptChanges()
+        getTotalPage15()
+    End Sub
 #End Region
 
 End Class

@@ -22,6 +22,124 @@ Partial Public Class ICFMR_Page15
 	Dim isGrdMisc As Boolean
 	Friend WithEvents DgPage15 As RalbeTia.SizableColumnHeaderDataGrid
     Friend WithEvents DgMiscPage15 As RalbeTia.SizableColumnHeaderDataGrid
+    Public LastDataSelected As String
+    Dim objheight As Integer
+    Dim objwidth As Integer
+
+    Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        objheight = height1
+        objwidth = width1
+    End Sub
+
+    Private Sub ICFMR_Page15_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.Width = objwidth
+        Me.Height = objheight
+        Show_GridData()
+    End Sub
+
+    ''' <summary>
+    ''' Shows lines 1-18 in DgPage15 with the miscellaneous total (key 23) as row 18, and lines
+    ''' 19-22 in DgMiscPage15 with their totals below. Only the expense column is typed into; while
+    ''' no data file is open both grids are disabled.
+    ''' </summary>
+    Public Sub Show_GridData()
+        Try
+            Dim dsPage15 As New DataSet
+            Dim grdtblstyl As New DataGridTableStyle
+            Dim column As DataGridEnableTextBoxColumn
+            Dim strColumns() As String = {"Pg15_SrNo", "Pg15_Description", "Pg15_ExpensePerBooks", "Pg15_Adjustments", "Pg15_AllowableExpenses"}
+            Dim strHeaders() As String = {vbCrLf & "Ln" & vbCrLf & "#", vbCrLf & "Administrative and Operating Costs", "Expenses" & vbCrLf & "Per Book" & vbCrLf & "(a)", vbCrLf & "Adjustments" & vbCrLf & "(b)", "Allowable" & vbCrLf & "Expenses" & vbCrLf & "(c)"}
+            Dim intWidths() As Integer = {23, 300, 140, 100, 140}
+            Dim intI As Integer
+
+            da = New OleDbDataAdapter("Select Pg15_Page15_PK,Pg15_SrNo,Pg15_Description,Pg15_ExpensePerBooks,Pg15_Adjustments,Pg15_AllowableExpenses from Page15 where Pg15_Page15_PK not in (19,20,21,22)", con)
+            da.Fill(dsPage15, "Page15")
+            dsPage15.Tables(0).DefaultView.AllowNew = False
+            grdtblstyl.MappingName = "Page15"
+            For intI = 0 To 4
+                column = New DataGridEnableTextBoxColumn(intI, intI > 1, intWidths(intI) - 6, IIf(intI > 1, "#,#", ""))
+                column.MappingName = strColumns(intI)
+                column.HeaderText = strHeaders(intI)
+                column.Width = intWidths(intI)
+                column.NullText = ""
+                column.ReadOnly = intI <> 2
+                AddHandler column.CheckCellEnabled, AddressOf SetEnableValues
+                grdtblstyl.GridColumnStyles.Add(column)
+            Next
+            grdtblstyl.BackColor = Color.LightYellow
+            grdtblstyl.AlternatingBackColor = Color.LightYellow
+            grdtblstyl.GridLineColor = Color.Gray
+            grdtblstyl.RowHeadersVisible = False
+            grdtblstyl.HeaderForeColor = Color.Brown
+            grdtblstyl.PreferredRowHeight = 25
+            grdtblstyl.AllowSorting = False
+            DgPage15.TableStyles.Clear()
+            DgPage15.TableStyles.Add(grdtblstyl)
+            AddHandler GetEmbeddedTextBox(2, True).TextChanged, AddressOf DgPage15_TextChanged
+            AddHandler GetEmbeddedTextBox(2, True).KeyPress, AddressOf ClsCommonValidation.Sub_DgNumKeyPress
+            DgPage15.DataSource = dsPage15.Tables(0)
+
+            BlanK_DataGridMisc()
+            ' Key 23 is shown in DgPage15 and as the totals below this grid.
+            dsData.Tables(0).DefaultView.RowFilter = "Pg15_Page15_PK <> 23"
+            dsData.Tables(0).DefaultView.AllowNew = False
+            For intI = 1 To 2
+                AddHandler CType(DgMiscPage15.TableStyles(0).GridColumnStyles(intI), DataGridTextBoxColumn).TextBox.TextChanged, AddressOf DgMiscPage15_TextChanged
+            Next
+            AddHandler CType(DgMiscPage15.TableStyles(0).GridColumnStyles(2), DataGridTextBoxColumn).TextBox.KeyPress, AddressOf ClsCommonValidation.Sub_DgNumKeyPress
+
+            DgPage15.Enabled = DataFileOpen
+            DgMiscPage15.Enabled = DataFileOpen
+            If DataFileOpen Then updatepageMiscRow()
+        Catch ex As Exception
+            MessageBox.Show("Error Occurred in 'Show_GridData' method" & ex.Message.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Locks the expense cell on heading rows 0 and 7 and on row 18, the miscellaneous total.
+    ''' </summary>
+    Private Sub SetEnableValues(ByVal sender As Object, ByVal e As DataGridEnableEventArgs)
+        e.EnableValue = Not (e.Column = 2 And (e.Row = 0 Or e.Row = 7 Or e.Row = 18))
+    End Sub
+
+    ''' <summary>
+    ''' Returns the editing TextBox of DgPage15's column col; without pBlnWithoutModify, only once
+    ''' the user has typed into it.
+    ''' </summary>
+    Private Function GetEmbeddedTextBox(ByVal col As Integer, Optional ByVal pBlnWithoutModify As Boolean = False) As TextBox
+        Dim dgctx As DataGridTextBoxColumn = DgPage15.TableStyles(0).GridColumnStyles(col)
+        If pBlnWithoutModify Or dgctx.TextBox.Modified Then Return dgctx.TextBox
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Saves the expense as it is typed, with its allowable expense (expense plus adjustments).
+    ''' </summary>
+    Private Sub DgPage15_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not GetEmbeddedTextBox(2) Is Nothing Then
+            valueChanged = GetEmbeddedTextBox(2).Text
+            DgPage15(DgPage15.CurrentRowIndex, 4) = Val(valueChanged) + Val(DgPage15(DgPage15.CurrentRowIndex, 3) & "")
+            getUpdateParam(DgPage15)
+            GetEmbeddedTextBox(2, True).Modified = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Saves the description or expense as it is typed into a miscellaneous line.
+    ''' </summary>
+    Private Sub DgMiscPage15_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If CType(sender, TextBox).Modified Then
+            valueChangedmisc = CType(sender, TextBox).Text
+            getUpdateParamMisc(DgMiscPage15)
+            CType(sender, TextBox).Modified = False
+        End If
+    End Sub
 #Region "Update Cell Content."
 	Private Sub cellupdate()
         Try
@@ -116,7 +234,7 @@ Partial Public Class ICFMR_Page15
     End Sub
 #End Region
 
-    Private Sub DgPage15_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DgPage15_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DgPage15.CurrentCellChanged
         ' Column 2 is locked and cleared on rows 0 and 7. On row 18 it is locked but keeps its
         ' text.
         If DgPage15.CurrentRowIndex = 0 Then
@@ -170,6 +288,7 @@ Partial Public Class ICFMR_Page15
                 IntcolNumber = DgPage15.CurrentCell.ColumnNumber
                 Dim sqlstr As String = "Select * from Page15 where pg15_Page15_pk <=18"
                 intDeactivate = 1
+                updatepageMiscRow()
             End If
         Catch EX_IndexOutOfRangeException As System.IndexOutOfRangeException
         Catch EX_NullReferenceException As System.NullReferenceException
@@ -258,7 +377,7 @@ Partial Public Class ICFMR_Page15
         End Try
     End Sub
 
-    Private Sub DgMiscPage15_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DgMiscPage15_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DgMiscPage15.CurrentCellChanged
         isGrdMisc = True
         Dim GrddgC As DataGridCell
         GrddgC = DgMiscPage15.CurrentCell
@@ -269,6 +388,7 @@ Partial Public Class ICFMR_Page15
             gddgr.RowNumber = DgMiscPage15.CurrentRowIndex + 1
             DgMiscPage15.CurrentCell = gddgr
         End If
+        updatepageMiscRow()
 
     End Sub
 End Class

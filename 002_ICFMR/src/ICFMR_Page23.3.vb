@@ -182,6 +182,31 @@ Partial Public Class ICFMR_Page23
         Next
     End Sub
     ''' <summary>
+    ''' Fills the tagged text boxes from Page23, the reverse of Sub_UpdateData: each box takes its
+    ''' column of the row for its group and line, blank where none is stored. The read-only boxes,
+    ''' the rates and the totals that the TextChanged chains compute, are left to those.
+    ''' </summary>
+    Private Sub Sub_FillData()
+        Dim dsPage23 As New DataSet
+        Dim drRows() As DataRow
+        Dim strSQLFieldNames As String
+        Dim blnPageLoad As Boolean = mBlnPageLoad
+        ' The TextChanged chains clear mBlnClearData unless the page is loading, and would then
+        ' save the boxes not filled yet.
+        mBlnPageLoad = True
+        adap = New OleDbDataAdapter("SELECT * FROM Page23", con)
+        adap.Fill(dsPage23)
+        For Each ctrl As Control In Me.Controls
+            strSQLFieldNames = ctrl.Tag
+            If TypeOf ctrl Is TextBox AndAlso strSQLFieldNames <> "" AndAlso Not CType(ctrl, TextBox).ReadOnly Then
+                drRows = dsPage23.Tables(0).Select("Pg23_refGroupNo = " & (Val(ctrl.Name.Substring(ctrl.Name.Length - 1)) + 1) & " AND Pg23_RefLineNo = " & Val(strSQLFieldNames.Substring(strSQLFieldNames.IndexOf("#") + 1, 1)))
+                ctrl.Text = If(drRows.Length > 0, Val(drRows(0)(strSQLFieldNames.Substring(0, strSQLFieldNames.IndexOf("#"))) & "").ToString("#,###"), "")
+            End If
+        Next
+        mBlnPageLoad = blnPageLoad
+    End Sub
+
+    ''' <summary>
     ''' Writes every tagged text box on the page to Page23, one statement per text box, keyed by
     ''' group and line.
     ''' </summary>

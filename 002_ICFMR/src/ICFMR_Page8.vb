@@ -128,7 +128,7 @@ Public Class ICFMR_Page8
 
     'The below method is used to display the grid in which the required columns are populated. The structure has to be reoved and added.
     ' The gridtext box column is used to display the textbox column and using the table style object the columns are added and the structure is set.
-    ' The formattabletextbox column is used to display the text which is not editable. 
+    ' The columns painted through SetCellFormat display the text, which is not editable. 
     Function Show_EnableGridData()
 
         Try
@@ -167,7 +167,7 @@ Public Class ICFMR_Page8
             Dim DtC As New DataGridTableStyle()
             DtC.MappingName = dsData.Tables(0).TableName
 
-            Dim SrNoColumnStyle As New FormattableTextBoxColumn()
+            Dim SrNoColumnStyle As New DataGridEnableTextBoxColumn(0)
             SrNoColumnStyle.MappingName = "Pg8_SrNo"
             SrNoColumnStyle.HeaderText = "No"
             SrNoColumnStyle.Alignment = HorizontalAlignment.Center
@@ -180,7 +180,7 @@ Public Class ICFMR_Page8
             DtC.AllowSorting = False
 
 
-            Dim DescColumnStyle As New FormattableTextBoxColumn()
+            Dim DescColumnStyle As New DataGridEnableTextBoxColumn(1)
             DescColumnStyle.MappingName = "Pg8_Description"
             DescColumnStyle.HeaderText = "Accounts"
             DescColumnStyle.Alignment = HorizontalAlignment.Center
