@@ -1082,6 +1082,8 @@ Public Class ICFMR_Page8
 
     End Function
     Private Sub ValuesChanged()
+        ' A cleared amount on row 5 counts as 0, as the tests below read it as a number.
+        If IsDBNull(DgScheduleC(5, 2)) Then DgScheduleC(5, 2) = 0
         ' Deduction rows are stored already negated, so the subtotals below simply add every row.
         ' A flip happens only when the amount differs from OldCellVal or a digit key was typed
         ' since the last pass.
