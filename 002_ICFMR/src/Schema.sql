@@ -28,8 +28,8 @@ INSERT INTO Page2 (Pg2_Page2_PK) VALUES (1);
 -- Ownership: owners, changes during the period, leased assets (rows added by the user).
 CREATE TABLE Page3a (Pg3a_Page3a_PK INTEGER PRIMARY KEY, Pg3a_Name TEXT, Pg3a_Function TEXT,
   Pg3a_PercentageOfWWeek DOUBLE, Pg3a_PercentageOfOwnership DOUBLE, Pg3a_CompensationIncluded DOUBLE);
-CREATE TABLE Page3b (Pg3b_Page3b_PK INTEGER PRIMARY KEY, Pg3b_TypeOfChange TEXT, Pg3b_FormDate DATETIME,
-  Pg3b_ToDate DATETIME, Pg3b_DateOfChange DATETIME);
+CREATE TABLE Page3b (Pg3b_Page3b_PK INTEGER PRIMARY KEY, Pg3b_TypeOfChange TEXT, Pg3b_FormDate TEXT,
+  Pg3b_ToDate TEXT, Pg3b_DateOfChange DATETIME);
 CREATE TABLE Page3c (Pg3c_Page3c_PK INTEGER PRIMARY KEY, Pg3c_OwnerOfLeasedAssets TEXT,
   Pg3c_RelationshipToFacility TEXT, Pg3c_MonthlyPayments DOUBLE);
 
