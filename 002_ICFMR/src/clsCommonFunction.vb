@@ -600,8 +600,7 @@ Public Class clsCommonFunction
     End Sub
 
     ''' <summary>
-    ''' Refreshes the current page only when its form exists. ICFMR_Page23 has no case here, so this
-    ''' method never refreshes it.
+    ''' Refreshes the current page only when its form exists.
     ''' </summary>
     Public Shared Sub FetchAndLoadData()
         Try
@@ -701,6 +700,10 @@ Public Class clsCommonFunction
                     End If
                 Case "ICFMR_Page20"
                     If Not objPage20 Is Nothing Then
+                        Page_ShowGridData()
+                    End If
+                Case "ICFMR_Page23"
+                    If Not objPage23 Is Nothing Then
                         Page_ShowGridData()
                     End If
                 Case "ICFMR_Page24"
