@@ -388,7 +388,7 @@ Partial Public Class ICFMR_Page15
             gddgr.RowNumber = DgMiscPage15.CurrentRowIndex + 1
             DgMiscPage15.CurrentCell = gddgr
         End If
-        updatepageMiscRow()
+        If DataFileOpen Then updatepageMiscRow()
 
     End Sub
 End Class
