@@ -285,6 +285,7 @@ Partial Public Class ICFMR_Page15
         Next
         ' The lines' own edits were saved as they were typed.
         dsData.AcceptChanges()
+        DgMiscPage15.Invalidate()
         getTotalPage15()
     End Sub
 #End Region

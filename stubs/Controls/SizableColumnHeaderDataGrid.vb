@@ -13,6 +13,7 @@ Namespace Global.RalbeTia
         Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
         Private Shared ReadOnly fldHeaders As FieldInfo = GetType(DataGrid).GetField("column_headers_area", Flags)
         Private mIntColumnHeaderHeight As Integer
+        Private mBlnRemaking As Boolean
 
         Public Sub New()
             AddHandler TableStyles.CollectionChanged, AddressOf TableStyles_CollectionChanged
@@ -90,13 +91,17 @@ Namespace Global.RalbeTia
 
         ''' <summary>
         ''' Mono keeps the rows a grid had before its list or its table style came, with their row
-        ''' height; they are made anew with the table style's.
+        ''' height, and as many as the list had; they are made anew with the table style's.
         ''' </summary>
         Private Sub TableStyles_CollectionChanged(ByVal sender As Object, ByVal e As System.ComponentModel.CollectionChangeEventArgs)
-            Dim rows As Array = GetType(DataGrid).GetField("rows", Flags).GetValue(Me)
-            If rows Is Nothing OrElse rows.Length = 0 OrElse rows.GetValue(0).height = GetType(DataGrid).GetProperty("RowHeight", Flags).GetValue(Me, Nothing) Then Exit Sub
-            GetType(DataGrid).GetField("rows", Flags).SetValue(Me, Nothing)
-            GetType(DataGrid).GetMethod("RecreateDataGridRows", Flags).Invoke(Me, New Object() {True})
+            If mBlnRemaking Then Exit Sub
+            mBlnRemaking = True
+            Try
+                GetType(DataGrid).GetField("rows", Flags).SetValue(Me, Nothing)
+                GetType(DataGrid).GetMethod("RecreateDataGridRows", Flags).Invoke(Me, New Object() {True})
+            Finally
+                mBlnRemaking = False
+            End Try
         End Sub
 
         Protected Overrides Sub OnDataSourceChanged(ByVal e As EventArgs)
