@@ -170,7 +170,6 @@ Public Class Page23ReportRunner
             ' This call clears whatever the fill step left, so the report binds only to the rows
             ' of Page22_Qry.
             FillReport(cmd, adapter, reportDataset, _SelectTableQuery)
-            Dim rowCount As Integer = reportDataset.Tables(0).Rows.Count
 
             LoadFields(myReport)
 

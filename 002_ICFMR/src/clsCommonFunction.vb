@@ -1196,7 +1196,7 @@ Public Class clsCommonFunction
                     ' space, so the printed form shows empty fields.
                     Dim Expression As CrystalDecisions.CrystalReports.Engine.FormulaFieldDefinitions
                     Dim Msg As FormulaFieldDefinition
-                    Expression = ObjReport.DataDefinition.FormulaFields
+                    Expression = rpt13.DataDefinition.FormulaFields
                     Msg = Expression.Item("Adjust")
                     Msg.Text = " "
                     Dim TextexpensSum As CrystalDecisions.CrystalReports.Engine.TextObject
@@ -1809,6 +1809,7 @@ Public Class clsCommonFunction
                         If IntPageIndex <> 18 Then
                             If IntPageIndex = 3 Then
                                 ObjReport = Rpt01
+                                ObjReport.SetDataSource(ds.Tables(0))
 
                             ElseIf IntPageIndex = 4 Then
 
@@ -2113,9 +2114,7 @@ Public Class clsCommonFunction
 
             Catch ex As Exception
 
-                ' MessageBox.Show takes the text first and the caption second. So the fixed text
-                ' appears in the body and the exception message appears in the title bar.
-                System.Windows.Forms.MessageBox.Show("Error Occurred in database operation", ex.Message.ToString)
+                System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
             End Try
         End If
        
@@ -2239,7 +2238,7 @@ Public Class clsCommonFunction
             End If
 
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show("Error Occurred in database operation", ex.Message.ToString)
+            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
         End Try
         Return strFacName
     End Function
@@ -2266,7 +2265,7 @@ Public Class clsCommonFunction
             End If
 
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show("Error Occurred in database operation", ex.Message.ToString)
+            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
         End Try
         Return strProvNo
     End Function
@@ -2298,7 +2297,7 @@ Public Class clsCommonFunction
             End If
 
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show("Error Occurred in database operation", ex.Message.ToString)
+            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
         End Try
         Return Pg12Total
     End Function
@@ -2324,7 +2323,7 @@ Public Class clsCommonFunction
             End If
 
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show("Error Occurred in database operation", ex.Message.ToString)
+            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
         End Try
         Return (dPeriodFrom)
     End Function
@@ -2351,7 +2350,7 @@ Public Class clsCommonFunction
             End If
 
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show("Error Occurred in database operation", ex.Message.ToString)
+            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
         End Try
         Return dPeriodTo
     End Function
@@ -2481,8 +2480,8 @@ Public Class clsCommonFunction
 
     Public Shared Function GetAdjustmentsPage12() As Double
 
-        Dim TotAdjustments11 As Integer
-        Dim TotAdjustments12 As Integer
+        Dim TotAdjustments11 As Double
+        Dim TotAdjustments12 As Double
         Dim rowIndex As Integer
         Dim ds As New DataSet
         Dim ds12 As New DataSet
@@ -2650,10 +2649,10 @@ Public Class clsCommonFunction
     ''' </summary>
     Public Shared Function GetAdjustmentsPage16() As Double
         Dim rowIndex As Integer
-        Dim TotalAdjustments14 As Integer
-        Dim TotalAdjustments15 As Integer
+        Dim TotalAdjustments14 As Double
+        Dim TotalAdjustments15 As Double
 
-        Dim TotalAdjustments16 As Integer
+        Dim TotalAdjustments16 As Double
 
         Dim ds As New DataSet
         Dim ds15 As New DataSet

@@ -1,0 +1,74 @@
+''' <summary>
+''' Screen preview of clsCommonFunction.ObjReport, opened as a dialog by Sub_ShowReport ("Show").
+''' The caller supplies the size, applied when the form loads; a width or height of 0 fills the
+''' screen's working area.
+''' </summary>
+Public Class ICFMR_ReportViewer
+    Inherits System.Windows.Forms.Form
+
+    Dim objheight As Integer
+    Dim objwidth As Integer
+
+#Region " Windows Form Designer generated code "
+
+    Public Sub New(ByVal width1 As Integer, ByVal height1 As Integer)
+        MyBase.New()
+        objheight = height1
+        objwidth = width1
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents CrystalReportViewer1 As CrystalDecisions.Windows.Forms.CrystalReportViewer
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.CrystalReportViewer1 = New CrystalDecisions.Windows.Forms.CrystalReportViewer
+        Me.SuspendLayout()
+        '
+        'CrystalReportViewer1
+        '
+        Me.CrystalReportViewer1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.CrystalReportViewer1.Location = New System.Drawing.Point(0, 0)
+        Me.CrystalReportViewer1.Name = "CrystalReportViewer1"
+        Me.CrystalReportViewer1.Size = New System.Drawing.Size(792, 566)
+        Me.CrystalReportViewer1.TabIndex = 0
+        '
+        'ICFMR_ReportViewer
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(792, 566)
+        Me.Controls.Add(Me.CrystalReportViewer1)
+        Me.Name = "ICFMR_ReportViewer"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.Text = "ICF/MR Report Viewer"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+#End Region
+
+    Private Sub ICFMR_ReportViewer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        If objwidth = 0 Or objheight = 0 Then
+            Me.Bounds = Screen.PrimaryScreen.WorkingArea
+        Else
+            Me.Width = objwidth
+            Me.Height = objheight
+        End If
+        CrystalReportViewer1.ReportSource = clsCommonFunction.ObjReport
+    End Sub
+
+End Class
