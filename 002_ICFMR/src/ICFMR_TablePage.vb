@@ -171,7 +171,7 @@ Public Class ICFMR_TablePage
         dt.DefaultView.AllowDelete = blnAddRows
         dg.CaptionVisible = False
         dg.BackColor = Color.LightYellow
-        dg.ColumnHeaderHeight = 45
+        dg.ColumnHeaderHeight = 22
         dg.TableStyles.Add(ts)
         dg.DataSource = dt.DefaultView
         ' Mono's DataGridBoolColumn starts as if it were editing row 0 and paints that row's box
