@@ -126,7 +126,8 @@ Public Class ICFMR_TablePage
 
     ''' <summary>
     ''' A grid over the table with a column style a shown column: a check box for a Yes/No
-    ''' column, else the project's DataGridEnableTextBoxColumn, which greys the read-only ones.
+    ''' column, a short date for a date, else the project's DataGridEnableTextBoxColumn, which
+    ''' greys the read-only ones.
     ''' </summary>
     Private Sub Sub_ShowGrid(ByVal dt As DataTable, ByVal blnAddRows As Boolean, ByVal ctlParent As Control)
         Dim dg As New RalbeTia.SizableColumnHeaderDataGrid
@@ -142,15 +143,21 @@ Public Class ICFMR_TablePage
                 cs = New DataGridBoolColumn
                 CType(cs, DataGridBoolColumn).AllowNull = False
                 cs.Width = 60
+            ElseIf col.DataType Is GetType(Date) Then
+                cs = New DataGridTextBoxColumn
+                CType(cs, DataGridTextBoxColumn).Format = "d"
+                cs.Width = 130
             Else
-                Dim blnNumber As Boolean = Not col.DataType Is GetType(String) And Not col.DataType Is GetType(Date)
+                Dim blnNumber As Boolean = Not col.DataType Is GetType(String)
                 cs = New DataGridEnableTextBoxColumn(ts.GridColumnStyles.Count, blnNumber, 126, IIf(blnNumber, "#,#.##", ""))
                 cs.Width = IIf(blnNumber, 130, 280)
                 If col.ColumnName.EndsWith("_SrNo", StringComparison.OrdinalIgnoreCase) Then cs.Width = 40
-                CType(cs, DataGridEnableTextBoxColumn).NullText = ""
                 AddHandler CType(cs, DataGridEnableTextBoxColumn).CheckCellEnabled, AddressOf SetEnableValues
                 If blnNumber Then AddHandler CType(cs, DataGridEnableTextBoxColumn).TextBox.KeyPress, mObjNumKeyPress
-                AddHandler CType(cs, DataGridEnableTextBoxColumn).TextBox.LostFocus, AddressOf Sub_LostFocus
+            End If
+            If TypeOf cs Is DataGridTextBoxColumn Then
+                CType(cs, DataGridTextBoxColumn).NullText = ""
+                AddHandler CType(cs, DataGridTextBoxColumn).TextBox.LostFocus, AddressOf Sub_LostFocus
             End If
             If mIntWidths.ContainsKey(col.ColumnName) Then cs.Width = mIntWidths(col.ColumnName)
             cs.MappingName = col.ColumnName
