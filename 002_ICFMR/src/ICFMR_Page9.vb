@@ -10,6 +10,7 @@ Public Class ICFMR_Page9
         mStrCaptions.Add("Pg9_SrNo", "No")
         mStrCaptions.Add("Pg9_Description", "Accounts")
         mStrCaptions.Add("Pg9_BalanceSheetAmt", "Balance Sheet Per Books")
+        mIntWidths.Add("Pg9_BalanceSheetAmt", 170)
         mObjNumKeyPress = AddressOf ClsCommonValidation.Sub_DgSchCBalLiabilityKeyPress
     End Sub
 End Class
