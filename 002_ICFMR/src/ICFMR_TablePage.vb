@@ -103,6 +103,7 @@ Public Class ICFMR_TablePage
                 mAdapters.Add(adap)
                 mTables.Add(dt)
                 Sub_AddEmptyRow(i)
+                AddHandler dt.ColumnChanged, AddressOf Sub_ColumnChanged
                 Dim ctlParent As Control = pnlPage
                 If Not tbMain Is Nothing Then
                     tbMain.TabPages.Add(New TabPage(mStrTabCaptions(i)))
@@ -114,7 +115,6 @@ Public Class ICFMR_TablePage
                     Sub_ShowGrid(dt, Func_AddsRows(i), ctlParent)
                 End If
             Next
-            If mIntSchedulePage > 0 Then AddHandler mTables(0).ColumnChanged, AddressOf Sub_ColumnChanged
             pnlTotals.Visible = mIntSchedulePage > 0
             Sub_ShowTotals()
         Catch ex As Exception
@@ -449,10 +449,13 @@ Public Class ICFMR_TablePage
     End Sub
 
     ''' <summary>
-    ''' A schedule line's allowable expenses follow its expenses as they are typed.
+    ''' A schedule line's allowable expenses follow its expenses as they are typed. Once a value goes
+    ''' into the empty row at the end of a table, a new empty row follows it, for the Down key to
+    ''' reach (added once the grid is done with its cell).
     ''' </summary>
     Private Sub Sub_ColumnChanged(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
-        If e.Column.ColumnName.EndsWith("_ExpensePerBooks", StringComparison.OrdinalIgnoreCase) Then Sub_SetAllowable(e.Row, mIntSchedulePage)
+        If mIntSchedulePage > 0 And e.Column.ColumnName.EndsWith("_ExpensePerBooks", StringComparison.OrdinalIgnoreCase) Then Sub_SetAllowable(e.Row, mIntSchedulePage)
+        If Not mBlnBusy And Me.IsHandleCreated Then Me.BeginInvoke(New MethodInvoker(Sub() If mTables.Contains(sender) Then Sub_AddEmptyRow(mTables.IndexOf(sender))))
     End Sub
 
     ''' <summary>
