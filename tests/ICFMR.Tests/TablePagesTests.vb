@@ -117,6 +117,24 @@ Public Class TablePagesTests
     End Sub
 
     <Fact>
+    Public Sub RowTypedIntoTheEmptyLastRowIsSavedOnDownToTheNewEmptyRowBelow()
+        Dim dg As DataGrid = Func_Find(Of DataGrid)(Func_Show(New ICFMR_Page22(800, 600)))
+        ' Description in column 0, cost in column 2; the cursor is in the empty row already.
+        dg.CurrentCell = New DataGridCell(0, 2)
+        Sub_Type(dg, 0, 0, "Van")
+        dg.CurrentCell = New DataGridCell(0, 2)
+        Application.DoEvents()
+        ' The new empty row is there for the Down key to reach.
+        Assert.Equal(2, CType(dg.DataSource, DataView).Count)
+        Sub_Type(dg, 0, 2, "30000")
+        dg.CurrentCell = New DataGridCell(1, 2)
+        Application.DoEvents()
+
+        Assert.Equal("Van", Func_Value("Select Pg22_Description from Page22"))
+        Assert.Equal(30000.0, CDbl(Func_Value("Select Pg22_Cost from Page22")))
+    End Sub
+
+    <Fact>
     Public Sub Page18AdjustmentShowsInTheScheduleLineItsTotalsAndTheTableTheReportReads()
         clsCommonFunction.objPage16 = Func_Show(New ICFMR_Page16(800, 600))
         Dim dg16 As DataGrid = Func_Find(Of DataGrid)(clsCommonFunction.objPage16)
