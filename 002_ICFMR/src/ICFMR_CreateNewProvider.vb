@@ -9,11 +9,11 @@ Public Class ICFMR_CreateNewProvider
     Private Sub BtnAddProv_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnAddProv.Click
         Dim DB_Path As String
         ' Running from a bin folder puts data in a sibling Data folder, so "...\App\bin\" becomes
-        ' "...\App\Data\"; otherwise Data sits under the base folder.
+        ' "...\App\Data\"; otherwise data sits under the base folder.
         If System.AppDomain.CurrentDomain.BaseDirectory.IndexOf("bin") > 0 Then
             DB_Path = System.AppDomain.CurrentDomain.BaseDirectory.Replace("\bin", "\Data")
         Else
-            DB_Path = System.AppDomain.CurrentDomain.BaseDirectory & "Data\"
+            DB_Path = System.AppDomain.CurrentDomain.BaseDirectory & "data\"
         End If
         Dim NewSubFolder As String
         ' The folder name is the provider number, an underscore and the formatted year end with
@@ -46,8 +46,8 @@ Public Class ICFMR_CreateNewProvider
                + Path, MsgBoxStyle.Question + MsgBoxStyle.OkCancel, "Confirm") = MsgBoxResult.Ok Then
                     Try
                         Directory.CreateDirectory(Path)
-                        ' The blank database is taken from the folder above Data and renamed after
-                        ' the new subfolder.
+                        ' The blank database is taken from the folder above Data (from data itself
+                        ' without bin) and renamed after the new subfolder.
                         File.Copy(Replace(DB_Path, "\Data", "") + "AccessDB.mdb", Path + "\" + NewSubFolder + ".mdb")
                         ' These shared values are set before the menu refresh and report opening
                         ' below.

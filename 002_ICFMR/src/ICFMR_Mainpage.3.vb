@@ -30,7 +30,7 @@ Partial Public Class ICFMR_Mainpage
         If System.AppDomain.CurrentDomain.BaseDirectory.IndexOf("bin") > 0 Then
             diaopenfile.InitialDirectory = System.AppDomain.CurrentDomain.BaseDirectory.Replace("\bin\", "\Data")
         Else
-            diaopenfile.InitialDirectory = System.AppDomain.CurrentDomain.BaseDirectory & "Data"
+            diaopenfile.InitialDirectory = System.AppDomain.CurrentDomain.BaseDirectory & "data"
         End If
 
         diaopenfile.Title = "Please Select ICF/MR Cost Report Folder"
@@ -45,14 +45,14 @@ Partial Public Class ICFMR_Mainpage
             ' Example: "C:\App\Data\Fac01\Info.123" gives strdbname "Fac01.mdb" and strfoldername
             ' "Info.123", so strdbpath becomes "C:\App\Data\Fac01\Fac01.mdb". The database sits
             ' inside the chosen folder and carries the folder's name.
-            farrsplit = strdbpath.Split("\")
+            farrsplit = strdbpath.Split(System.IO.Path.DirectorySeparatorChar)
             lngarr = farrsplit.Length
             strdbname = farrsplit(lngarr - 2) + ".mdb"
 
             strfoldername = farrsplit(lngarr - 1)
             strdbpath = Replace(strdbpath, strfoldername, strdbname)
-            ' CurrentDataFolderName keeps the ".mdb" extension; CurrentDataSelected drops it.
-            clsCommonFunction.CurrentDataFolderName = strdbname
+            ' Both keep the bare folder name, as every other writer does.
+            clsCommonFunction.CurrentDataFolderName = strdbname.Replace(".mdb", "")
 
             clsCommonFunction.CurrentDataSelected = strdbname.Replace(".mdb", "")
 
@@ -70,7 +70,7 @@ Partial Public Class ICFMR_Mainpage
                     ' The picked folder must be a direct subfolder of the starting Data directory.
                     ' Both sides are upper-cased, so case does not matter. A folder reached by
                     ' browsing elsewhere fails here.
-                    If strdirectoryarr(k).ToString.ToUpper & (".MDB") = diaopenfile.InitialDirectory.ToString.ToUpper & ("\") & strdbname.ToString.ToUpper Then
+                    If strdirectoryarr(k).ToString.ToUpper & (".MDB") = diaopenfile.InitialDirectory.ToString.ToUpper & System.IO.Path.DirectorySeparatorChar & strdbname.ToString.ToUpper Then
                         fDirectoryExists = True
                     End If
                 Next
@@ -132,13 +132,12 @@ Partial Public Class ICFMR_Mainpage
 
 
                 strfoldername = diaopenfile.FileName
-                ' InStr compares case-sensitively by default, so the path must contain "Data" with
-                ' this exact casing.
-                If InStr(strfoldername, "Data") > 0 Then
+                ' The path must contain "Data", in any casing.
+                If InStr(strfoldername, "Data", CompareMethod.Text) > 0 Then
                     Dim farrsplit1() As String
                     Dim strdirectoryname1 As String
                     Dim strno As String
-                    farrsplit1 = strfoldername.Split("\")
+                    farrsplit1 = strfoldername.Split(System.IO.Path.DirectorySeparatorChar)
                     strdirectoryname1 = farrsplit1(3)
                     If farrsplit1(2) = "Data" And farrsplit1(3) = strdirectoryname1 And farrsplit1(4) = "AccessDB.mdb" Then
                     End If
