@@ -11,9 +11,9 @@ Public Class AboutDialog
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
-        Me.Text = "About " & ProductName
-        lblProduct.Text = ProductName
-        lblVersion.Text = VersionNumber
+        Me.Text = "About " & clsCommonFunction.ProductName
+        lblProduct.Text = clsCommonFunction.ProductName
+        lblVersion.Text = clsCommonFunction.VersionNumber
     End Sub
 
     Friend WithEvents lblProduct As System.Windows.Forms.Label
@@ -67,7 +67,7 @@ Public Class AboutDialog
         Me.MinimizeBox = False
         Me.Name = "AboutDialog"
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.ResumeLayout(False)
 
     End Sub

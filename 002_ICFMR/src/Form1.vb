@@ -81,7 +81,9 @@ Public Class Form1
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         If chkDontShow.Checked Then
-            Dim objCmd As New OleDb.OleDbCommand("UPDATE ICFMR_DontShow SET DontShowAgain = ?", con)
+            Dim objCmd As New OleDb.OleDbCommand
+            objCmd.Connection = con
+            objCmd.CommandText = "UPDATE ICFMR_DontShow SET DontShowAgain = ?"
             objCmd.Parameters.AddWithValue("?", 1)
             objCmd.ExecuteNonQuery()
         End If

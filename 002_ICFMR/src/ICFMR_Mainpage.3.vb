@@ -196,8 +196,8 @@ Partial Public Class ICFMR_Mainpage
 
     ''' <summary>
     ''' Places the control 2 pixels below its reference and adds the reference height plus 2 to the
-    ''' running total. Every call hides the up, down and schedules buttons and LblReports, so none
-    ''' of them is visible after a top-down pass.
+    ''' running total. Every call hides the up and schedules buttons and LblReports and shows the
+    ''' down button, so after a top-down pass only the down button is visible.
     ''' </summary>
     Public Function adjustposition(ByVal ctrltoadjust As Control, ByVal ctrlasref As Control) As System.Drawing.Point
         iPanelControlsHeight += ctrlasref.Height + 2
@@ -209,7 +209,7 @@ Partial Public Class ICFMR_Mainpage
         LblReports.Visible = False
         cmdschedules.Visible = False
         cmdUp.Visible = False
-        cmddown.Visible = False
+        cmddown.Visible = True
         cmddown.BackColor = System.Drawing.SystemColors.Control
         ' cmddown goes 60 above the panel bottom and 30 in from the right edge, sized 20 by 20.
         cmddown.Top = Panel1.Height - 60

@@ -62,8 +62,11 @@ Partial Public Class ICFMR_Mainpage
     ''' the Page1 row of its database (folder CurrentDataFolderName), before that report is opened.
     ''' </summary>
     Public Sub Sub_FacilityName()
-        Dim objCon As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.ChangeExtension(GetLdbFileName(), ".mdb"))
-        Dim objCmd As New OleDb.OleDbCommand("UPDATE Page1 SET Pg1_FacilityName = ?, Pg1_ICFMRVendorNo = ?, Pg1_PeriodTo = ?", objCon)
+        Dim objCon As New OleDb.OleDbConnection
+        Dim objCmd As New OleDb.OleDbCommand
+        objCon.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.ChangeExtension(GetLdbFileName(), ".mdb")
+        objCmd.Connection = objCon
+        objCmd.CommandText = "UPDATE Page1 SET Pg1_FacilityName = ?, Pg1_ICFMRVendorNo = ?, Pg1_PeriodTo = ?"
         objCmd.Parameters.AddWithValue("?", FacilityName)
         objCmd.Parameters.AddWithValue("?", VendorNumber)
         objCmd.Parameters.AddWithValue("?", ProvidersFiscalYearEnd.Date)

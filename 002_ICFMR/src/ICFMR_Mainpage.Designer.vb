@@ -295,6 +295,10 @@ Partial Public Class ICFMR_Mainpage
         '
         Me.Panel1.BackColor = System.Drawing.SystemColors.ControlDark
         Me.Panel1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Panel1.Controls.Add(Me.cmdReports)
+        Me.Panel1.Controls.Add(Me.cmdschedules)
+        Me.Panel1.Controls.Add(Me.cmdUp)
+        Me.Panel1.Controls.Add(Me.cmddown)
         Me.Panel1.Controls.Add(Me.Lblschedule)
         Me.Panel1.Controls.Add(Me.Lblpage1)
         Me.Panel1.Controls.Add(Me.Lblpage2)
@@ -323,10 +327,6 @@ Partial Public Class ICFMR_Mainpage
         Me.Panel1.Controls.Add(Me.Lblpage24)
         Me.Panel1.Controls.Add(Me.Lblpage25)
         Me.Panel1.Controls.Add(Me.LblReports)
-        Me.Panel1.Controls.Add(Me.cmdReports)
-        Me.Panel1.Controls.Add(Me.cmdschedules)
-        Me.Panel1.Controls.Add(Me.cmdUp)
-        Me.Panel1.Controls.Add(Me.cmddown)
         Me.Panel1.Controls.Add(Me.cmdpage20)
         Me.Panel1.Controls.Add(Me.Button1)
         Me.Panel1.Controls.Add(Me.Label5)
@@ -340,191 +340,191 @@ Partial Public Class ICFMR_Mainpage
         '
         Me.Lblschedule.BackColor = System.Drawing.SystemColors.ControlDarkDark
         Me.Lblschedule.ForeColor = System.Drawing.Color.White
-        Me.Lblschedule.Location = New System.Drawing.Point(4, 4)
+        Me.Lblschedule.Location = New System.Drawing.Point(0, 4)
         Me.Lblschedule.Name = "Lblschedule"
-        Me.Lblschedule.Size = New System.Drawing.Size(225, 18)
+        Me.Lblschedule.Size = New System.Drawing.Size(225, 23)
         Me.Lblschedule.TabIndex = 0
         Me.Lblschedule.Text = "Schedules"
         '
         'Lblpage1
         '
         Me.Lblpage1.Name = "Lblpage1"
-        Me.Lblpage1.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage1.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage1.TabIndex = 1
         Me.Lblpage1.Text = "Facility Data  [Pg 1]"
         '
         'Lblpage2
         '
         Me.Lblpage2.Name = "Lblpage2"
-        Me.Lblpage2.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage2.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage2.TabIndex = 2
         Me.Lblpage2.Text = "Statistical Data  [Pg 2]"
         '
         'Lblpage3
         '
         Me.Lblpage3.Name = "Lblpage3"
-        Me.Lblpage3.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage3.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage3.TabIndex = 3
         Me.Lblpage3.Text = "Owner and Related Org.  [Pg 3]"
         '
         'lblpage4
         '
         Me.lblpage4.Name = "lblpage4"
-        Me.lblpage4.Size = New System.Drawing.Size(225, 18)
+        Me.lblpage4.Size = New System.Drawing.Size(225, 23)
         Me.lblpage4.TabIndex = 4
         Me.lblpage4.Text = "Ownership (Cont'd)  [Pg 4]"
         '
         'Lblpage5
         '
         Me.Lblpage5.Name = "Lblpage5"
-        Me.Lblpage5.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage5.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage5.TabIndex = 5
         Me.Lblpage5.Text = "Staff and Other Info.  [Pg 5]"
         '
         'lblpage6
         '
         Me.lblpage6.Name = "lblpage6"
-        Me.lblpage6.Size = New System.Drawing.Size(225, 18)
+        Me.lblpage6.Size = New System.Drawing.Size(225, 23)
         Me.lblpage6.TabIndex = 6
         Me.lblpage6.Text = "Staff and Other Info. (Cont'd) [Pg 6]"
         '
         'Lblpage7
         '
         Me.Lblpage7.Name = "Lblpage7"
-        Me.Lblpage7.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage7.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage7.TabIndex = 7
         Me.Lblpage7.Text = "Staffing Pattern  [Pg 7]"
         '
         'Lblpage8
         '
         Me.Lblpage8.Name = "Lblpage8"
-        Me.Lblpage8.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage8.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage8.TabIndex = 8
         Me.Lblpage8.Text = "Balance Sheet - Assets  [Pg 8]"
         '
         'Lblpage9
         '
         Me.Lblpage9.Name = "Lblpage9"
-        Me.Lblpage9.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage9.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage9.TabIndex = 9
         Me.Lblpage9.Text = "Balance Sheet - Liabilities  [Pg 9]"
         '
         'Lblpage10
         '
         Me.Lblpage10.Name = "Lblpage10"
-        Me.Lblpage10.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage10.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage10.TabIndex = 10
         Me.Lblpage10.Text = "Income Statement  [Pg 10]"
         '
         'Lblpage11
         '
         Me.Lblpage11.Name = "Lblpage11"
-        Me.Lblpage11.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage11.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage11.TabIndex = 11
         Me.Lblpage11.Text = "Sch. A - Direct Care  [Pg 11]"
         '
         'Lblpage12
         '
         Me.Lblpage12.Name = "Lblpage12"
-        Me.Lblpage12.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage12.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage12.TabIndex = 12
         Me.Lblpage12.Text = "Sch. A - (Cont'd)  [Pg 12]"
         '
         'Lblpage13
         '
         Me.Lblpage13.Name = "Lblpage13"
-        Me.Lblpage13.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage13.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage13.TabIndex = 13
         Me.Lblpage13.Text = "Sch. B - Care Related  [Pg 13]"
         '
         'Lblpage14
         '
         Me.Lblpage14.Name = "Lblpage14"
-        Me.Lblpage14.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage14.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage14.TabIndex = 14
-        Me.Lblpage14.Text = "Sch. C - Admin. and Operating  [Pg 14]"
+        Me.Lblpage14.Text = "Sch. C - Admin. and Oper.  [Pg 14]"
         '
         'Lblpage15
         '
         Me.Lblpage15.Name = "Lblpage15"
-        Me.Lblpage15.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage15.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage15.TabIndex = 15
         Me.Lblpage15.Text = "Sch. C - (Cont'd)  [Pg 15]"
         '
         'Lblpage16
         '
         Me.Lblpage16.Name = "Lblpage16"
-        Me.Lblpage16.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage16.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage16.TabIndex = 16
         Me.Lblpage16.Text = "Sch. C - (Cont'd)  [Pg 16]"
         '
         'Lblpage17
         '
         Me.Lblpage17.Name = "Lblpage17"
-        Me.Lblpage17.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage17.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage17.TabIndex = 17
         Me.Lblpage17.Text = "Sch. D - Capital Assets  [Pg 17]"
         '
         'LblAdjustments
         '
         Me.LblAdjustments.Name = "LblAdjustments"
-        Me.LblAdjustments.Size = New System.Drawing.Size(225, 18)
+        Me.LblAdjustments.Size = New System.Drawing.Size(225, 23)
         Me.LblAdjustments.TabIndex = 18
         Me.LblAdjustments.Text = "Adjustments for Income"
         '
         'Lblpage18
         '
         Me.Lblpage18.Name = "Lblpage18"
-        Me.Lblpage18.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage18.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage18.TabIndex = 19
         Me.Lblpage18.Text = "Sch. E - Adjustments  [Pg 18]"
         '
         'Lblpage19
         '
         Me.Lblpage19.Name = "Lblpage19"
-        Me.Lblpage19.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage19.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage19.TabIndex = 20
         Me.Lblpage19.Text = "Sch. F - Costs Per Day  [Pg 19]"
         '
         'Lblpage20
         '
         Me.Lblpage20.Name = "Lblpage20"
-        Me.Lblpage20.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage20.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage20.TabIndex = 21
         Me.Lblpage20.Text = "Sch. G - Central Office  [Pg 20]"
         '
         'Lblpage21
         '
         Me.Lblpage21.Name = "Lblpage21"
-        Me.Lblpage21.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage21.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage21.TabIndex = 22
         Me.Lblpage21.Text = "Sch. H - Habilitation  [Pg 21]"
         '
         'Lblpage22
         '
         Me.Lblpage22.Name = "Lblpage22"
-        Me.Lblpage22.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage22.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage22.TabIndex = 23
         Me.Lblpage22.Text = "Sch. I - Depreciation  [Pg 22]"
         '
         'Lblpage23
         '
         Me.Lblpage23.Name = "Lblpage23"
-        Me.Lblpage23.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage23.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage23.TabIndex = 24
         Me.Lblpage23.Text = "Sch. J - Medicaid Revenue  [Pg 23]"
         '
         'Lblpage24
         '
         Me.Lblpage24.Name = "Lblpage24"
-        Me.Lblpage24.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage24.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage24.TabIndex = 25
         Me.Lblpage24.Text = "Sch. K - Floor Limitation  [Pg 24]"
         '
         'Lblpage25
         '
         Me.Lblpage25.Name = "Lblpage25"
-        Me.Lblpage25.Size = New System.Drawing.Size(225, 18)
+        Me.Lblpage25.Size = New System.Drawing.Size(225, 23)
         Me.Lblpage25.TabIndex = 26
         Me.Lblpage25.Text = "Sch. L - Certification  [Pg 25]"
         '
@@ -533,7 +533,7 @@ Partial Public Class ICFMR_Mainpage
         Me.LblReports.BackColor = System.Drawing.SystemColors.ControlDarkDark
         Me.LblReports.ForeColor = System.Drawing.Color.White
         Me.LblReports.Name = "LblReports"
-        Me.LblReports.Size = New System.Drawing.Size(225, 18)
+        Me.LblReports.Size = New System.Drawing.Size(225, 23)
         Me.LblReports.TabIndex = 27
         Me.LblReports.Text = "Reports"
         Me.LblReports.Visible = False
@@ -541,8 +541,9 @@ Partial Public Class ICFMR_Mainpage
         'cmdReports
         '
         Me.cmdReports.BackColor = System.Drawing.SystemColors.Control
+        Me.cmdReports.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.cmdReports.Name = "cmdReports"
-        Me.cmdReports.Size = New System.Drawing.Size(225, 20)
+        Me.cmdReports.Size = New System.Drawing.Size(225, 23)
         Me.cmdReports.TabIndex = 28
         Me.cmdReports.Text = "&Reports"
         Me.cmdReports.UseVisualStyleBackColor = False
@@ -550,9 +551,9 @@ Partial Public Class ICFMR_Mainpage
         'cmdschedules
         '
         Me.cmdschedules.BackColor = System.Drawing.SystemColors.Control
-        Me.cmdschedules.Location = New System.Drawing.Point(4, 4)
+        Me.cmdschedules.Location = New System.Drawing.Point(0, 4)
         Me.cmdschedules.Name = "cmdschedules"
-        Me.cmdschedules.Size = New System.Drawing.Size(225, 20)
+        Me.cmdschedules.Size = New System.Drawing.Size(225, 23)
         Me.cmdschedules.TabIndex = 29
         Me.cmdschedules.Text = "&Schedules"
         Me.cmdschedules.UseVisualStyleBackColor = False
@@ -560,6 +561,7 @@ Partial Public Class ICFMR_Mainpage
         '
         'cmdUp
         '
+        Me.cmdUp.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmdUp.Name = "cmdUp"
         Me.cmdUp.Size = New System.Drawing.Size(20, 20)
         Me.cmdUp.TabIndex = 30
@@ -568,6 +570,7 @@ Partial Public Class ICFMR_Mainpage
         '
         'cmddown
         '
+        Me.cmddown.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmddown.Name = "cmddown"
         Me.cmddown.Size = New System.Drawing.Size(20, 20)
         Me.cmddown.TabIndex = 31
@@ -623,7 +626,6 @@ Partial Public Class ICFMR_Mainpage
         '
         'ICFMR_Mainpage
         '
-        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(1016, 712)
         Me.Controls.Add(Me.Lblmain)
         Me.Controls.Add(Me.Label3)

@@ -77,6 +77,7 @@ Public Class ICFMR_pageDeleteProvider
                         con.ConnectionString = ConnStringBlank()
                         CurrentDataSelected = "Data"
                         Page_ShowGridData()
+                        ObjMainForm.Sub_SetTopLabel()
                     End If
                     MsgBox("Folder deleted successfuly !....")
                     Me.Close()
