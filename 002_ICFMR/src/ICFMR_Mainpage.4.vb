@@ -502,8 +502,12 @@ Partial Public Class ICFMR_Mainpage
     ''' file can then be removed in OnClosed. e.Cancel is never set, so closing always goes ahead.
     ''' </summary>
     Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)
-        ' Mono's Application.Exit below raises OnClosing again; ReleaseObj has left con Nothing then.
-        If con Is Nothing Then Exit Sub
+        ' Mono's Application.Exit below raises OnClosing again, after ReleaseObj has left con Nothing:
+        ' that nested exit is cancelled, and this close goes on and ends the program.
+        If con Is Nothing Then
+            e.Cancel = True
+            Exit Sub
+        End If
 
         ' The connection is closed only when it is Open; any other state is left as it is.
         If con.State = ConnectionState.Open Then con.Close()

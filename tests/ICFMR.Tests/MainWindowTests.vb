@@ -99,9 +99,13 @@ Public Class MainWindowTests
         Return lstTexts
     End Function
 
-    Private Sub OpenFromMenu(ByVal strFolder As String)
-        Answer(Sub() Main(Of MenuItem)("MnuCostReports").MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = strFolder).PerformClick())
-    End Sub
+    Private Function ReportsMenu() As IEnumerable(Of MenuItem)
+        Return Main(Of MenuItem)("MnuCostReports").MenuItems.Cast(Of MenuItem)()
+    End Function
+
+    Private Function OpenFromMenu(ByVal strFolder As String) As List(Of String)
+        Return Answer(Sub() ReportsMenu().First(Function(m) m.Text = strFolder).PerformClick())
+    End Function
 
     Private Function DataSource() As String
         Return clsCommonFunction.con.ConnectionString.Replace("\", "/")
@@ -117,7 +121,7 @@ Public Class MainWindowTests
         Assert.False(Main(Of MenuItem)("MnuUtilities").Enabled)
         Assert.Same(Main(Of MenuItem)("Mnuprint"), clsCommonFunction.ObjMenuItemFile.MenuItems(7))
         Assert.False(clsCommonFunction.ObjMenuItemFile.MenuItems(7).Enabled)
-        Assert.Contains(strFolder, Main(Of MenuItem)("MnuCostReports").MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text))
+        Assert.Contains(strFolder, ReportsMenu().Select(Function(m) m.Text))
         Assert.Equal(Main(Of Label)("Lblschedule").Bottom + 2, Main(Of Label)("Lblpage1").Top)
         Assert.Equal(Main(Of Label)("Lblpage17").Bottom + 2, Main(Of Label)("LblAdjustments").Top)
         Assert.True(Main(Of Button)("cmddown").Visible)
@@ -149,7 +153,7 @@ Public Class MainWindowTests
         Dim lstTexts As List(Of String) = Answer(Sub() Field(Of Button)(frm, "BtnAddProv").PerformClick())
         Assert.Equal("New provider directory created.", lstTexts.Last())
         Assert.True(File.Exists(strData & strFolder & "/" & strFolder & ".mdb"))
-        Assert.Contains(strFolder, Main(Of MenuItem)("MnuCostReports").MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text))
+        Assert.Contains(strFolder, ReportsMenu().Select(Function(m) m.Text))
         Assert.EndsWith("data/" & strFolder & "/" & strFolder & ".mdb", DataSource())
         Assert.Equal("Maple House", Sql(strFolder, "SELECT Pg1_FacilityName FROM Page1"))
         Assert.Equal(strNo, Sql(strFolder, "SELECT Pg1_ICFMRVendorNo FROM Page1"))
@@ -186,8 +190,7 @@ Public Class MainWindowTests
         OpenFromMenu(strSecond)
         Assert.EndsWith(strSecond & ".mdb", DataSource())
         Assert.Contains("Second Home", Main(Of Label)("Label1").Text)
-        Dim lstTexts As List(Of String) = Answer(Sub() Main(Of MenuItem)("MnuCostReports").MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = strSecond).PerformClick())
-        Assert.Equal("Folder " & strSecond & " is already open", lstTexts.Single())
+        Assert.Equal("Folder " & strSecond & " is already open", OpenFromMenu(strSecond).Single())
     End Sub
 
     ''' <summary>
@@ -240,7 +243,7 @@ Public Class MainWindowTests
             Field(Of DateTimePicker)(frm, "DateTimePicker1").Value = New Date(2006, 6, 30)
             Assert.Equal("Folder deleted successfuly !....", Answer(Sub() Field(Of Button)(frm, "Btn_delete").PerformClick(), DialogResult.Yes).Last())
             Assert.False(Directory.Exists(strData & strFolder))
-            Assert.DoesNotContain(strFolder, Main(Of MenuItem)("MnuCostReports").MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text))
+            Assert.DoesNotContain(strFolder, ReportsMenu().Select(Function(m) m.Text))
             Assert.Equal(strFolder = strOther, clsCommonFunction.DataFileOpen)
         Next
         Assert.EndsWith("/AccessDbBlank.mdb", DataSource())
