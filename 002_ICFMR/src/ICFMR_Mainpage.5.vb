@@ -249,14 +249,20 @@ Partial Public Class ICFMR_Mainpage
         ViewOrSelectListOfProviderFolders()
     End Sub
 
+    ''' <summary>
+    ''' A form shown with ShowDialog is not disposed when it closes; Using disposes it here (under Mono
+    ''' one left to the finalizer fails while the program ends).
+    ''' </summary>
     Private Sub MnunewCR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnunewCR.Click
-        Dim objPage As New ICFMR_CreateNewProvider
-        objPage.ShowDialog()
+        Using objPage As New ICFMR_CreateNewProvider
+            objPage.ShowDialog()
+        End Using
     End Sub
 
     Private Sub Mnudelcr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnudelcr.Click
-        Dim objPage As New ICFMR_pageDeleteProvider
-        objPage.ShowDialog()
+        Using objPage As New ICFMR_pageDeleteProvider
+            objPage.ShowDialog()
+        End Using
     End Sub
 
     ''' <summary>
@@ -280,13 +286,15 @@ Partial Public Class ICFMR_Mainpage
     End Sub
 
     Private Sub MenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem18.Click
-        Dim objPage As New ICFMR_Download
-        objPage.ShowDialog()
+        Using objPage As New ICFMR_Download
+            objPage.ShowDialog()
+        End Using
     End Sub
 
     Private Sub MenuItem19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem19.Click
-        Dim objPage As New ICFMR_pageRestore
-        objPage.ShowDialog()
+        Using objPage As New ICFMR_pageRestore
+            objPage.ShowDialog()
+        End Using
     End Sub
 
     ''' <summary>
