@@ -339,7 +339,7 @@ Partial Public Class ICFMR_Mainpage
 
         ' An existing page 25 is reused and brought forward; a new one is created only when none
         ' is stored.
-        If Not clsCommonFunction.objPage25 Is Nothing Then
+        If Not Func_PageIfOpen(clsCommonFunction.objPage25) Is Nothing Then
             clsCommonFunction.Page_ShowGridData()
             clsCommonFunction.objPage25.BringToFront()
             clsCommonFunction.ObjMainForm.focus()
@@ -583,7 +583,7 @@ Partial Public Class ICFMR_Mainpage
             clsCommonFunction.objfrmName = "ICFMR_Page11"
 
             ' An existing page 11 is reused and brought forward rather than rebuilt.
-            If Not clsCommonFunction.objPage11 Is Nothing Then
+            If Not Func_PageIfOpen(clsCommonFunction.objPage11) Is Nothing Then
 
                 If clsCommonFunction.objPage11.LastDataSelected <> clsCommonFunction.CurrentDataSelected Then
                 End If
@@ -625,7 +625,7 @@ Partial Public Class ICFMR_Mainpage
             lblclick(Lblpage12)
             clsCommonFunction.objfrmName = "ICFMR_Page12"
             ' An existing page 12 is reused and brought forward rather than rebuilt.
-            If Not clsCommonFunction.objPage12 Is Nothing Then
+            If Not Func_PageIfOpen(clsCommonFunction.objPage12) Is Nothing Then
                 clsCommonFunction.Page_ShowGridData()
                 clsCommonFunction.objPage12.BringToFront()
                 clsCommonFunction.ObjMainForm.focus()
@@ -662,7 +662,7 @@ Partial Public Class ICFMR_Mainpage
             lblclick(Lblpage14)
             clsCommonFunction.objfrmName = "ICFMR_Page14"
             ' An existing page 14 is reused and brought forward rather than rebuilt.
-            If Not clsCommonFunction.objPage14 Is Nothing Then
+            If Not Func_PageIfOpen(clsCommonFunction.objPage14) Is Nothing Then
                 If clsCommonFunction.objPage14.LastDataSelected <> clsCommonFunction.CurrentDataSelected Then
                 End If
                 clsCommonFunction.Page_ShowGridData()

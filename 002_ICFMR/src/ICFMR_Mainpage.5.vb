@@ -141,107 +141,118 @@ Partial Public Class ICFMR_Mainpage
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The page while it is open; Nothing when it was never made or has been closed (Bring Forward
+    ''' and Empty Entries close the current page), so that its label makes it anew.
+    ''' </summary>
+    Private Function Func_PageIfOpen(ByVal objPage As Form) As Form
+        If objPage Is Nothing OrElse objPage.IsDisposed Then
+            Return Nothing
+        End If
+        Return objPage
+    End Function
+
     Private Sub Lblpage1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage1.Click
         Sub_ShowPage(Lblpage1, "   Facility Data  [Pg 1]", "ICFMR_Page1", Nothing)
     End Sub
 
     Private Sub Lblpage2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage2.Click
-        clsCommonFunction.objPage2 = If(clsCommonFunction.objPage2, New ICFMR_Page2(setwidth(), setheight()))
+        clsCommonFunction.objPage2 = If(Func_PageIfOpen(clsCommonFunction.objPage2), New ICFMR_Page2(setwidth(), setheight()))
         Sub_ShowPage(Lblpage2, "   Statistical Data  [Pg 2]", "ICFMR_Page2", clsCommonFunction.objPage2)
     End Sub
 
     Private Sub Lblpage3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage3.Click
-        clsCommonFunction.objPage3 = If(clsCommonFunction.objPage3, New ICFMR_Page3(setwidth(), setheight()))
+        clsCommonFunction.objPage3 = If(Func_PageIfOpen(clsCommonFunction.objPage3), New ICFMR_Page3(setwidth(), setheight()))
         Sub_ShowPage(Lblpage3, "   Owner and Related Organization  [Pg 3]", "ICFMR_Page3", clsCommonFunction.objPage3)
     End Sub
 
     Private Sub lblpage4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblpage4.Click
-        clsCommonFunction.objPage4 = If(clsCommonFunction.objPage4, New ICFMR_Page4(setwidth(), setheight()))
+        clsCommonFunction.objPage4 = If(Func_PageIfOpen(clsCommonFunction.objPage4), New ICFMR_Page4(setwidth(), setheight()))
         Sub_ShowPage(lblpage4, "   Ownership (Cont'd)  [Pg 4]", "ICFMR_Page4", clsCommonFunction.objPage4)
     End Sub
 
     Private Sub Lblpage5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage5.Click
-        clsCommonFunction.objPage5 = If(clsCommonFunction.objPage5, New ICFMR_page5(setwidth(), setheight()))
+        clsCommonFunction.objPage5 = If(Func_PageIfOpen(clsCommonFunction.objPage5), New ICFMR_page5(setwidth(), setheight()))
         Sub_ShowPage(Lblpage5, "   Staff and Other Information  [Pg 5]", "ICFMR_Page5", clsCommonFunction.objPage5)
     End Sub
 
     Private Sub lblpage6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblpage6.Click
-        clsCommonFunction.objPage6 = If(clsCommonFunction.objPage6, New ICFMR_Page6(setwidth(), setheight()))
+        clsCommonFunction.objPage6 = If(Func_PageIfOpen(clsCommonFunction.objPage6), New ICFMR_Page6(setwidth(), setheight()))
         Sub_ShowPage(lblpage6, "   Staff and Other Information (Cont'd)  [Pg 6]", "ICFMR_Page6", clsCommonFunction.objPage6)
     End Sub
 
     Private Sub Lblpage8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage8.Click
-        clsCommonFunction.objPage8 = If(clsCommonFunction.objPage8, New ICFMR_Page8(setwidth(), setheight()))
+        clsCommonFunction.objPage8 = If(Func_PageIfOpen(clsCommonFunction.objPage8), New ICFMR_Page8(setwidth(), setheight()))
         Sub_ShowPage(Lblpage8, "   Balance Sheet - Assets  [Pg 8]", "ICFMR_Page8", clsCommonFunction.objPage8)
     End Sub
 
     Private Sub Lblpage9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage9.Click
-        clsCommonFunction.objPage9 = If(clsCommonFunction.objPage9, New ICFMR_Page9(setwidth(), setheight()))
+        clsCommonFunction.objPage9 = If(Func_PageIfOpen(clsCommonFunction.objPage9), New ICFMR_Page9(setwidth(), setheight()))
         Sub_ShowPage(Lblpage9, "   Balance Sheet - Liabilities and Capital  [Pg 9]", "ICFMR_Page9", clsCommonFunction.objPage9)
     End Sub
 
     Private Sub Lblpage10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage10.Click
-        clsCommonFunction.objPage10 = If(clsCommonFunction.objPage10, New ICFMR_Page10(setwidth(), setheight()))
+        clsCommonFunction.objPage10 = If(Func_PageIfOpen(clsCommonFunction.objPage10), New ICFMR_Page10(setwidth(), setheight()))
         Sub_ShowPage(Lblpage10, "   Income Statement  [Pg 10]", "ICFMR_Page10", clsCommonFunction.objPage10)
     End Sub
 
     Private Sub Lblpage13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage13.Click
-        clsCommonFunction.objPage13 = If(clsCommonFunction.objPage13, New ICFMR_Page13(setwidth(), setheight()))
+        clsCommonFunction.objPage13 = If(Func_PageIfOpen(clsCommonFunction.objPage13), New ICFMR_Page13(setwidth(), setheight()))
         Sub_ShowPage(Lblpage13, "   Schedule B - Care Related Costs  [Pg 13]", "ICFMR_Page13", clsCommonFunction.objPage13)
     End Sub
 
     Private Sub Lblpage15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage15.Click
-        clsCommonFunction.objPage15 = If(clsCommonFunction.objPage15, New ICFMR_Page15(setwidth(), setheight()))
+        clsCommonFunction.objPage15 = If(Func_PageIfOpen(clsCommonFunction.objPage15), New ICFMR_Page15(setwidth(), setheight()))
         Sub_ShowPage(Lblpage15, "   Schedule C - Administrative and Operating Costs (Cont'd)  [Pg 15]  Lines 22-36d", "ICFMR_Page15", clsCommonFunction.objPage15)
     End Sub
 
     Private Sub Lblpage16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage16.Click
-        clsCommonFunction.objPage16 = If(clsCommonFunction.objPage16, New ICFMR_Page16(setwidth(), setheight()))
+        clsCommonFunction.objPage16 = If(Func_PageIfOpen(clsCommonFunction.objPage16), New ICFMR_Page16(setwidth(), setheight()))
         Sub_ShowPage(Lblpage16, "   Schedule C - Administrative and Operating Costs (Cont'd)  [Pg 16]  Lines 37-52b", "ICFMR_Page16", clsCommonFunction.objPage16)
     End Sub
 
     Private Sub Lblpage17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage17.Click
-        clsCommonFunction.objPage17 = If(clsCommonFunction.objPage17, New ICFMR_Page17(setwidth(), setheight()))
+        clsCommonFunction.objPage17 = If(Func_PageIfOpen(clsCommonFunction.objPage17), New ICFMR_Page17(setwidth(), setheight()))
         Sub_ShowPage(Lblpage17, "   Schedule D - Capital Assets Costs  [Pg 17]", "ICFMR_Page17", clsCommonFunction.objPage17)
     End Sub
 
     Private Sub LblAdjustments_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LblAdjustments.Click
-        clsCommonFunction.objPage18a = If(clsCommonFunction.objPage18a, New ICFMR_AdjustmentsForIncome(setwidth(), setheight()))
+        clsCommonFunction.objPage18a = If(Func_PageIfOpen(clsCommonFunction.objPage18a), New ICFMR_AdjustmentsForIncome(setwidth(), setheight()))
         Sub_ShowPage(LblAdjustments, "   Adjustments for Income  [Pg 18]", "ICFMR_Page18a", clsCommonFunction.objPage18a)
     End Sub
 
     Private Sub Lblpage18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage18.Click
-        clsCommonFunction.objPage18b = If(clsCommonFunction.objPage18b, New ICFMR_Page18(setwidth(), setheight()))
+        clsCommonFunction.objPage18b = If(Func_PageIfOpen(clsCommonFunction.objPage18b), New ICFMR_Page18(setwidth(), setheight()))
         Sub_ShowPage(Lblpage18, "   Schedule E - Income and Expense Adjustments to Schedules A-D  [Pg 18]", "ICFMR_Page18b", clsCommonFunction.objPage18b)
     End Sub
 
     Private Sub Lblpage19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage19.Click
-        clsCommonFunction.objPage19 = If(clsCommonFunction.objPage19, New ICFMR_Page19(setwidth(), setheight()))
+        clsCommonFunction.objPage19 = If(Func_PageIfOpen(clsCommonFunction.objPage19), New ICFMR_Page19(setwidth(), setheight()))
         Sub_ShowPage(Lblpage19, "   Schedule F - Calculation of Costs Per Day By Category  [Pg 19]", "ICFMR_Page19", clsCommonFunction.objPage19)
     End Sub
 
     Private Sub Lblpage20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage20.Click
-        clsCommonFunction.objPage20 = If(clsCommonFunction.objPage20, New ICFMR_Page20(setwidth(), setheight()))
+        clsCommonFunction.objPage20 = If(Func_PageIfOpen(clsCommonFunction.objPage20), New ICFMR_Page20(setwidth(), setheight()))
         Sub_ShowPage(Lblpage20, "   Schedule G - Central Office Allocation Method  [Pg 20]", "ICFMR_Page20", clsCommonFunction.objPage20)
     End Sub
 
     Private Sub Lblpage21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage21.Click
-        clsCommonFunction.objPage21 = If(clsCommonFunction.objPage21, New ICFMR_Page21(setwidth(), setheight()))
+        clsCommonFunction.objPage21 = If(Func_PageIfOpen(clsCommonFunction.objPage21), New ICFMR_Page21(setwidth(), setheight()))
         Sub_ShowPage(Lblpage21, "   Schedule H - Habilitation Program Allocation Method  [Pg 21]", "ICFMR_Page21", clsCommonFunction.objPage21)
     End Sub
 
     Private Sub Lblpage22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage22.Click
-        clsCommonFunction.objPage22 = If(clsCommonFunction.objPage22, New ICFMR_Page22(setwidth(), setheight()))
+        clsCommonFunction.objPage22 = If(Func_PageIfOpen(clsCommonFunction.objPage22), New ICFMR_Page22(setwidth(), setheight()))
         Sub_ShowPage(Lblpage22, "   Schedule I - Depreciation Schedule for Client Care Related Assets  [Pg 22]", "ICFMR_Page22", clsCommonFunction.objPage22)
     End Sub
 
     Private Sub Lblpage23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage23.Click
-        clsCommonFunction.objPage23 = If(clsCommonFunction.objPage23, New ICFMR_Page23(setwidth(), setheight()))
+        clsCommonFunction.objPage23 = If(Func_PageIfOpen(clsCommonFunction.objPage23), New ICFMR_Page23(setwidth(), setheight()))
         Sub_ShowPage(Lblpage23, "   Schedule J - Medicaid Direct Care Revenue Calculation  [Pg 23]", "ICFMR_Page23", clsCommonFunction.objPage23)
     End Sub
 
     Private Sub Lblpage24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage24.Click
-        clsCommonFunction.objPage24 = If(clsCommonFunction.objPage24, New ICFMR_Page24(setwidth(), setheight()))
+        clsCommonFunction.objPage24 = If(Func_PageIfOpen(clsCommonFunction.objPage24), New ICFMR_Page24(setwidth(), setheight()))
         Sub_ShowPage(Lblpage24, "   Schedule K - Direct Care Floor Limitation Calculation  [Pg 24]", "ICFMR_Page24", clsCommonFunction.objPage24)
     End Sub
 

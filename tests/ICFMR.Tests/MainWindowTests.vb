@@ -274,6 +274,24 @@ Public Class MainWindowTests
         Assert.True(clsCommonFunction.objPage1.Visible)
     End Sub
 
+    ''' <summary>
+    ''' Bring Forward closes the current page; its label then makes it anew.
+    ''' </summary>
+    <Fact>
+    Public Sub APageClosedByBringForwardOpensAgain()
+        Dim strFolder As String = NewFolder("Again Home")
+        frmMain.Show()
+        OpenFromMenu(strFolder)
+        ClickLabel("Lblpage3")
+        Dim frmPage As Form = clsCommonFunction.objPage3
+        Main(Of MenuItem)("MenuItem5").PerformClick()
+        CType(clsCommonFunction.objfrm, Form).Close()
+        Assert.True(frmPage.IsDisposed)
+        ClickLabel("Lblpage3")
+        Assert.NotSame(frmPage, clsCommonFunction.objPage3)
+        Assert.True(clsCommonFunction.objPage3.Visible)
+    End Sub
+
     <Fact>
     Public Sub ReportsAndBackToSchedules()
         Dim strFolder As String = NewFolder("Report Home")
