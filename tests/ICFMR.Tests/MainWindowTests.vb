@@ -107,6 +107,16 @@ Public Class MainWindowTests
         Return Answer(Sub() ReportsMenu().First(Function(m) m.Text = strFolder).PerformClick())
     End Function
 
+    ''' <summary>
+    ''' A new provider folder, opened from the Cost Reports menu of the shown main window.
+    ''' </summary>
+    Private Function OpenNewReport(ByVal strFacility As String) As String
+        Dim strFolder As String = NewFolder(strFacility)
+        frmMain.Show()
+        OpenFromMenu(strFolder)
+        Return strFolder
+    End Function
+
     Private Function DataSource() As String
         Return clsCommonFunction.con.ConnectionString.Replace("\", "/")
     End Function
@@ -252,9 +262,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub ASchedulePageOpensBesideThePanelAndIsReused()
-        Dim strFolder As String = NewFolder("Page Home")
-        frmMain.Show()
-        OpenFromMenu(strFolder)
+        OpenNewReport("Page Home")
         ClickLabel("Lblpage3")
         Dim frmPage As Form = clsCommonFunction.objPage3
         Assert.True(frmPage.Visible)
@@ -279,9 +287,7 @@ Public Class MainWindowTests
     ''' </summary>
     <Fact>
     Public Sub APageClosedByBringForwardOpensAgain()
-        Dim strFolder As String = NewFolder("Again Home")
-        frmMain.Show()
-        OpenFromMenu(strFolder)
+        OpenNewReport("Again Home")
         ClickLabel("Lblpage3")
         Dim frmPage As Form = clsCommonFunction.objPage3
         Main(Of MenuItem)("MenuItem5").PerformClick()
@@ -294,9 +300,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub ReportsAndBackToSchedules()
-        Dim strFolder As String = NewFolder("Report Home")
-        frmMain.Show()
-        OpenFromMenu(strFolder)
+        OpenNewReport("Report Home")
         ClickLabel("Lblpage3")
         Main(Of Button)("cmdReports").PerformClick()
         Dim frmPrint As Form = CType(clsCommonFunction.objfrm, Form)
@@ -312,9 +316,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub EachMenuItemReachesItsForm()
-        Dim strFolder As String = NewFolder("Menu Home")
-        frmMain.Show()
-        OpenFromMenu(strFolder)
+        OpenNewReport("Menu Home")
         Dim lstForms As New List(Of String)
         Dim onForm As Action(Of Form) = Sub(frm)
                                             lstForms.Add(frm.GetType().Name & ":" & String.Join("|", frm.Controls.OfType(Of Label)().Select(Function(l) l.Text)))
@@ -333,9 +335,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub ExitClosesTheReportAndRemovesItsLockFile()
-        Dim strFolder As String = NewFolder("Exit Home")
-        frmMain.Show()
-        OpenFromMenu(strFolder)
+        Dim strFolder As String = OpenNewReport("Exit Home")
         ClickLabel("Lblpage3")
         Dim frmPage As Form = clsCommonFunction.objPage3
         File.WriteAllText(strData & strFolder & "/" & strFolder & ".ldb", "")
