@@ -128,7 +128,7 @@ Public Class ICFMR_Page8
 
     'The below method is used to display the grid in which the required columns are populated. The structure has to be reoved and added.
     ' The gridtext box column is used to display the textbox column and using the table style object the columns are added and the structure is set.
-    ' The formattabletextbox column is used to display the text which is not editable. 
+    ' The columns painted through SetCellFormat display the text, which is not editable. 
     Function Show_EnableGridData()
 
         Try
@@ -167,7 +167,7 @@ Public Class ICFMR_Page8
             Dim DtC As New DataGridTableStyle()
             DtC.MappingName = dsData.Tables(0).TableName
 
-            Dim SrNoColumnStyle As New FormattableTextBoxColumn()
+            Dim SrNoColumnStyle As New DataGridEnableTextBoxColumn(0)
             SrNoColumnStyle.MappingName = "Pg8_SrNo"
             SrNoColumnStyle.HeaderText = "No"
             SrNoColumnStyle.Alignment = HorizontalAlignment.Center
@@ -180,7 +180,7 @@ Public Class ICFMR_Page8
             DtC.AllowSorting = False
 
 
-            Dim DescColumnStyle As New FormattableTextBoxColumn()
+            Dim DescColumnStyle As New DataGridEnableTextBoxColumn(1)
             DescColumnStyle.MappingName = "Pg8_Description"
             DescColumnStyle.HeaderText = "Accounts"
             DescColumnStyle.Alignment = HorizontalAlignment.Center
@@ -1082,6 +1082,8 @@ Public Class ICFMR_Page8
 
     End Function
     Private Sub ValuesChanged()
+        ' A cleared amount on row 5 counts as 0, as the tests below read it as a number.
+        If IsDBNull(DgScheduleC(5, 2)) Then DgScheduleC(5, 2) = 0
         ' Deduction rows are stored already negated, so the subtotals below simply add every row.
         ' A flip happens only when the amount differs from OldCellVal or a digit key was typed
         ' since the last pass.
