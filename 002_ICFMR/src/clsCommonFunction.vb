@@ -3212,7 +3212,12 @@ Public Class clsCommonFunction
         p = System.Diagnostics.Process.GetCurrentProcess
         pID = p.Id
         For n = 0 To ProcessArray.Length - 1
-            pName = ProcessArray(n).ProcessName
+            Try
+                pName = ProcessArray(n).ProcessName
+            Catch ex As InvalidOperationException
+                ' Under Mono the name is read only now, and a process that has ended since has none.
+                pName = ""
+            End Try
             Dim Proc_Id As Integer
             Proc_Id = ProcessArray(n).Id
             If pName = "ICFMR" Then
