@@ -30,7 +30,7 @@ Partial Public Class ICFMR_Mainpage
         If System.AppDomain.CurrentDomain.BaseDirectory.IndexOf("bin") > 0 Then
             diaopenfile.InitialDirectory = System.AppDomain.CurrentDomain.BaseDirectory.Replace("\bin\", "\Data")
         Else
-            diaopenfile.InitialDirectory = System.AppDomain.CurrentDomain.BaseDirectory & "Data"
+            diaopenfile.InitialDirectory = System.AppDomain.CurrentDomain.BaseDirectory & "data"
         End If
 
         diaopenfile.Title = "Please Select ICF/MR Cost Report Folder"
@@ -45,14 +45,14 @@ Partial Public Class ICFMR_Mainpage
             ' Example: "C:\App\Data\Fac01\Info.123" gives strdbname "Fac01.mdb" and strfoldername
             ' "Info.123", so strdbpath becomes "C:\App\Data\Fac01\Fac01.mdb". The database sits
             ' inside the chosen folder and carries the folder's name.
-            farrsplit = strdbpath.Split("\")
+            farrsplit = strdbpath.Split(System.IO.Path.DirectorySeparatorChar)
             lngarr = farrsplit.Length
             strdbname = farrsplit(lngarr - 2) + ".mdb"
 
             strfoldername = farrsplit(lngarr - 1)
             strdbpath = Replace(strdbpath, strfoldername, strdbname)
-            ' CurrentDataFolderName keeps the ".mdb" extension; CurrentDataSelected drops it.
-            clsCommonFunction.CurrentDataFolderName = strdbname
+            ' Both keep the bare folder name, as every other writer does.
+            clsCommonFunction.CurrentDataFolderName = strdbname.Replace(".mdb", "")
 
             clsCommonFunction.CurrentDataSelected = strdbname.Replace(".mdb", "")
 
@@ -70,7 +70,7 @@ Partial Public Class ICFMR_Mainpage
                     ' The picked folder must be a direct subfolder of the starting Data directory.
                     ' Both sides are upper-cased, so case does not matter. A folder reached by
                     ' browsing elsewhere fails here.
-                    If strdirectoryarr(k).ToString.ToUpper & (".MDB") = diaopenfile.InitialDirectory.ToString.ToUpper & ("\") & strdbname.ToString.ToUpper Then
+                    If strdirectoryarr(k).ToString.ToUpper & (".MDB") = diaopenfile.InitialDirectory.ToString.ToUpper & System.IO.Path.DirectorySeparatorChar & strdbname.ToString.ToUpper Then
                         fDirectoryExists = True
                     End If
                 Next
@@ -132,13 +132,12 @@ Partial Public Class ICFMR_Mainpage
 
 
                 strfoldername = diaopenfile.FileName
-                ' InStr compares case-sensitively by default, so the path must contain "Data" with
-                ' this exact casing.
-                If InStr(strfoldername, "Data") > 0 Then
+                ' The path must contain "Data", in any casing.
+                If InStr(strfoldername, "Data", CompareMethod.Text) > 0 Then
                     Dim farrsplit1() As String
                     Dim strdirectoryname1 As String
                     Dim strno As String
-                    farrsplit1 = strfoldername.Split("\")
+                    farrsplit1 = strfoldername.Split(System.IO.Path.DirectorySeparatorChar)
                     strdirectoryname1 = farrsplit1(3)
                     If farrsplit1(2) = "Data" And farrsplit1(3) = strdirectoryname1 And farrsplit1(4) = "AccessDB.mdb" Then
                     End If
@@ -197,8 +196,8 @@ Partial Public Class ICFMR_Mainpage
 
     ''' <summary>
     ''' Places the control 2 pixels below its reference and adds the reference height plus 2 to the
-    ''' running total. Every call hides the up, down and schedules buttons and LblReports, so none
-    ''' of them is visible after a top-down pass.
+    ''' running total. Every call hides the up and schedules buttons and LblReports and shows the
+    ''' down button, so after a top-down pass only the down button is visible.
     ''' </summary>
     Public Function adjustposition(ByVal ctrltoadjust As Control, ByVal ctrlasref As Control) As System.Drawing.Point
         iPanelControlsHeight += ctrlasref.Height + 2
@@ -210,7 +209,7 @@ Partial Public Class ICFMR_Mainpage
         LblReports.Visible = False
         cmdschedules.Visible = False
         cmdUp.Visible = False
-        cmddown.Visible = False
+        cmddown.Visible = True
         cmddown.BackColor = System.Drawing.SystemColors.Control
         ' cmddown goes 60 above the panel bottom and 30 in from the right edge, sized 20 by 20.
         cmddown.Top = Panel1.Height - 60
@@ -340,7 +339,7 @@ Partial Public Class ICFMR_Mainpage
 
         ' An existing page 25 is reused and brought forward; a new one is created only when none
         ' is stored.
-        If Not clsCommonFunction.objPage25 Is Nothing Then
+        If Not Func_PageIfOpen(clsCommonFunction.objPage25) Is Nothing Then
             clsCommonFunction.Page_ShowGridData()
             clsCommonFunction.objPage25.BringToFront()
             clsCommonFunction.ObjMainForm.focus()
@@ -584,7 +583,7 @@ Partial Public Class ICFMR_Mainpage
             clsCommonFunction.objfrmName = "ICFMR_Page11"
 
             ' An existing page 11 is reused and brought forward rather than rebuilt.
-            If Not clsCommonFunction.objPage11 Is Nothing Then
+            If Not Func_PageIfOpen(clsCommonFunction.objPage11) Is Nothing Then
 
                 If clsCommonFunction.objPage11.LastDataSelected <> clsCommonFunction.CurrentDataSelected Then
                 End If
@@ -626,7 +625,7 @@ Partial Public Class ICFMR_Mainpage
             lblclick(Lblpage12)
             clsCommonFunction.objfrmName = "ICFMR_Page12"
             ' An existing page 12 is reused and brought forward rather than rebuilt.
-            If Not clsCommonFunction.objPage12 Is Nothing Then
+            If Not Func_PageIfOpen(clsCommonFunction.objPage12) Is Nothing Then
                 clsCommonFunction.Page_ShowGridData()
                 clsCommonFunction.objPage12.BringToFront()
                 clsCommonFunction.ObjMainForm.focus()
@@ -663,7 +662,7 @@ Partial Public Class ICFMR_Mainpage
             lblclick(Lblpage14)
             clsCommonFunction.objfrmName = "ICFMR_Page14"
             ' An existing page 14 is reused and brought forward rather than rebuilt.
-            If Not clsCommonFunction.objPage14 Is Nothing Then
+            If Not Func_PageIfOpen(clsCommonFunction.objPage14) Is Nothing Then
                 If clsCommonFunction.objPage14.LastDataSelected <> clsCommonFunction.CurrentDataSelected Then
                 End If
                 clsCommonFunction.Page_ShowGridData()
