@@ -7,8 +7,8 @@ Imports System.Data.OleDb
 ''' page's queries into a grid (one tab a table when there are several), or, for a one-row page,
 ''' into one label and box a column; it saves what the user types through an OleDbDataAdapter and
 ''' OleDbCommandBuilder when a grid row is left, when the focus leaves the page and in Deactive;
-''' and it stays read-only while no cost report is open
-''' (clsCommonFunction.DataFileOpen False), as pages 3, 6 and 8 do. A page class says only what
+''' and it stays read-only while no cost report is open (clsCommonFunction.DataFileOpen False), as
+''' pages 3, 6 and 8 do. A page class says only what
 ''' differs: its queries, captions, read-only columns, and whether rows can be added.
 ''' </summary>
 Public Class ICFMR_TablePage
@@ -23,7 +23,7 @@ Public Class ICFMR_TablePage
     ''' table of fixed lines, a column whose name ends in one of mStrReadOnly (the line's number and
     ''' description) is shown and not typed in; in any table, one ending in mStrComputed; one ending
     ''' in mStrHidden is not shown. A grid column is 280 wide for text, 130 for a number, unless
-''' mIntWidths says otherwise.
+    ''' mIntWidths says otherwise.
     ''' </summary>
     Protected mStrQueries() As String
     Protected mStrTabCaptions() As String
