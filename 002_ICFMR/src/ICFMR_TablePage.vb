@@ -8,8 +8,8 @@ Imports System.Data.OleDb
 ''' into one label and box a column; it saves what the user types through an OleDbDataAdapter and
 ''' OleDbCommandBuilder when a grid row is left, when the focus leaves the page and in Deactive;
 ''' and it stays read-only while no cost report is open (clsCommonFunction.DataFileOpen False), as
-''' pages 3, 6 and 8 do. A page class says only what
-''' differs: its queries, captions, read-only columns, and whether rows can be added.
+''' pages 3, 6 and 8 do. A page class says only what differs: its queries, captions, read-only
+''' columns, widths, and whether rows can be added.
 ''' </summary>
 Public Class ICFMR_TablePage
     Inherits System.Windows.Forms.Form
