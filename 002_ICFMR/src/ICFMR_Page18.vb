@@ -52,20 +52,16 @@ Public Class ICFMR_Page18
     End Sub
 
     ''' <summary>
-    ''' Brings the adjustments of schedules A-D up to date: an open schedule page is shown again, the
-    ''' others are written.
+    ''' Brings the adjustments of schedules A-D up to date: they are written, and an open schedule
+    ''' page is shown again.
     ''' </summary>
     Protected Overrides Sub Sub_AfterSave()
-        Dim objPages() As ICFMR_TablePage = {objPage11, objPage12, objPage13, objPage14, objPage16, objPage17}
-        Dim intPages() As Integer = {11, 12, 13, 14, 16, 17}
+        Dim objPages() As Object = {objPage11, objPage12, objPage13, objPage14, objPage15, objPage16, objPage17}
         Dim i As Integer
-        For i = 0 To intPages.Length - 1
-            If objPages(i) Is Nothing Then
-                Sub_PostAdjustments(intPages(i))
-            Else
-                objPages(i).Show_GridData()
-            End If
+        For i = 0 To objPages.Length - 1
+            ' Page 15's own form brings only its miscellaneous lines up to date.
+            If objPages(i) Is Nothing Or i = 4 Then Sub_PostAdjustments(i + 11)
+            If Not objPages(i) Is Nothing Then objPages(i).Show_GridData()
         Next
-        If Not objPage15 Is Nothing Then objPage15.Show_GridData()
     End Sub
 End Class

@@ -494,6 +494,8 @@ Public Class ICFMR_TablePage
         Dim dtAdjustments As DataTable = dsAdjustments.Tables(0)
         ' Both queries hold each line once, in key order.
         For i = 0 To dt.Rows.Count - 1
+            ' Page 15's line 23 holds the totals of its miscellaneous lines, which its form keeps.
+            If intPage = 15 And dt.Rows(i)(strKey) = 23 Then Continue For
             If dtAdjustments.Rows(i)(1).ToString <> dt.Rows(i)(strAdjustments).ToString Then dt.Rows(i)(strAdjustments) = dtAdjustments.Rows(i)(1)
             Sub_SetAllowable(dt.Rows(i), intPage)
         Next
