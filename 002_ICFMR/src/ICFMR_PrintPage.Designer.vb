@@ -220,7 +220,7 @@ Partial Class ICFMR_PrintPage
         'ICFMR_PrintPage
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.AutoSize = True
+        Me.AutoSize = False
         Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.CausesValidation = False
         Me.ClientSize = New System.Drawing.Size(927, 590)

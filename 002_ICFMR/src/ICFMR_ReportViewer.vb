@@ -52,6 +52,7 @@ Public Class ICFMR_ReportViewer
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(792, 566)
         Me.Controls.Add(Me.CrystalReportViewer1)
+        Me.KeyPreview = True
         Me.Name = "ICFMR_ReportViewer"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "ICF/MR Report Viewer"
@@ -69,6 +70,13 @@ Public Class ICFMR_ReportViewer
             Me.Height = objheight
         End If
         CrystalReportViewer1.ReportSource = clsCommonFunction.ObjReport
+    End Sub
+
+    ''' <summary>
+    ''' Escape closes the preview, also where no window manager gives it a title bar.
+    ''' </summary>
+    Private Sub ICFMR_ReportViewer_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+        If e.KeyCode = Keys.Escape Then Me.Close()
     End Sub
 
 End Class

@@ -167,6 +167,7 @@ Public Class ICFMR_TablePage
         Next
         ' Sorting stays off and the grid follows the query's order of lines.
         ts.AllowSorting = False
+        dg.AllowSorting = False
         ts.RowHeadersVisible = blnAddRows
         ts.BackColor = Color.LightYellow
         ts.AlternatingBackColor = Color.LightYellow
