@@ -1,91 +1,46 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Pages 3, 6, 8, 15 and 23 on their own copy of the cost-report template, opened through
 ''' clsCommonFunction.con as the program opens a report, each page shown as its opener shows it.
 ''' </summary>
 Public Class Pages7Tests
-    Implements IDisposable
-
-    Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-    Private ReadOnly mStrFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
-    Private ReadOnly mPages As New List(Of Form)
+    Inherits TestSupport
 
     Public Sub New()
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "AccessDB.mdb"), mStrFile)
-        Sub_OpenReport(mStrFile)
+        OpenNewProvider()
     End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        mPages.ForEach(Sub(f) f.Dispose())
-        clsCommonFunction.con.Close()
-        clsCommonFunction.DataFileOpen = False
-        File.Delete(mStrFile)
-    End Sub
-
-    Private Shared Sub Sub_OpenReport(ByVal strFile As String)
-        clsCommonFunction.con.Close()
-        clsCommonFunction.con.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strFile
-        clsCommonFunction.con.Open()
-        clsCommonFunction.DataFileOpen = True
-    End Sub
-
-    ''' <summary>Runs SQL on the copy directly (seeding or reading), beside the program's connection.</summary>
-    Private Function Func_Sql(ByVal strSql As String) As Object
-        Dim objCon As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & mStrFile)
-        objCon.Open()
-        Func_Sql = New Mono.Data.Sqlite.SqliteCommand(strSql, objCon).ExecuteScalar()
-        objCon.Close()
-    End Function
-
-    Private Function Func_Show(Of T As Form)(ByVal objPage As T) As T
-        mPages.Add(objPage)
-        objPage.Show()
-        Application.DoEvents()
-        Return objPage
-    End Function
-
-    ''' <summary>The editing box of a grid column, typed into by the user.</summary>
-    Private Shared Function Func_Type(ByVal grd As DataGrid, ByVal intCol As Integer, ByVal strText As String) As TextBox
-        Func_Type = CType(grd.TableStyles(0).GridColumnStyles(intCol), DataGridTextBoxColumn).TextBox
-        Func_Type.Modified = True
-        Func_Type.Text = strText
-    End Function
 
     Private Shared Sub Sub_Key(ByVal objPage As Form, ByVal key As Keys)
-        GetType(ICFMR_Page8).GetMethod("ProcessCmdKey", Flags).Invoke(objPage, New Object() {Message.Create(IntPtr.Zero, &H100, IntPtr.Zero, IntPtr.Zero), key})
+        Raise(objPage, "ProcessCmdKey", Message.Create(IntPtr.Zero, &H100, IntPtr.Zero, IntPtr.Zero), key)
     End Sub
 
     <Fact>
     Public Sub Page3_OwnerTypedIntoTheEmptyGridIsSavedAndShownAgain()
-        Dim objPage As ICFMR_Page3 = Func_Show(New ICFMR_Page3(800, 600))
+        Dim objPage As ICFMR_Page3 = Show(New ICFMR_Page3(800, 600))
         Dim txtName As TextBox = CType(objPage.Dgown5.TableStyles(0).GridColumnStyles(0), DataGridTextBoxColumn).TextBox
         ' The first key typed on the new-row line, then the name; leaving the cell saves the row.
-        GetType(TextBox).GetMethod("OnKeyPress", Flags).Invoke(txtName, New Object() {New KeyPressEventArgs("J"c)})
+        Raise(txtName, "OnKeyPress", New KeyPressEventArgs("J"c))
         txtName.Text = "John Smith"
-        objPage.Dgown5.CurrentCell = New DataGridCell(0, 1)
-        Func_Type(objPage.Dgown5, 1, "President")
-        Assert.Equal("John Smith", Func_Sql("select Pg3a_Name from Page3a"))
-        Assert.Equal("President", Func_Sql("select Pg3a_Function from Page3a"))
+        TypeIn(objPage.Dgown5, 0, 1, "President")
+        Assert.Equal("John Smith", Sql("select Pg3a_Name from Page3a"))
+        Assert.Equal("President", Sql("select Pg3a_Function from Page3a"))
 
-        objPage = Func_Show(New ICFMR_Page3(800, 600))
+        objPage = Show(New ICFMR_Page3(800, 600))
         Assert.Equal("John Smith", objPage.Dgown5(0, 0))
     End Sub
 
     <Fact>
     Public Sub Page6_FieldIsSavedWhenLeftAndShownAgain()
-        Dim objPage As ICFMR_Page6 = Func_Show(New ICFMR_Page6(800, 600))
-        objPage.txtAmtFirstMort.Text = "150000"
-        GetType(Control).GetMethod("OnLostFocus", Flags).Invoke(objPage.txtAmtFirstMort, New Object() {EventArgs.Empty})
-        Assert.Equal(150000.0, Func_Sql("select Pg5_FMAmt from Page6"))
+        Dim objPage As ICFMR_Page6 = Show(New ICFMR_Page6(800, 600))
+        TypeAndLeave(objPage.txtAmtFirstMort, "150000")
+        Assert.Equal(150000.0, Sql("select Pg5_FMAmt from Page6"))
 
-        objPage = Func_Show(New ICFMR_Page6(800, 600))
+        objPage = Show(New ICFMR_Page6(800, 600))
         Assert.Equal(150000.0, Val(objPage.txtAmtFirstMort.Text.Replace(",", "")))
     End Sub
 
     <Fact>
     Public Sub Page8_AmountsAreSavedWithTheirSubtotalAndTotal()
-        Dim objPage As ICFMR_Page8 = Func_Show(New ICFMR_Page8(800, 600))
+        Dim objPage As ICFMR_Page8 = Show(New ICFMR_Page8(800, 600))
         objPage.DgScheduleC.CurrentCell = New DataGridCell(1, 2)
         objPage.DgScheduleC(1, 2) = 1000
         Sub_Key(objPage, Keys.Enter)
@@ -94,105 +49,85 @@ Public Class Pages7Tests
         Sub_Key(objPage, Keys.D2)
         objPage.DgScheduleC(5, 2) = 200
         Sub_Key(objPage, Keys.Enter)
-        Assert.Equal(1000.0, Func_Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 2"))
-        Assert.Equal(-200.0, Func_Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 6"))
-        Assert.Equal(800.0, Func_Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 12"))
-        Assert.Equal(800.0, Func_Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 34"))
-    End Sub
-
-    <Fact>
-    Public Sub Page8_ClearedRow5CountsAsZero()
-        Dim objPage As ICFMR_Page8 = Func_Show(New ICFMR_Page8(800, 600))
-        objPage.DgScheduleC(1, 2) = 1000
-        objPage.DgScheduleC.CurrentCell = New DataGridCell(5, 2)
+        Assert.Equal(1000.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 2"))
+        Assert.Equal(-200.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 6"))
+        Assert.Equal(800.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 12"))
+        Assert.Equal(800.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 34"))
+        ' A cleared row 5 counts as 0.
         objPage.DgScheduleC(5, 2) = DBNull.Value
         Sub_Key(objPage, Keys.Enter)
-        Assert.Equal(1000.0, Func_Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 12"))
+        Assert.Equal(1000.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 12"))
     End Sub
 
     ''' <summary>Right-clicks line 9 of page 8 and answers the dialog with strText, by OK or Cancel.</summary>
     Private Sub Sub_Rename(ByVal objPage As ICFMR_Page8, ByVal strText As String, ByVal blnOK As Boolean)
-        Dim tmr As New Timer With {.Interval = 100}
-        AddHandler tmr.Tick, Sub()
-                                 For Each frm As Form In Application.OpenForms
-                                     If TypeOf frm Is ICFMR_UpdateSpecify Then
-                                         tmr.Stop()
-                                         CType(frm, ICFMR_UpdateSpecify).txtSpecify.Text = strText
-                                         If blnOK Then CType(frm, ICFMR_UpdateSpecify).btnOK.PerformClick() Else CType(frm, ICFMR_UpdateSpecify).btnCancel.PerformClick()
-                                         Exit For
-                                     End If
-                                 Next
-                             End Sub
-        tmr.Start()
         objPage.DgScheduleC.CurrentCell = New DataGridCell(10, 1)
-        GetType(ICFMR_Page8).GetMethod("DgScheduleC_MouseUp", Flags).Invoke(objPage, New Object() {objPage.DgScheduleC, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)})
-        tmr.Dispose()
+        Answer(Sub() Raise(objPage, "DgScheduleC_MouseUp", objPage.DgScheduleC, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)),
+               onForm:=Sub(frm)
+                           CType(frm, ICFMR_UpdateSpecify).txtSpecify.Text = strText
+                           If blnOK Then CType(frm, ICFMR_UpdateSpecify).btnOK.PerformClick() Else CType(frm, ICFMR_UpdateSpecify).btnCancel.PerformClick()
+                       End Sub)
     End Sub
 
     <Fact>
     Public Sub Page8_OtherSpecifyIsRenamedThroughTheDialogAndKeptOnCancel()
-        Dim objPage As ICFMR_Page8 = Func_Show(New ICFMR_Page8(800, 600))
+        Dim objPage As ICFMR_Page8 = Show(New ICFMR_Page8(800, 600))
         Sub_Rename(objPage, "Deposits with vendors", True)
-        Assert.Equal("Deposits with vendors", Func_Sql("select Pg8_Description from Page8 where Pg8_Page8_PK = 11"))
+        Assert.Equal("Deposits with vendors", Sql("select Pg8_Description from Page8 where Pg8_Page8_PK = 11"))
         Assert.Equal("Deposits with vendors", objPage.DgScheduleC(10, 1))
         Sub_Rename(objPage, "Not kept", False)
-        Assert.Equal("Deposits with vendors", Func_Sql("select Pg8_Description from Page8 where Pg8_Page8_PK = 11"))
+        Assert.Equal("Deposits with vendors", Sql("select Pg8_Description from Page8 where Pg8_Page8_PK = 11"))
     End Sub
 
     <Fact>
     Public Sub Page15_ExpenseIsSavedAsTypedWithItsAllowableExpense()
-        Func_Sql("update Page15 set Pg15_Adjustments = -50 where Pg15_Page15_PK = 2")
-        Dim objPage As ICFMR_Page15 = Func_Show(New ICFMR_Page15(800, 600))
-        objPage.DgPage15.CurrentCell = New DataGridCell(1, 2)
-        Func_Type(objPage.DgPage15, 2, "1000")
-        Assert.Equal(1000.0, Func_Sql("select Pg15_ExpensePerBooks from Page15 where Pg15_Page15_PK = 2"))
-        Assert.Equal(950.0, Func_Sql("select Pg15_AllowableExpenses from Page15 where Pg15_Page15_PK = 2"))
+        Sql("update Page15 set Pg15_Adjustments = -50 where Pg15_Page15_PK = 2")
+        Dim objPage As ICFMR_Page15 = Show(New ICFMR_Page15(800, 600))
+        TypeIn(objPage.DgPage15, 1, 2, "1000")
+        Assert.Equal(1000.0, Sql("select Pg15_ExpensePerBooks from Page15 where Pg15_Page15_PK = 2"))
+        Assert.Equal(950.0, Sql("select Pg15_AllowableExpenses from Page15 where Pg15_Page15_PK = 2"))
 
-        objPage = Func_Show(New ICFMR_Page15(800, 600))
+        objPage = Show(New ICFMR_Page15(800, 600))
         Assert.Equal(1000.0, objPage.DgPage15(1, 2))
     End Sub
 
     <Fact>
     Public Sub Page15_MiscellaneousTotalsTakeThePage15AdjustmentsOfPage18b()
-        Func_Sql("update Page15 set Pg15_ExpensePerBooks = 500 where Pg15_Page15_PK = 19")
-        Func_Sql("insert into Page18b (Pg18b_PageNo, Pg18b_ScheduleID, Pg18b_Amount) values (15, 19, -100), (15, 20, 40), (14, 19, 999)")
-        Dim objPage As ICFMR_Page15 = Func_Show(New ICFMR_Page15(800, 600))
+        Sql("update Page15 set Pg15_ExpensePerBooks = 500 where Pg15_Page15_PK = 19")
+        Sql("insert into Page18b (Pg18b_PageNo, Pg18b_ScheduleID, Pg18b_Amount) values (15, 19, -100), (15, 20, 40), (14, 19, 999)")
+        Dim objPage As ICFMR_Page15 = Show(New ICFMR_Page15(800, 600))
         Assert.Equal("440", objPage.TextBox4.Text)
-        Assert.Equal(400.0, Func_Sql("select Pg15_AllowableExpenses from Page15 where Pg15_Page15_PK = 19"))
+        Assert.Equal(400.0, Sql("select Pg15_AllowableExpenses from Page15 where Pg15_Page15_PK = 19"))
 
         ' An expense typed on misc line 37b is saved, and leaving it brings the totals and key 23 up to date.
-        objPage.DgMiscPage15.CurrentCell = New DataGridCell(1, 2)
-        Func_Type(objPage.DgMiscPage15, 2, "300")
+        TypeIn(objPage.DgMiscPage15, 1, 2, "300")
         objPage.DgMiscPage15.CurrentCell = New DataGridCell(0, 2)
-        Assert.Equal(800.0, Func_Sql("select Pg15_ExpensePerBooks from Page15 where Pg15_Page15_PK = 23"))
-        Assert.Equal(740.0, Func_Sql("select Pg15_AllowableExpenses from Page15 where Pg15_Page15_PK = 23"))
+        Assert.Equal(800.0, Sql("select Pg15_ExpensePerBooks from Page15 where Pg15_Page15_PK = 23"))
+        Assert.Equal(740.0, Sql("select Pg15_AllowableExpenses from Page15 where Pg15_Page15_PK = 23"))
         Assert.Equal(740.0, objPage.DgPage15(18, 4))
     End Sub
 
     <Fact>
     Public Sub Page23_FigureIsSavedAndShownAgain()
-        Dim objPage As ICFMR_Page23 = Func_Show(New ICFMR_Page23(800, 600))
+        Dim objPage As ICFMR_Page23 = Show(New ICFMR_Page23(800, 600))
         objPage.txtPervInt.Text = "10"
-        Assert.Equal(10.0, Func_Sql("select Pg23_Intermittent from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 1"))
+        Assert.Equal(10.0, Sql("select Pg23_Intermittent from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 1"))
 
-        objPage = Func_Show(New ICFMR_Page23(800, 600))
+        objPage = Show(New ICFMR_Page23(800, 600))
         Assert.Equal("10", objPage.txtPervInt.Text)
         Assert.Equal("77.79", objPage.txtDirectRateInt.Text)
     End Sub
 
     <Fact>
     Public Sub Page23_ShowsTheOtherReportOnceItIsOpened()
-        Dim strOther As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
-        File.Copy(mStrFile, strOther)
-        Dim objPage As ICFMR_Page23 = Func_Show(New ICFMR_Page23(800, 600))
+        Dim strOther As String = NewProvider()
+        Dim objPage As ICFMR_Page23 = Show(New ICFMR_Page23(800, 600))
         objPage.txtPervInt.Text = "10"
         clsCommonFunction.objPage23 = objPage
         clsCommonFunction.objfrmName = "ICFMR_Page23"
-        Sub_OpenReport(strOther)
+        OpenReport(strOther)
         clsCommonFunction.FetchAndLoadData()
         clsCommonFunction.objPage23 = Nothing
         Assert.Equal(0.0, Val(objPage.txtPervInt.Text))
-        Sub_OpenReport(mStrFile)
-        File.Delete(strOther)
     End Sub
 End Class

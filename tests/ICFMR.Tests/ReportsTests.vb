@@ -1,9 +1,7 @@
 Imports System.Linq
-Imports System.Reflection
 Imports System.Text
 Imports System.Text.RegularExpressions
 Imports iTextSharp.text.pdf
-Imports Mono.Data.Sqlite
 Imports CrystalDecisions.CrystalReports.Engine
 
 ''' <summary>
@@ -11,91 +9,48 @@ Imports CrystalDecisions.CrystalReports.Engine
 ''' on a copy of the cost-report template holding a few figures on every page.
 ''' </summary>
 Public Class ReportsTests
-    Implements IDisposable
+    Inherits TestSupport
 
     ''' <summary>
-    ''' The program exports to its base directory &amp; "Reports\Temp\"; under the test runner the base directory
-    ''' has no closing "/", so the pages go to tests-outReports/Temp/ beside tests-out/.
+    ''' The program exports to its base directory &amp; "Reports\Temp\", so the pages go to tests-outReports/Temp/.
     ''' </summary>
-    Private ReadOnly mStrBase As String = AppDomain.CurrentDomain.BaseDirectory
-    Private ReadOnly mStrTemp As String = mStrBase & "Reports/Temp/"
-    Private ReadOnly mStrDb As String = Path.Combine(mStrBase, "data", "ReportsTests.mdb")
+    Private ReadOnly mStrTemp As String = strBase & "Reports/Temp/"
 
     Public Sub New()
         Directory.CreateDirectory(mStrTemp)
-        File.Copy(Path.Combine(mStrBase, "data", "AccessDB.mdb"), mStrDb, True)
-        Execute("UPDATE Page1 SET Pg1_FacilityName = 'Maple House', Pg1_ICFMRVendorNo = 'V4711', " &
-                "Pg1_PeriodForm = '2007-07-01 00:00:00', Pg1_PeriodTo = '2008-06-30 00:00:00';" &
-                "UPDATE Page2 SET Pg2_LicencedCapAtEnd = 12, Pg2_ClientsInFacilityAtEnd = 11, Pg2_MedicaidClientDays = 3650, Pg2_TotClientDaysPaidAndPayable = 365;" &
-                "INSERT INTO Page3a (Pg3a_Name, Pg3a_Function) VALUES ('AnnOwner', 'President');" &
-                "INSERT INTO Page3b (Pg3b_TypeOfChange) VALUES ('Merger');" &
-                "INSERT INTO Page3c (Pg3c_OwnerOfLeasedAssets, Pg3c_MonthlyPayments) VALUES ('LeaseCo', 900);" &
-                "INSERT INTO Page4a (Pg4a_Name, Pg4a_Amount) VALUES ('AcmeSupply', 4200);" &
-                "INSERT INTO Page4b (Pg4b_Name, Pg4b_Facility) VALUES ('AnnOwner', 'OakHouse');" &
-                "UPDATE Page5 SET Pg5_AdministratorName = 'BobAdmin';" &
-                "INSERT INTO Page6 (Pg5_NoOfVehiclesOwnedOrLeased, Pg5_Others_Desc) VALUES (3, 'Respite');" &
-                "UPDATE Page7 SET Pg7_HoursPaid = 4160 WHERE Pg7_Page7_PK = 1;" &
-                "UPDATE Page8 SET Pg8_BalanceSheetAmt = 123456 WHERE Pg8_Page8_PK = 34;" &
-                "UPDATE Page9 SET Pg9_BalanceSheetAmt = 654321 WHERE Pg9_Page9_PK = 26;" &
-                "UPDATE Page10 SET Pg10_Amount = 50000 WHERE Pg10_Page10_PK = 2;" &
-                "INSERT INTO Page10Misc (Pg10Misc_Description, Pg10Misc_Amount) VALUES ('Recycling', 75);" &
-                "UPDATE Page11 SET Pg11_ExpensePerBooks = 36500, Pg11_Adjustments = 100.4, Pg11_AllowableExpenses = 36500 WHERE Pg11_Page11_PK = 2;" &
-                "UPDATE Page12 SET Pg12_ExpensePerBooks = 1250, Pg12_Adjustments = 100.4, Pg12_AllowableExpenses = 1250 WHERE Pg12_Page12_PK IN (1, 2);" &
-                "UPDATE Page13 SET Pg13_ExpensePerBooks = 730, Pg13_AllowableExpenses = 730 WHERE Pg13_Page13_PK = 13;" &
-                "UPDATE Page14 SET Pg14_ExpensePerBooks = 365, Pg14_Adjustments = 100.4, Pg14_AllowableExpenses = 365 WHERE Pg14_Page14_PK = 13;" &
-                "UPDATE Page15 SET Pg15_ExpensePerBooks = 100, Pg15_Adjustments = 100.4, Pg15_AllowableExpenses = 100 WHERE Pg15_Page15_PK = 16;" &
-                "UPDATE Page16 SET Pg16_ExpensePerBooks = 275, Pg16_Adjustments = 100.4, Pg16_AllowableExpenses = 275 WHERE Pg16_Page16_PK = 1;" &
-                "UPDATE Page17 SET Pg17_ExpensePerBooks = 7300, Pg17_AllowableExpenses = 7300 WHERE Pg17_Page17_PK = 2;" &
-                "UPDATE Page18a SET Pg18a_Amount = 250 WHERE Pg18a_Page18a_PK = 1;" &
-                "INSERT INTO Page18b (Pg18b_PageNo, Pg18b_ScheduleID, Pg18b_Schedule, Pg18b_SchedLineRef, Pg18b_Explanation, Pg18b_Amount) VALUES (11, 2, 'A', '1', 'BonusAccrual', -500);" &
-                "INSERT INTO Page20 (Pg20_CostCenter, Pg20_AllocationMethod) VALUES ('Dietary', 'MealsServed');" &
-                "INSERT INTO Page21 (Pg21_CostCenter, Pg21_AllocationMethod) VALUES ('DayProgram', 'HoursAttended');" &
-                "INSERT INTO Page22 (Pg22_Description, Pg22_Cost) VALUES ('Van', 30000);" &
-                "INSERT INTO Page23 (Pg23_refGroupNo, Pg23_RefLineNo, Pg23_Intermittent, Pg23_Total) VALUES (1, 1, 12.5, 21.5), (1, 2, 3.25, 7.75);" &
-                "UPDATE Page24 SET Pg24_Amount = 88.5 WHERE Pg24_Page24_PK = 1;" &
-                "UPDATE Page25 SET Pg25_OfficerName = 'CarolOfficer';")
-        clsCommonFunction.con.Close()
-        clsCommonFunction.con.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & mStrDb
-        clsCommonFunction.con.Open()
+        OpenNewProvider()
+        Sql("UPDATE Page1 SET Pg1_FacilityName = 'Maple House', Pg1_ICFMRVendorNo = 'V4711', " &
+            "Pg1_PeriodForm = '2007-07-01 00:00:00', Pg1_PeriodTo = '2008-06-30 00:00:00';" &
+            "UPDATE Page2 SET Pg2_LicencedCapAtEnd = 12, Pg2_ClientsInFacilityAtEnd = 11, Pg2_MedicaidClientDays = 3650, Pg2_TotClientDaysPaidAndPayable = 365;" &
+            "INSERT INTO Page3a (Pg3a_Name, Pg3a_Function) VALUES ('AnnOwner', 'President');" &
+            "INSERT INTO Page3b (Pg3b_TypeOfChange) VALUES ('Merger');" &
+            "INSERT INTO Page3c (Pg3c_OwnerOfLeasedAssets, Pg3c_MonthlyPayments) VALUES ('LeaseCo', 900);" &
+            "INSERT INTO Page4a (Pg4a_Name, Pg4a_Amount) VALUES ('AcmeSupply', 4200);" &
+            "INSERT INTO Page4b (Pg4b_Name, Pg4b_Facility) VALUES ('AnnOwner', 'OakHouse');" &
+            "UPDATE Page5 SET Pg5_AdministratorName = 'BobAdmin';" &
+            "INSERT INTO Page6 (Pg5_NoOfVehiclesOwnedOrLeased, Pg5_Others_Desc) VALUES (3, 'Respite');" &
+            "UPDATE Page7 SET Pg7_HoursPaid = 4160 WHERE Pg7_Page7_PK = 1;" &
+            "UPDATE Page8 SET Pg8_BalanceSheetAmt = 123456 WHERE Pg8_Page8_PK = 34;" &
+            "UPDATE Page9 SET Pg9_BalanceSheetAmt = 654321 WHERE Pg9_Page9_PK = 26;" &
+            "UPDATE Page10 SET Pg10_Amount = 50000 WHERE Pg10_Page10_PK = 2;" &
+            "INSERT INTO Page10Misc (Pg10Misc_Description, Pg10Misc_Amount) VALUES ('Recycling', 75);" &
+            "UPDATE Page11 SET Pg11_ExpensePerBooks = 36500, Pg11_Adjustments = 100.4, Pg11_AllowableExpenses = 36500 WHERE Pg11_Page11_PK = 2;" &
+            "UPDATE Page12 SET Pg12_ExpensePerBooks = 1250, Pg12_Adjustments = 100.4, Pg12_AllowableExpenses = 1250 WHERE Pg12_Page12_PK IN (1, 2);" &
+            "UPDATE Page13 SET Pg13_ExpensePerBooks = 730, Pg13_AllowableExpenses = 730 WHERE Pg13_Page13_PK = 13;" &
+            "UPDATE Page14 SET Pg14_ExpensePerBooks = 365, Pg14_Adjustments = 100.4, Pg14_AllowableExpenses = 365 WHERE Pg14_Page14_PK = 13;" &
+            "UPDATE Page15 SET Pg15_ExpensePerBooks = 100, Pg15_Adjustments = 100.4, Pg15_AllowableExpenses = 100 WHERE Pg15_Page15_PK = 16;" &
+            "UPDATE Page16 SET Pg16_ExpensePerBooks = 275, Pg16_Adjustments = 100.4, Pg16_AllowableExpenses = 275 WHERE Pg16_Page16_PK = 1;" &
+            "UPDATE Page17 SET Pg17_ExpensePerBooks = 7300, Pg17_AllowableExpenses = 7300 WHERE Pg17_Page17_PK = 2;" &
+            "UPDATE Page18a SET Pg18a_Amount = 250 WHERE Pg18a_Page18a_PK = 1;" &
+            "INSERT INTO Page18b (Pg18b_PageNo, Pg18b_ScheduleID, Pg18b_Schedule, Pg18b_SchedLineRef, Pg18b_Explanation, Pg18b_Amount) VALUES (11, 2, 'A', '1', 'BonusAccrual', -500);" &
+            "INSERT INTO Page20 (Pg20_CostCenter, Pg20_AllocationMethod) VALUES ('Dietary', 'MealsServed');" &
+            "INSERT INTO Page21 (Pg21_CostCenter, Pg21_AllocationMethod) VALUES ('DayProgram', 'HoursAttended');" &
+            "INSERT INTO Page22 (Pg22_Description, Pg22_Cost) VALUES ('Van', 30000);" &
+            "INSERT INTO Page23 (Pg23_refGroupNo, Pg23_RefLineNo, Pg23_Intermittent, Pg23_Total) VALUES (1, 1, 12.5, 21.5), (1, 2, 3.25, 7.75);" &
+            "UPDATE Page24 SET Pg24_Amount = 88.5 WHERE Pg24_Page24_PK = 1;" &
+            "UPDATE Page25 SET Pg25_OfficerName = 'CarolOfficer';")
         clsCommonFunction.BlnAccessBlankDB = False
-        clsCommonFunction.DataFileOpen = True
     End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        clsCommonFunction.con.Close()
-        SqliteConnection.ClearAllPools()
-        File.Delete(mStrDb)
-    End Sub
-
-    Private Sub Execute(ByVal strSql As String)
-        Using objConnection As New SqliteConnection("Data Source=" & mStrDb)
-            objConnection.Open()
-            Using objCommand As New SqliteCommand(strSql, objConnection)
-                objCommand.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' Runs the action; each dialog it opens (a message, the viewer, the print dialog) is read, then accepted or
-    ''' closed from a timer. Returns "caption: text" of each.
-    ''' </summary>
-    Private Shared Function Dialogs(ByVal action As Action) As List(Of String)
-        Dim lstSeen As New List(Of String)
-        Using objTimer As New Timer With {.Interval = 100}
-            AddHandler objTimer.Tick,
-                Sub()
-                    For Each objForm As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
-                        Dim objField As FieldInfo = objForm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                        lstSeen.Add(objForm.Text & ": " & If(objField Is Nothing, String.Join(" ", objForm.Controls.Cast(Of Control)().Select(Function(c) c.Text)), CStr(objField.GetValue(objForm))))
-                        If objForm.AcceptButton IsNot Nothing Then objForm.AcceptButton.PerformClick() Else objForm.Close()
-                    Next
-                End Sub
-            objTimer.Start()
-            action()
-        End Using
-        Return lstSeen
-    End Function
 
     ''' <summary>
     ''' The text that each page of a PDF file draws (the merged file's pages draw the imported pages).
@@ -129,18 +84,18 @@ Public Class ReportsTests
         Using frmPrint As New ICFMR_PrintPage(800, 600)
             frmPrint.Show()
             CType(frmPrint.Controls.Find(strOption, True)(0), RadioButton).Checked = True
-            CType(frmPrint.Controls.Find("c2", True)(0), CheckBox).Checked = blnBlank
+            frmPrint.c2.Checked = blnBlank
             For Each intIndex As Integer In intIndexes
-                CType(frmPrint.Controls.Find("ListBox1", True)(0), ListBox).SetSelected(intIndex, True)
+                frmPrint.ListBox1.SetSelected(intIndex, True)
             Next
-            Return Dialogs(AddressOf CType(frmPrint.Controls.Find("Button2", True)(0), Button).PerformClick)
+            Return Answer(AddressOf frmPrint.Button2.PerformClick)
         End Using
     End Function
 
     <Fact>
     Public Sub MergedPdfShowsEachPagesHeaderFooterAndRows()
         Dim strMerged As String = mStrTemp & "Merged.pdf"
-        Assert.Empty(Dialogs(
+        Assert.Empty(Answer(
             Sub()
                 clsCommonFunction.mStrReportPath = ""
                 For intIndex As Integer = 0 To 25
@@ -177,10 +132,10 @@ Public Class ReportsTests
     <InlineData("Print")>
     <InlineData("PrintDialog")>
     Public Sub PrintWritesThePageToThePrinter(ByVal strType As String)
-        Dim strPrinted As String = Path.Combine(mStrBase, "Printed")
+        Dim strPrinted As String = Path.Combine(strBase, "Printed")
         Directory.CreateDirectory(strPrinted)
         Dim strBefore As String() = Directory.GetFiles(strPrinted)
-        Dim lstSeen As List(Of String) = Dialogs(Sub() clsCommonFunction.Sub_ShowReport(1, strType))
+        Dim lstSeen As List(Of String) = Answer(Sub() clsCommonFunction.Sub_ShowReport(1, strType))
         Dim strFile As String = Directory.GetFiles(strPrinted).Except(strBefore).Single()
         Assert.StartsWith("ICFMR_Rpt_Page2_", Path.GetFileName(strFile))
         Assert.Contains("Maple House", String.Concat(PageTexts(strFile)))
@@ -190,7 +145,7 @@ Public Class ReportsTests
 
     <Fact>
     Public Sub PreviewShowsTheReportInTheViewer()
-        Dim lstSeen As List(Of String) = Dialogs(Sub() clsCommonFunction.Sub_ShowReport(24, "Show"))
+        Dim lstSeen As List(Of String) = Answer(Sub() clsCommonFunction.Sub_ShowReport(24, "Show"))
         Assert.StartsWith("ICF/MR Report Viewer: ", Assert.Single(lstSeen))
         Assert.Contains("CarolOfficer", lstSeen(0))
         Assert.Null(clsCommonFunction.ObjReport)
@@ -198,7 +153,7 @@ Public Class ReportsTests
 
     <Fact>
     Public Sub BlankSchedulesCarryNoProviderData()
-        Dim strPrinted As String = Path.Combine(mStrBase, "Printed")
+        Dim strPrinted As String = Path.Combine(strBase, "Printed")
         Directory.CreateDirectory(strPrinted)
         Dim strBefore As String() = Directory.GetFiles(strPrinted)
         Dim strReport As String = clsCommonFunction.con.ConnectionString
@@ -221,7 +176,7 @@ Public Class ReportsTests
     <InlineData(False, False, "ReportHeaderSection3 ReportHeaderSection4 Section2 DetailSection2 Section4")>
     <InlineData(False, True, "ReportHeaderSection2 ReportHeaderSection4 Section2 DetailSection2 Section4")>
     Public Sub Page4SectionsFollowTheFirstAnswerAndBlankMode(ByVal blnYes As Boolean, ByVal blnBlank As Boolean, ByVal strSuppressed As String)
-        Execute("UPDATE Page4 SET Pg4_YesNo = " & If(blnYes, 1, 0) & " WHERE Pg4_Page4_PK = 1")
+        Sql("UPDATE Page4 SET Pg4_YesNo = " & If(blnYes, 1, 0) & " WHERE Pg4_Page4_PK = 1")
         clsCommonFunction.BlnAccessBlankDB = blnBlank
         clsCommonFunction.Sub_BindReport(3)
         For Each strSection As String In {"ReportHeaderSection2", "ReportHeaderSection3", "ReportHeaderSection4", "Section2", "DetailSection2", "Section4"}
@@ -236,7 +191,7 @@ Public Class ReportsTests
         clsCommonFunction.Sub_BindReport(18)
         Assert.Equal({"39,000", "365", "$106.85", "$2", "740", "$2.03", "$20", "$130.88"},
                      {Text("txtA1"), Text("txtA2"), Text("txtA3"), Text("txtB3"), Text("txtC1"), Text("txtC3"), Text("txtD3"), Text("txtD4")})
-        Execute("UPDATE Page2 SET Pg2_TotClientDaysPaidAndPayable = 0")
+        Sql("UPDATE Page2 SET Pg2_TotClientDaysPaidAndPayable = 0")
         clsCommonFunction.Sub_BindReport(18)
         Assert.Equal({"$0", "$0", "$0", "$0"}, {Text("txtA3"), Text("txtB3"), Text("txtC3"), Text("txtD3")})
     End Sub
@@ -246,24 +201,24 @@ Public Class ReportsTests
     <InlineData(15, "$(1)")>
     Public Sub Page12And16AdjustmentTotalsKeepTheCents(ByVal intIndex As Integer, ByVal strTotal As String)
         ' -0.4 on each of three lines: -1.2 in all, not 0 as whole-number running sums give.
-        Execute("UPDATE Page11 SET Pg11_Adjustments = -0.4 WHERE Pg11_Page11_PK = 2; UPDATE Page12 SET Pg12_Adjustments = -0.4 WHERE Pg12_Page12_PK IN (1, 2);" &
-                "UPDATE Page14 SET Pg14_Adjustments = -0.4 WHERE Pg14_Page14_PK = 13; UPDATE Page15 SET Pg15_Adjustments = -0.4 WHERE Pg15_Page15_PK = 16;" &
-                "UPDATE Page16 SET Pg16_Adjustments = -0.4 WHERE Pg16_Page16_PK = 1")
+        Sql("UPDATE Page11 SET Pg11_Adjustments = -0.4 WHERE Pg11_Page11_PK = 2; UPDATE Page12 SET Pg12_Adjustments = -0.4 WHERE Pg12_Page12_PK IN (1, 2);" &
+            "UPDATE Page14 SET Pg14_Adjustments = -0.4 WHERE Pg14_Page14_PK = 13; UPDATE Page15 SET Pg15_Adjustments = -0.4 WHERE Pg15_Page15_PK = 16;" &
+            "UPDATE Page16 SET Pg16_Adjustments = -0.4 WHERE Pg16_Page16_PK = 1")
         clsCommonFunction.Sub_BindReport(intIndex)
         Assert.Equal(strTotal, Text("txtTotAdjustments"))
     End Sub
 
     <Fact>
     Public Sub Page23WithoutItsTableShowsTheRunnersMessageAndStillExports()
-        Execute("DROP TABLE Page23")
-        Dim lstSeen As List(Of String) = Dialogs(Sub() clsCommonFunction.Sub_ShowReport(22, "Merge"))
+        Sql("DROP TABLE Page23")
+        Dim lstSeen As List(Of String) = Answer(Sub() clsCommonFunction.Sub_ShowReport(22, "Merge"))
         Assert.Equal(2, lstSeen.Count)
         Assert.All(lstSeen, Sub(s) Assert.Contains("ERROR Page23ReportRunner::FillReport Could not fill report", s))
         Assert.Contains("Page 23", String.Concat(PageTexts(mStrTemp & "Page23.pdf")))
     End Sub
 
     <Theory>
-    <InlineData(False, 0, "Warning: You must have an active cost report to print report!")>
+    <InlineData(False, 0, "You must have an active cost report to print report!")>
     <InlineData(True, -1, "")>
     Public Sub PrintWithNoReportOpenOrNoPageSelectedGivesTheCodesMessage(ByVal blnOpen As Boolean, ByVal intIndex As Integer, ByVal strMessage As String)
         clsCommonFunction.DataFileOpen = blnOpen

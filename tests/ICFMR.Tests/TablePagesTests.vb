@@ -3,40 +3,14 @@
 ''' cost-report template opened through clsCommonFunction.con as the program opens a report.
 ''' </summary>
 Public Class TablePagesTests
-    Implements IDisposable
+    Inherits TestSupport
 
-    Private ReadOnly mStrFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
-    Private ReadOnly mPages As New List(Of Form)
+    Private ReadOnly mStrFolder As String = OpenNewProvider()
 
-    Public Sub New()
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "AccessDB.mdb"), mStrFile)
-        Sub_OpenReport()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each objPage As Form In mPages
-            objPage.Dispose()
-        Next
+    Public Overrides Sub Dispose()
         clsCommonFunction.objPage16 = Nothing
-        clsCommonFunction.con.Close()
-        clsCommonFunction.DataFileOpen = False
-        File.Delete(mStrFile)
+        MyBase.Dispose()
     End Sub
-
-    ''' <summary>Opens the copy (again) as the program's cost report.</summary>
-    Private Sub Sub_OpenReport()
-        clsCommonFunction.con.Close()
-        clsCommonFunction.con.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & mStrFile
-        clsCommonFunction.con.Open()
-        clsCommonFunction.DataFileOpen = True
-    End Sub
-
-    Private Function Func_Show(Of T As Form)(ByVal objPage As T) As T
-        mPages.Add(objPage)
-        objPage.Show()
-        Application.DoEvents()
-        Return objPage
-    End Function
 
     Private Shared Function Func_Find(Of T As Control)(ByVal ctlParent As Control, Optional ByVal strTag As String = Nothing) As T
         For Each ctl As Control In ctlParent.Controls
@@ -47,31 +21,15 @@ Public Class TablePagesTests
         Return Nothing
     End Function
 
-    ''' <summary>Puts the cell in edit and types the text into its box, not yet committed.</summary>
-    Private Shared Sub Sub_Type(ByVal dg As DataGrid, ByVal intRow As Integer, ByVal intCol As Integer, ByVal strText As String)
-        dg.Focus()
-        dg.CurrentCell = New DataGridCell(intRow, intCol)
-        Application.DoEvents()
-        CType(dg.TableStyles(0).GridColumnStyles(intCol), DataGridTextBoxColumn).TextBox.Text = strText
-    End Sub
-
-    ''' <summary>Reads a value from the file itself.</summary>
-    Private Function Func_Value(ByVal strSql As String) As Object
-        Using conFile As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & mStrFile)
-            conFile.Open()
-            Return New Mono.Data.Sqlite.SqliteCommand(strSql, conFile).ExecuteScalar()
-        End Using
-    End Function
-
     <Fact>
     Public Sub GridPageSavesTheCellLeftAndShowsItWhenTheReportIsOpenedAgain()
-        Dim dg As DataGrid = Func_Find(Of DataGrid)(Func_Show(New ICFMR_Page9(800, 600)))
+        Dim dg As DataGrid = Func_Find(Of DataGrid)(Show(New ICFMR_Page9(800, 600)))
         ' Line 31, accounts payable: grid row 1, the balance sheet amount in column 2.
-        Sub_Type(dg, 1, 2, "1234")
+        TypeIn(dg, 1, 2, "1234")
         dg.CurrentCell = New DataGridCell(2, 2)
 
-        Sub_OpenReport()
-        clsCommonFunction.objPage9 = Func_Show(New ICFMR_Page9(800, 600))
+        OpenReport(mStrFolder)
+        clsCommonFunction.objPage9 = Show(New ICFMR_Page9(800, 600))
         clsCommonFunction.objfrmName = "ICFMR_Page9"
         clsCommonFunction.Page_ShowGridData()
 
@@ -81,68 +39,58 @@ Public Class TablePagesTests
 
     <Fact>
     Public Sub OneRowPageSavesItsBoxesAndShowsThemWhenTheReportIsOpenedAgain()
-        Dim objPage As ICFMR_Page2 = Func_Show(New ICFMR_Page2(800, 600))
+        Dim objPage As ICFMR_Page2 = Show(New ICFMR_Page2(800, 600))
         Func_Find(Of TextBox)(objPage, "Pg2_TotClientDaysPaidAndPayable").Text = "36,500"
         objPage.Deactive()
 
-        Sub_OpenReport()
-        objPage = Func_Show(New ICFMR_Page2(800, 600))
+        OpenReport(mStrFolder)
+        objPage = Show(New ICFMR_Page2(800, 600))
 
         Assert.Equal("36500", Func_Find(Of TextBox)(objPage, "Pg2_TotClientDaysPaidAndPayable").Text)
     End Sub
 
     <Fact>
-    Public Sub PageSavesTheCellBeingTypedWhenTheMainWindowTakesTheFocus()
-        Dim frmMain As Form = Func_Show(New Form())
-        Dim objPage As New ICFMR_Page12(800, 600)
+    Public Sub PageSavesTheCellBeingTypedAndItsAllowableExpensesWhenTheMainWindowTakesTheFocus()
+        Dim frmMain As Form = Show(New Form())
+        Dim objPage As New ICFMR_Page11(800, 600)
         objPage.Owner = frmMain
-        Func_Show(objPage)
-        ' Line 13, payroll taxes: grid row 0, expenses per books in column 2.
-        Sub_Type(Func_Find(Of DataGrid)(objPage), 0, 2, "777")
+        Show(objPage)
+        ' Line 1, QMRP: grid row 1, expenses per books in column 2.
+        TypeIn(Func_Find(Of DataGrid)(objPage), 1, 2, "5000")
         frmMain.Focus()
         Application.DoEvents()
 
-        Assert.Equal(777.0, CDbl(Func_Value("Select Pg12_ExpensePerBooks from Page12 where Pg12_Page12_PK = 1")))
-    End Sub
-
-    <Fact>
-    Public Sub DeactiveSavesTheCellBeingTypedAndItsAllowableExpenses()
-        Dim objPage As ICFMR_Page11 = Func_Show(New ICFMR_Page11(800, 600))
-        ' Line 1, QMRP: grid row 1, expenses per books in column 2.
-        Sub_Type(Func_Find(Of DataGrid)(objPage), 1, 2, "5000")
-        objPage.Deactive()
-
-        Assert.Equal(5000.0, CDbl(Func_Value("Select Pg11_ExpensePerBooks from Page11 where Pg11_Page11_PK = 2")))
-        Assert.Equal(5000.0, CDbl(Func_Value("Select Pg11_AllowableExpenses from Page11 where Pg11_Page11_PK = 2")))
+        Assert.Equal(5000.0, CDbl(Sql("Select Pg11_ExpensePerBooks from Page11 where Pg11_Page11_PK = 2")))
+        Assert.Equal(5000.0, CDbl(Sql("Select Pg11_AllowableExpenses from Page11 where Pg11_Page11_PK = 2")))
     End Sub
 
     <Fact>
     Public Sub RowTypedIntoTheEmptyLastRowIsSavedOnDownToTheNewEmptyRowBelow()
-        Dim dg As DataGrid = Func_Find(Of DataGrid)(Func_Show(New ICFMR_Page22(800, 600)))
+        Dim dg As DataGrid = Func_Find(Of DataGrid)(Show(New ICFMR_Page22(800, 600)))
         ' Description in column 0, cost in column 2; the cursor is in the empty row already.
         dg.CurrentCell = New DataGridCell(0, 2)
-        Sub_Type(dg, 0, 0, "Van")
+        TypeIn(dg, 0, 0, "Van")
         dg.CurrentCell = New DataGridCell(0, 2)
         Application.DoEvents()
         ' The new empty row is there for the Down key to reach.
         Assert.Equal(2, CType(dg.DataSource, DataView).Count)
-        Sub_Type(dg, 0, 2, "30000")
+        TypeIn(dg, 0, 2, "30000")
         dg.CurrentCell = New DataGridCell(1, 2)
         Application.DoEvents()
 
-        Assert.Equal("Van", Func_Value("Select Pg22_Description from Page22"))
-        Assert.Equal(30000.0, CDbl(Func_Value("Select Pg22_Cost from Page22")))
+        Assert.Equal("Van", Sql("Select Pg22_Description from Page22"))
+        Assert.Equal(30000.0, CDbl(Sql("Select Pg22_Cost from Page22")))
     End Sub
 
     <Fact>
     Public Sub Page18AdjustmentShowsInTheScheduleLineItsTotalsAndTheTableTheReportReads()
-        clsCommonFunction.objPage16 = Func_Show(New ICFMR_Page16(800, 600))
+        clsCommonFunction.objPage16 = Show(New ICFMR_Page16(800, 600))
         Dim dg16 As DataGrid = Func_Find(Of DataGrid)(clsCommonFunction.objPage16)
         ' Line 38: grid row 0; expenses in column 2, adjustments in 3, allowable expenses in 4.
-        Sub_Type(dg16, 0, 2, "1000")
+        TypeIn(dg16, 0, 2, "1000")
         clsCommonFunction.objPage16.Deactive()
 
-        Dim objPage18 As ICFMR_Page18 = Func_Show(New ICFMR_Page18(800, 600))
+        Dim objPage18 As ICFMR_Page18 = Show(New ICFMR_Page18(800, 600))
         Dim dv As DataView = CType(Func_Find(Of DataGrid)(objPage18).DataSource, DataView)
         ' The user types into the empty row at the end.
         Dim drv As DataRowView = dv(dv.Count - 1)
@@ -158,8 +106,21 @@ Public Class TablePagesTests
         Assert.Equal(-400.0, CDbl(dg16(0, 3)))
         Assert.Equal(600.0, CDbl(dg16(0, 4)))
         Assert.Equal("-400", clsCommonFunction.objPage16.Controls.Find("txtTotAdjustments", True)(0).Text)
-        Assert.Equal(-400.0, CDbl(Func_Value("Select Pg16_Adjustments from Page16 where Pg16_Page16_PK = 1")))
-        Assert.Equal("C", Func_Value("Select Pg18b_Schedule from Page18b"))
+        Assert.Equal(-400.0, CDbl(Sql("Select Pg16_Adjustments from Page16 where Pg16_Page16_PK = 1")))
+        Assert.Equal("C", Sql("Select Pg18b_Schedule from Page18b"))
+
+        ' One to line 21 of page 15, closed, in the empty row that follows, is written into its line, but
+        ' not into line 23, its miscellaneous total, which its own form keeps; page 16 totals schedule C.
+        drv = dv(dv.Count - 1)
+        drv("Pg18b_PageNo") = 15
+        drv("Pg18b_SchedLineRef") = "21"
+        drv("Pg18b_Amount") = -250
+        drv.EndEdit()
+        objPage18.Deactive()
+        Assert.Equal(-250.0, Sql("Select Pg15_Adjustments from Page15 where Pg15_Page15_PK = 2"))
+        Assert.Equal(-250.0, Sql("Select Pg15_AllowableExpenses from Page15 where Pg15_Page15_PK = 2"))
+        Assert.Equal(0.0, Sql("Select Pg15_Adjustments from Page15 where Pg15_Page15_PK = 23"))
+        Assert.Equal("-650", clsCommonFunction.objPage16.Controls.Find("txtTotAdjustments", True)(0).Text)
 
         ' Deleting the adjustment takes it off the line again.
         dv(0).Delete()
@@ -170,9 +131,9 @@ Public Class TablePagesTests
     <Fact>
     Public Sub PagesAreReadOnlyWhileNoReportIsOpen()
         clsCommonFunction.DataFileOpen = False
-        Dim objPage11 As ICFMR_Page11 = Func_Show(New ICFMR_Page11(800, 600))
+        Dim objPage11 As ICFMR_Page11 = Show(New ICFMR_Page11(800, 600))
         Dim dg As DataGrid = Func_Find(Of DataGrid)(objPage11)
-        Dim txtDays As TextBox = Func_Find(Of TextBox)(Func_Show(New ICFMR_Page2(800, 600)), "Pg2_TotClientDaysPaidAndPayable")
+        Dim txtDays As TextBox = Func_Find(Of TextBox)(Show(New ICFMR_Page2(800, 600)), "Pg2_TotClientDaysPaidAndPayable")
 
         ' The lines show, and nothing takes an edit.
         Assert.Equal("QMRP", dg(1, 1))
@@ -181,17 +142,17 @@ Public Class TablePagesTests
         Assert.False(txtDays.Enabled)
         dg(1, 2) = 99
         objPage11.Deactive()
-        Assert.True(IsDBNull(Func_Value("Select Pg11_ExpensePerBooks from Page11 where Pg11_Page11_PK = 2")))
+        Assert.True(IsDBNull(Sql("Select Pg11_ExpensePerBooks from Page11 where Pg11_Page11_PK = 2")))
     End Sub
 
     <Fact>
     Public Sub PageSavesNothingOnceAnotherReportIsOpen()
-        Dim objPage As ICFMR_Page11 = Func_Show(New ICFMR_Page11(800, 600))
-        Sub_Type(Func_Find(Of DataGrid)(objPage), 1, 2, "5000")
+        Dim objPage As ICFMR_Page11 = Show(New ICFMR_Page11(800, 600))
+        TypeIn(Func_Find(Of DataGrid)(objPage), 1, 2, "5000")
         clsCommonFunction.CurrentDataSelected = "7654321_06-30-2006"
         objPage.Deactive()
         clsCommonFunction.CurrentDataSelected = Nothing
 
-        Assert.True(IsDBNull(Func_Value("Select Pg11_ExpensePerBooks from Page11 where Pg11_Page11_PK = 2")))
+        Assert.True(IsDBNull(Sql("Select Pg11_ExpensePerBooks from Page11 where Pg11_Page11_PK = 2")))
     End Sub
 End Class
