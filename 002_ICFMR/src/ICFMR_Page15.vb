@@ -102,10 +102,17 @@ Partial Public Class ICFMR_Page15
     End Sub
 
     ''' <summary>
-    ''' Locks the expense cell on heading rows 0 and 7 and on row 18, the miscellaneous total.
+    ''' The lines that take no expense: headings 1 and 8 (rows 0 and 7) and 23, the miscellaneous
+    ''' total (row 18), which the page computes.
+    ''' </summary>
+    Public Shared ReadOnly IntUntypedKeys() As Integer = {1, 8, 23}
+
+    ''' <summary>
+    ''' Locks the expense cell of the lines that take none.
     ''' </summary>
     Private Sub SetEnableValues(ByVal sender As Object, ByVal e As DataGridEnableEventArgs)
-        e.EnableValue = Not (e.Column = 2 And (e.Row = 0 Or e.Row = 7 Or e.Row = 18))
+        Dim dt As DataTable = DgPage15.DataSource
+        e.EnableValue = Not (e.Column = 2 And e.Row < dt.Rows.Count AndAlso Array.IndexOf(IntUntypedKeys, CInt(dt.Rows(e.Row)(0))) >= 0)
     End Sub
 
     ''' <summary>

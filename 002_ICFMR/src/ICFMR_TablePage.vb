@@ -9,7 +9,7 @@ Imports System.Data.OleDb
 ''' OleDbCommandBuilder when a grid row is left, when the focus leaves the page and in Deactive;
 ''' and it stays read-only while no cost report is open (clsCommonFunction.DataFileOpen False), as
 ''' pages 3, 6 and 8 do. A page class says only what differs: its queries, captions, read-only
-''' columns, widths, and whether rows can be added.
+''' columns, widths, whether rows can be added, and the lines it locks and computes.
 ''' </summary>
 Public Class ICFMR_TablePage
     Inherits System.Windows.Forms.Form
@@ -41,14 +41,27 @@ Public Class ICFMR_TablePage
     ''' adjustments, and its totals show below the grid.
     ''' </summary>
     Protected mIntSchedulePage As Integer
+    ''' <summary>
+    ''' Set by the page class from its own Public Shared list (see Func_UntypedKeys): the keys of
+    ''' the lines of its first table that the user does not type, headings, subtotals and totals.
+    ''' Their cells are greyed and take no edit. Whenever a value of the page changes, when it is
+    ''' shown and before it saves, Sub_Compute gives the lines it computes their values (Sub_SetLine)
+    ''' and the other untyped lines are cleared, so that the page stores what it shows.
+    ''' </summary>
+    Protected mIntUntypedKeys() As Integer = {}
     Dim mAdapters As New List(Of OleDbDataAdapter)
-    Dim mTables As New List(Of DataTable)
+    Protected mTables As New List(Of DataTable)
     Dim mGrids As New List(Of RalbeTia.SizableColumnHeaderDataGrid)
     Dim mFields As New List(Of Control)
     ''' <summary>
     ''' True while the page loads or saves, so that the grid events this raises save nothing.
     ''' </summary>
     Dim mBlnBusy As Boolean
+    ''' <summary>
+    ''' True while the untyped lines are computed; mLstSet holds the lines set in that run.
+    ''' </summary>
+    Dim mBlnComputing As Boolean
+    Dim mLstSet As New List(Of Integer)
 
     Protected Sub New(ByVal width1 As Integer, ByVal height1 As Integer, ByVal ParamArray strQueries() As String)
         MyBase.New()
@@ -115,6 +128,7 @@ Public Class ICFMR_TablePage
                     Sub_ShowGrid(dt, Func_AddsRows(i), ctlParent)
                 End If
             Next
+            Sub_ComputeLines()
             pnlTotals.Visible = mIntSchedulePage > 0
             Sub_ShowTotals()
         Catch ex As Exception
@@ -270,11 +284,112 @@ Public Class ICFMR_TablePage
     End Function
 
     ''' <summary>
-    ''' Cells of read-only columns are greyed and take no edit.
+    ''' Cells of read-only columns and of untyped lines are greyed and take no edit.
     ''' </summary>
     Public Sub SetEnableValues(ByVal sender As Object, ByVal e As DataGridEnableEventArgs)
-        e.EnableValue = Not CType(sender, DataGridColumnStyle).ReadOnly
+        Dim cs As DataGridColumnStyle = sender
+        e.EnableValue = Not cs.ReadOnly And Not Func_IsUntyped(cs.DataGridTableStyle.DataGrid, e.Row)
     End Sub
+
+    Private Function Func_IsUntyped(ByVal dg As DataGrid, ByVal intRow As Integer) As Boolean
+        If mGrids.Count = 0 OrElse Not mGrids(0) Is dg Then Return False
+        Dim dv As DataView = dg.DataSource
+        Return intRow < dv.Count AndAlso Array.IndexOf(mIntUntypedKeys, CInt(Val(dv(intRow)(0) & ""))) >= 0
+    End Function
+
+    ''' <summary>
+    ''' The keys of the lines of page intPage (table PageN; on page 10 table Page10, not its
+    ''' miscellaneous tab) that the user does not type: its headings, and the subtotals, totals and
+    ''' figures that the page computes. Each page class keeps its list (IntUntypedKeys); a page not
+    ''' named here has none.
+    ''' </summary>
+    Public Shared Function Func_UntypedKeys(ByVal intPage As Integer) As Integer()
+        Select Case intPage
+            Case 9 : Return ICFMR_Page9.IntUntypedKeys
+            Case 10 : Return ICFMR_Page10.IntUntypedKeys
+            Case 11 : Return ICFMR_Page11.IntUntypedKeys
+            Case 13 : Return ICFMR_Page13.IntUntypedKeys
+            Case 14 : Return ICFMR_Page14.IntUntypedKeys
+            Case 15 : Return ICFMR_Page15.IntUntypedKeys
+            Case 17 : Return ICFMR_Page17.IntUntypedKeys
+            Case 19 : Return ICFMR_Page19.IntUntypedKeys
+            Case 24 : Return ICFMR_Page24.IntUntypedKeys
+        End Select
+        Return New Integer() {}
+    End Function
+
+    ''' <summary>
+    ''' The page's computing routine: it gives each line it computes its value through Sub_SetLine.
+    ''' The untyped lines it does not set, headings, are cleared.
+    ''' </summary>
+    Protected Overridable Sub Sub_Compute()
+    End Sub
+
+    Private Sub Sub_ComputeLines()
+        Dim intKey As Integer
+        If mBlnComputing Or mTables.Count = 0 Or Not DataFileOpen Then Exit Sub
+        Try
+            mBlnComputing = True
+            mLstSet.Clear()
+            Sub_Compute()
+            For Each intKey In mIntUntypedKeys
+                If Not mLstSet.Contains(intKey) Then Sub_SetLine(intKey, DBNull.Value)
+            Next
+        Finally
+            mBlnComputing = False
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The line of the first table with key intKey; Nothing if there is none.
+    ''' </summary>
+    Private Function Func_Row(ByVal intKey As Integer) As DataRow
+        Dim dr As DataRow
+        For Each dr In mTables(0).Select()
+            If Val(dr(0) & "") = intKey Then Return dr
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Writes objValue into the line's column strColumn, or, with none given, into each of its
+    ''' amount columns (those that hold no text), where it differs.
+    ''' </summary>
+    Protected Sub Sub_SetLine(ByVal intKey As Integer, ByVal objValue As Object, Optional ByVal strColumn As String = Nothing)
+        Dim dr As DataRow = Func_Row(intKey)
+        Dim col As DataColumn
+        mLstSet.Add(intKey)
+        If dr Is Nothing Then Exit Sub
+        For Each col In dr.Table.Columns
+            If col.Ordinal > 0 And Not col.DataType Is GetType(String) And (strColumn Is Nothing OrElse col.ColumnName = strColumn) Then
+                If objValue.ToString <> dr(col).ToString Then dr(col) = objValue
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The amount of the line with key intKey (its first column that holds no text), 0 if empty.
+    ''' </summary>
+    Protected Function Func_Line(ByVal intKey As Integer) As Double
+        Dim dr As DataRow = Func_Row(intKey)
+        Dim col As DataColumn
+        If Not dr Is Nothing Then
+            For Each col In dr.Table.Columns
+                If col.Ordinal > 0 And Not col.DataType Is GetType(String) Then Return Val(dr(col) & "")
+            Next
+        End If
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' The sum of the amounts of the lines with keys intFrom to intTo.
+    ''' </summary>
+    Protected Function Func_Sum(ByVal intFrom As Integer, ByVal intTo As Integer) As Double
+        Dim intKey As Integer
+        For intKey = intFrom To intTo
+            Func_Sum += Func_Line(intKey)
+        Next
+    End Function
 
     ''' <summary>
     ''' Saves the page's pending edits: the cell being typed in or the boxes, rows added, changed
@@ -356,6 +471,10 @@ Public Class ICFMR_TablePage
                         dg.BindingContext(dg.DataSource).EndCurrentEdit()
                     End If
                 End If
+            Next
+            ' The computed lines follow every table's edits (rows deleted too) before any is saved.
+            Sub_ComputeLines()
+            For i = 0 To mTables.Count - 1
                 ' The empty row at the end of a table that takes new rows is not saved.
                 Dim dtChanges As DataTable = mTables(i).GetChanges()
                 If Not dtChanges Is Nothing AndAlso Not (dtChanges.Rows.Count = 1 AndAlso dtChanges.Rows(0).RowState = DataRowState.Added AndAlso Func_IsEmpty(dtChanges.Rows(0))) Then
@@ -450,12 +569,13 @@ Public Class ICFMR_TablePage
     End Sub
 
     ''' <summary>
-    ''' A schedule line's allowable expenses follow its expenses as they are typed. Once a value goes
-    ''' into the empty row at the end of a table, a new empty row follows it, for the Down key to
-    ''' reach (added once the grid is done with its cell).
+    ''' A schedule line's allowable expenses, and the lines the page computes, follow the values as
+    ''' they are typed. Once a value goes into the empty row at the end of a table, a new empty row
+    ''' follows it, for the Down key to reach (added once the grid is done with its cell).
     ''' </summary>
     Private Sub Sub_ColumnChanged(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
         If mIntSchedulePage > 0 And e.Column.ColumnName.EndsWith("_ExpensePerBooks", StringComparison.OrdinalIgnoreCase) Then Sub_SetAllowable(e.Row, mIntSchedulePage)
+        Sub_ComputeLines()
         If Not mBlnBusy And Me.IsHandleCreated Then Me.BeginInvoke(New MethodInvoker(Sub() If mTables.Contains(sender) Then Sub_AddEmptyRow(mTables.IndexOf(sender))))
     End Sub
 

@@ -155,4 +155,116 @@ Public Class TablePagesTests
 
         Assert.True(IsDBNull(Sql("Select Pg11_ExpensePerBooks from Page11 where Pg11_Page11_PK = 2")))
     End Sub
+
+    Private Shared Function Func_Amount(ByVal intPage As Integer, ByVal intKey As Integer, Optional ByVal strColumn As String = "Amount") As Object
+        Return Sql("Select Pg" & intPage & "_" & strColumn & " from Page" & intPage & " where Pg" & intPage & "_Page" & intPage & "_PK = ?", intKey)
+    End Function
+
+    <Fact>
+    Public Sub Page9ComputesAndStoresItsTotalsAndItsTotalCellsTakeNoInput()
+        Dim objPage As ICFMR_Page9 = Show(New ICFMR_Page9(800, 600))
+        Dim dg As DataGrid = Func_Find(Of DataGrid)(objPage)
+        ' Grid row r is key r + 1, the amount column 2: line 31 (key 2), line 40 (key 12), retained
+        ' earnings (key 21), and line 47 (key 26), a total.
+        TypeIn(dg, 1, 2, "1000")
+        TypeIn(dg, 11, 2, "50000")
+        TypeIn(dg, 20, 2, "12000")
+        TypeIn(dg, 25, 2, "7")
+        Assert.False(CType(dg.TableStyles(0).GridColumnStyles(2), DataGridTextBoxColumn).TextBox.Visible)
+        objPage.Deactive()
+
+        ' Lines 39, 44, 45, 46 and 47 on the page and in the report.
+        Dim dblTotals() As Double = {1000, 50000, 51000, 12000, 63000}
+        Dim intKeys() As Integer = {10, 16, 17, 25, 26}
+        For i As Integer = 0 To 4
+            Assert.Equal(dblTotals(i), CDbl(dg(intKeys(i) - 1, 2)))
+            Assert.Equal(dblTotals(i), Func_Amount(9, intKeys(i), "BalanceSheetAmt"))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Page10ComputesAndStoresItsTotalsFromItsLinesItsMiscellaneousTabAndTheSchedules()
+        Sql("Insert into Page10Misc (Pg10Misc_Description, Pg10Misc_Amount) values ('Sale of scrap', 250)")
+        Sql("Update Page11 set Pg11_ExpensePerBooks = 300000 where Pg11_Page11_PK = 2")
+        Sql("Update Page15 set Pg15_ExpensePerBooks = 10000 where Pg15_Page15_PK = 2")
+        Sql("Update Page17 set Pg17_ExpensePerBooks = 5000 where Pg17_Page17_PK = 2")
+        Dim objPage As ICFMR_Page10 = Show(New ICFMR_Page10(800, 600))
+        Dim dg As DataGrid = Func_Find(Of DataGrid)(objPage)
+        ' Grid row r is key r + 1: Medicaid (line 48, key 2), interest income (line 53, key 8), and
+        ' line 73, total revenue (key 28).
+        TypeIn(dg, 1, 2, "500000")
+        TypeIn(dg, 7, 2, "1000")
+        TypeIn(dg, 27, 2, "9")
+        objPage.Deactive()
+
+        ' Lines 52, 71 (the miscellaneous tab), 72, 73, 74 (schedules A-D) and 75.
+        Dim dblTotals() As Double = {500000, 250, 1250, 501250, 315000, 186250}
+        Dim intKeys() As Integer = {6, 26, 27, 28, 29, 30}
+        For i As Integer = 0 To 5
+            Assert.Equal(dblTotals(i), CDbl(dg(intKeys(i) - 1, 2)))
+            Assert.Equal(dblTotals(i), Func_Amount(10, intKeys(i)))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ScheduleHeadingTakesNoAmountAndIsNotCounted()
+        ' 77 saved on page 11's heading before it was locked.
+        Sql("Update Page11 set Pg11_ExpensePerBooks = 77, Pg11_AllowableExpenses = 77 where Pg11_Page11_PK = 1")
+        Dim objPage As ICFMR_Page11 = Show(New ICFMR_Page11(800, 600))
+        Dim dg As DataGrid = Func_Find(Of DataGrid)(objPage)
+        TypeIn(dg, 0, 2, "77")
+        Assert.False(CType(dg.TableStyles(0).GridColumnStyles(2), DataGridTextBoxColumn).TextBox.Visible)
+        TypeIn(dg, 1, 2, "5000")
+        objPage.Deactive()
+
+        Assert.True(IsDBNull(dg(0, 2)))
+        Assert.Equal("5,000", objPage.Controls.Find("txtTotExpPerBk", True)(0).Text)
+        Assert.Equal("5,000", objPage.Controls.Find("txtTotAllowableExpenses", True)(0).Text)
+        Assert.True(IsDBNull(Func_Amount(11, 1, "ExpensePerBooks")))
+        Assert.True(IsDBNull(Func_Amount(11, 1, "AllowableExpenses")))
+    End Sub
+
+    <Fact>
+    Public Sub Page19ShowsEachCategorysAllowableCostsClientDaysAndCostPerDayAsItsReportComputesThem()
+        Sql("Update Page2 set Pg2_TotClientDaysPaidAndPayable = 365")
+        Sql("Update Page11 set Pg11_AllowableExpenses = 30000 where Pg11_Page11_PK = 2")
+        Sql("Update Page12 set Pg12_AllowableExpenses = 6500 where Pg12_Page12_PK = 1")
+        Sql("Update Page13 set Pg13_AllowableExpenses = 1000 where Pg13_Page13_PK = 2")
+        Sql("Update Page17 set Pg17_AllowableExpenses = 3650 where Pg17_Page17_PK = 2")
+        Dim dg As DataGrid = Func_Find(Of DataGrid)(Show(New ICFMR_Page19(800, 600)))
+
+        ' A (pages 11 and 12), B (1000 / 365 = 2.74), C (none), D, and the total; nothing to save.
+        Dim dblFigures(,) As Double = {{36500, 365, 100}, {1000, 365, 2.74}, {0, 365, 0}, {3650, 365, 10}, {41150, 365, 112.74}}
+        For intRow As Integer = 0 To 4
+            For intCol As Integer = 0 To 2
+                Assert.Equal(dblFigures(intRow, intCol), CDbl(dg(intRow, intCol + 2)))
+            Next
+        Next
+        Assert.Null(CType(dg.DataSource, DataView).Table.GetChanges())
+    End Sub
+
+    <Fact>
+    Public Sub Page24ComputesAndStoresItsLinesFromLines1To4AndScheduleA()
+        Sql("Update Page11 set Pg11_AllowableExpenses = 100000 where Pg11_Page11_PK = 2")
+        Sql("Update Page12 set Pg12_AllowableExpenses = 20000 where Pg12_Page12_PK = 1")
+        Dim objPage As ICFMR_Page24 = Show(New ICFMR_Page24(800, 600))
+        Dim dg As DataGrid = Func_Find(Of DataGrid)(objPage)
+        ' Grid row r is line r + 1: the rate, the days and the floor percentage.
+        TypeIn(dg, 0, 2, "150")
+        TypeIn(dg, 1, 2, "1000")
+        TypeIn(dg, 3, 2, "0.94")
+        TypeIn(dg, 2, 2, "5")
+        objPage.Deactive()
+        Dim dblLines() As Double = {150, 1000, 150000, 0.94, 141000, 120000, 21000}
+        For intKey As Integer = 1 To 7
+            Assert.Equal(dblLines(intKey - 1), CDbl(dg(intKey - 1, 2)))
+            Assert.Equal(dblLines(intKey - 1), Func_Amount(24, intKey))
+        Next
+
+        ' A floor below the costs exceeds them by nothing.
+        TypeIn(dg, 3, 2, "0.5")
+        objPage.Deactive()
+        Assert.Equal(75000.0, Func_Amount(24, 5))
+        Assert.Equal(0.0, Func_Amount(24, 7))
+    End Sub
 End Class
