@@ -21,10 +21,11 @@ Public Class ICFMR_Page19
     ''' <summary>
     ''' Builds the page 19 report and reads its figures (txtA1 to txtD3: allowable costs, client
     ''' days and cost per day of categories A to D; txtD4: the total cost per day). The total's
-    ''' allowable costs are the sum of the categories'.
+    ''' allowable costs are the sum of the categories'. The report the program holds stays as it was.
     ''' </summary>
     Protected Overrides Sub Sub_Compute()
         Dim strCategories() As String = {"A", "B", "C", "D"}
+        Dim objHeld As CrystalDecisions.CrystalReports.Engine.ReportDocument = ObjReport
         Dim dblTotal As Double
         Dim i As Integer
         Sub_BindReport(18)
@@ -38,7 +39,7 @@ Public Class ICFMR_Page19
         Sub_SetLine(5, Func_Figure("A2"), "Pg19_ClientDays")
         Sub_SetLine(5, Func_Figure("D4"), "Pg19_CostPerDay")
         ObjReport.Close()
-        ObjReport = Nothing
+        ObjReport = objHeld
         ' The figures are only shown.
         mTables(0).AcceptChanges()
     End Sub
