@@ -112,19 +112,21 @@ CREATE TABLE Page10Misc (Pg10Misc_Page10Misc_PK INTEGER PRIMARY KEY, Pg10Misc_De
 
 -- Schedules A (pages 11, 12), B (13), C (14, 15, 16) and D (17): lines with expense per books,
 -- adjustments (page 18) and allowable expenses. Key 1 of pages 11, 13, 14, 15 and 17 is a heading.
+-- The lines are numbered within the ranges of the pages' captions: page 11 lines 1-18b, 12 19a-34,
+-- 14 1-21, 15 22-36d and 16 37-52b; page 18 finds a line by its page and number.
 CREATE TABLE Page11 (Pg11_Page11_PK INTEGER PRIMARY KEY, Pg11_SrNo TEXT, Pg11_Description TEXT,
   Pg11_ExpensePerBooks DOUBLE, Pg11_Adjustments DOUBLE, Pg11_AllowableExpenses DOUBLE);
 INSERT INTO Page11 (Pg11_Page11_PK, Pg11_SrNo, Pg11_Description) VALUES (1, NULL, 'Direct Care Salaries and Wages'),
   (2, '1', 'QMRP'), (3, '2', 'Registered nurses'), (4, '3', 'Licensed practical nurses'), (5, '4', 'Direct care workers'),
   (6, '5', 'Direct care supervisors'), (7, '6', 'Physical therapy'), (8, '7', 'Occupational therapy'),
-  (9, '8', 'Speech therapy'), (10, '9', 'Psychology'), (11, '10', 'Social work'), (12, '11', 'Recreation'),
-  (13, '12', 'Other direct care salaries');
+  (9, '8', 'Speech therapy'), (10, '9', 'Psychology'), (11, '10', 'Social work'), (12, '18a', 'Recreation'),
+  (13, '18b', 'Other direct care salaries');
 CREATE TABLE Page12 (Pg12_Page12_PK INTEGER PRIMARY KEY, Pg12_SrNo TEXT, Pg12_Description TEXT,
   Pg12_ExpensePerBooks DOUBLE, Pg12_Adjustments DOUBLE, Pg12_AllowableExpenses DOUBLE);
-INSERT INTO Page12 (Pg12_Page12_PK, Pg12_SrNo, Pg12_Description) VALUES (1, '13', 'Payroll taxes - direct care'),
-  (2, '14', 'Employee benefits - direct care'), (3, '15', 'Contract direct care services'),
-  (4, '16', 'Medical and nursing supplies'), (5, '17', 'Training and habilitation supplies'),
-  (6, '18', 'Other direct care costs');
+INSERT INTO Page12 (Pg12_Page12_PK, Pg12_SrNo, Pg12_Description) VALUES (1, '19a', 'Payroll taxes - direct care'),
+  (2, '19b', 'Employee benefits - direct care'), (3, '20', 'Contract direct care services'),
+  (4, '21', 'Medical and nursing supplies'), (5, '22', 'Training and habilitation supplies'),
+  (6, '34', 'Other direct care costs');
 CREATE TABLE Page13 (Pg13_Page13_PK INTEGER PRIMARY KEY, Pg13_SrNo TEXT, Pg13_Description TEXT,
   Pg13_ExpensePerBooks DOUBLE, Pg13_Adjustments DOUBLE, Pg13_AllowableExpenses DOUBLE);
 INSERT INTO Page13 (Pg13_Page13_PK, Pg13_SrNo, Pg13_Description) VALUES (1, NULL, 'Care Related Costs'),
@@ -141,24 +143,24 @@ INSERT INTO Page14 (Pg14_Page14_PK, Pg14_SrNo, Pg14_Description) VALUES (1, NULL
   (11, '10', 'Housekeeping supplies'), (12, '11', 'Laundry supplies and linen'), (13, '12', 'Employee training'),
   (14, '13', 'Repairs and maintenance'), (15, '14', 'Maintenance supplies'), (16, '15', 'Utilities'),
   (17, '16', 'Telephone'), (18, '17', 'Office supplies and printing'), (19, '18', 'Postage'),
-  (20, '19', 'Data processing'), (21, '20', 'Contract services');
+  (20, '19', 'Data processing'), (21, '21', 'Contract services');
 -- Keys 1 and 8 are headings, 19-22 the miscellaneous lines, 23 their total.
 CREATE TABLE Page15 (Pg15_Page15_PK INTEGER PRIMARY KEY, Pg15_SrNo TEXT, Pg15_Description TEXT,
   Pg15_ExpensePerBooks DOUBLE, Pg15_Adjustments DOUBLE, Pg15_AllowableExpenses DOUBLE);
 INSERT INTO Page15 (Pg15_Page15_PK, Pg15_SrNo, Pg15_Description) VALUES (1, NULL, 'Administrative and General'),
-  (2, '21', 'Accounting and auditing'), (3, '22', 'Legal fees'), (4, '23', 'Management fees'),
-  (5, '24', 'Home office costs'), (6, '25', 'Consultant fees'), (7, '26', 'Dues and subscriptions'),
+  (2, '22', 'Accounting and auditing'), (3, '23', 'Legal fees'), (4, '24a', 'Management fees'),
+  (5, '24b', 'Home office costs'), (6, '25', 'Consultant fees'), (7, '26', 'Dues and subscriptions'),
   (8, NULL, 'Other Administrative Costs'), (9, '27', 'Advertising'), (10, '28', 'Travel'),
   (11, '29', 'Liability insurance'), (12, '30', 'Licenses and taxes'), (13, '31', 'Bank charges'),
   (14, '32', 'Seminars and conventions'), (15, '33', 'Contributions'), (16, '34', 'Bad debts'),
-  (17, '35', 'Vehicle operating costs'), (18, '36', 'Penalties and fines'), (19, '37a', NULL), (20, '37b', NULL),
-  (21, '37c', NULL), (22, '37d', NULL), (23, '37', 'Total miscellaneous');
+  (17, '35a', 'Vehicle operating costs'), (18, '35b', 'Penalties and fines'), (19, '36a', NULL), (20, '36b', NULL),
+  (21, '36c', NULL), (22, '36d', NULL), (23, '36', 'Total miscellaneous');
 -- The page 15 report reads the total's expense per books as a number.
 UPDATE Page15 SET Pg15_ExpensePerBooks = 0, Pg15_Adjustments = 0, Pg15_AllowableExpenses = 0 WHERE Pg15_Page15_PK = 23;
 CREATE TABLE Page16 (Pg16_Page16_PK INTEGER PRIMARY KEY, Pg16_SrNo TEXT, Pg16_Description TEXT,
   Pg16_ExpensePerBooks DOUBLE, Pg16_Adjustments DOUBLE, Pg16_AllowableExpenses DOUBLE);
-INSERT INTO Page16 (Pg16_Page16_PK, Pg16_SrNo, Pg16_Description) VALUES (1, '38', 'Interest - working capital'),
-  (2, '39', 'Amortization of organization costs'), (3, '40', 'Other administrative and operating costs');
+INSERT INTO Page16 (Pg16_Page16_PK, Pg16_SrNo, Pg16_Description) VALUES (1, '37', 'Interest - working capital'),
+  (2, '52a', 'Amortization of organization costs'), (3, '52b', 'Other administrative and operating costs');
 CREATE TABLE Page17 (Pg17_Page17_PK INTEGER PRIMARY KEY, Pg17_SrNo TEXT, Pg17_Description TEXT,
   Pg17_ExpensePerBooks DOUBLE, Pg17_Adjustments DOUBLE, Pg17_AllowableExpenses DOUBLE);
 INSERT INTO Page17 (Pg17_Page17_PK, Pg17_SrNo, Pg17_Description) VALUES (1, NULL, 'Capital Costs'),

@@ -99,7 +99,7 @@ Public Class Pages7Tests
         Assert.Equal("440", objPage.TextBox4.Text)
         Assert.Equal(400.0, Sql("select Pg15_AllowableExpenses from Page15 where Pg15_Page15_PK = 19"))
 
-        ' An expense typed on misc line 37b is saved, and leaving it brings the totals and key 23 up to date.
+        ' An expense typed on misc line 36b is saved, and leaving it brings the totals and key 23 up to date.
         TypeIn(objPage.DgMiscPage15, 1, 2, "300")
         objPage.DgMiscPage15.CurrentCell = New DataGridCell(0, 2)
         Assert.Equal(800.0, Sql("select Pg15_ExpensePerBooks from Page15 where Pg15_Page15_PK = 23"))
@@ -129,5 +129,24 @@ Public Class Pages7Tests
         clsCommonFunction.FetchAndLoadData()
         clsCommonFunction.objPage23 = Nothing
         Assert.Equal(0.0, Val(objPage.txtPervInt.Text))
+    End Sub
+
+    <Fact>
+    Public Sub Page18_FindsTheFirstAndLastLinesOfTheCaptionsRanges()
+        ' Page 11 lines 1-18b, page 12 19a-34, page 14 1-21, page 15 22-36d, page 16 37-52b.
+        Dim strLines(,) As String = {{"11", "1"}, {"11", "18b"}, {"12", "19a"}, {"12", "34"}, {"14", "1"}, {"14", "21"}, {"15", "22"}, {"15", "36d"}, {"16", "37"}, {"16", "52b"}}
+        Dim objPage18 As ICFMR_Page18 = Show(New ICFMR_Page18(800, 600))
+        Dim dv As DataView = CType(CType(objPage18.Controls.Find("pnlPage", True)(0).Controls(0), DataGrid).DataSource, DataView)
+        For i As Integer = 0 To strLines.GetLength(0) - 1
+            ' Each typed into the empty row at the end.
+            Dim drv As DataRowView = dv(dv.Count - 1)
+            drv("Pg18b_PageNo") = strLines(i, 0)
+            drv("Pg18b_SchedLineRef") = strLines(i, 1)
+            drv("Pg18b_Amount") = -100
+            drv.EndEdit()
+            objPage18.Deactive()
+        Next
+        Assert.Equal(10L, Sql("select count(*) from Page18b where Pg18b_ScheduleID is not null"))
+        Assert.Equal(-100.0, Sql("select Pg12_Adjustments from Page12 where Pg12_Page12_PK = 1"))
     End Sub
 End Class

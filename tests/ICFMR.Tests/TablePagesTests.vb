@@ -86,7 +86,7 @@ Public Class TablePagesTests
     Public Sub Page18AdjustmentShowsInTheScheduleLineItsTotalsAndTheTableTheReportReads()
         clsCommonFunction.objPage16 = Show(New ICFMR_Page16(800, 600))
         Dim dg16 As DataGrid = Func_Find(Of DataGrid)(clsCommonFunction.objPage16)
-        ' Line 38: grid row 0; expenses in column 2, adjustments in 3, allowable expenses in 4.
+        ' Line 37: grid row 0; expenses in column 2, adjustments in 3, allowable expenses in 4.
         TypeIn(dg16, 0, 2, "1000")
         clsCommonFunction.objPage16.Deactive()
 
@@ -95,7 +95,7 @@ Public Class TablePagesTests
         ' The user types into the empty row at the end.
         Dim drv As DataRowView = dv(dv.Count - 1)
         drv("Pg18b_PageNo") = 16
-        drv("Pg18b_SchedLineRef") = "38"
+        drv("Pg18b_SchedLineRef") = "37"
         drv("Pg18b_Explanation") = "Non-allowable interest"
         drv("Pg18b_Amount") = -400
         drv.EndEdit()
@@ -109,11 +109,11 @@ Public Class TablePagesTests
         Assert.Equal(-400.0, CDbl(Sql("Select Pg16_Adjustments from Page16 where Pg16_Page16_PK = 1")))
         Assert.Equal("C", Sql("Select Pg18b_Schedule from Page18b"))
 
-        ' One to line 21 of page 15, closed, in the empty row that follows, is written into its line, but
-        ' not into line 23, its miscellaneous total, which its own form keeps; page 16 totals schedule C.
+        ' One to line 22 of page 15, closed, in the empty row that follows, is written into its line, but
+        ' not into key 23 (line 36), its miscellaneous total, which its own form keeps; page 16 totals schedule C.
         drv = dv(dv.Count - 1)
         drv("Pg18b_PageNo") = 15
-        drv("Pg18b_SchedLineRef") = "21"
+        drv("Pg18b_SchedLineRef") = "22"
         drv("Pg18b_Amount") = -250
         drv.EndEdit()
         objPage18.Deactive()

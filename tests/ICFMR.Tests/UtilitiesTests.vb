@@ -69,13 +69,13 @@ Public Class UtilitiesTests
     Public Sub ImportWritesAmountsAndReportsMissingLines()
         OpenNewProvider()
         Dim strFile As String = NewRoot() & "gl.csv"
-        File.WriteAllLines(strFile, New String() {"Page,Line,Amount", "11,3,1500.25", """15"",""37a"",""80""", "11,99,7", "8,1,5", ""})
+        File.WriteAllLines(strFile, New String() {"Page,Line,Amount", "11,3,1500.25", """15"",""36a"",""80""", "11,99,7", "8,1,5", ""})
         Dim frm As New ICFMR_ImpotGLPage
         frm.Show()
         frm.TxtFileName.Text = strFile
         Dim strReport As String = Answer(AddressOf frm.BtnImport.PerformClick).Last()
         Assert.Equal(1500.25, Amount(11, "3"))
-        Assert.Equal(80.0, Amount(15, "37a"))
+        Assert.Equal(80.0, Amount(15, "36a"))
         Assert.StartsWith("2 line(s) imported", strReport)
         Assert.Contains("11,99,7", strReport)
         Assert.Contains("8,1,5", strReport)
@@ -99,11 +99,11 @@ Public Class UtilitiesTests
         Dim strRoot As String = NewRoot()
         clsCommonFunction.ObjMainForm = New ICFMR_Mainpage
         clsCommonFunction.objfrmName = ""
-        SetAmount(16, "38", 310)
+        SetAmount(16, "37", 310)
         Assert.Equal(" Download completed successfully!", RunOnDrive(New ICFMR_Download, strRoot).Last())
-        SetAmount(16, "38", 999)
+        SetAmount(16, "37", 999)
         Assert.Equal("Upload Completed Successfully!", RunOnDrive(New ICFMR_pageRestore, strRoot).Last())
-        Assert.Equal(310.0, Amount(16, "38"))
+        Assert.Equal(310.0, Amount(16, "37"))
         Assert.Equal(strFolder, clsCommonFunction.CurrentDataFolderName)
     End Sub
 
@@ -133,9 +133,9 @@ Public Class UtilitiesTests
         Dim strRoot As String = NewRoot()
         Directory.CreateDirectory(strRoot & "BACKUP1")
         File.Copy(strTemplate, strRoot & "BACKUP1/" & strFolder & ".zip")
-        SetAmount(16, "38", 5)
+        SetAmount(16, "37", 5)
         Assert.StartsWith("This media can not be used for uploading data.", RunOnDrive(New ICFMR_pageRestore, strRoot).Last())
-        Assert.Equal(5.0, Amount(16, "38"))
+        Assert.Equal(5.0, Amount(16, "37"))
     End Sub
 
 End Class
