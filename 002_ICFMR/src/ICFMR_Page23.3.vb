@@ -184,7 +184,8 @@ Partial Public Class ICFMR_Page23
     ''' <summary>
     ''' Fills the tagged text boxes from Page23, the reverse of Sub_UpdateData: each box takes its
     ''' column of the row for its group and line, blank where none is stored. The read-only boxes,
-    ''' the rates and the totals that the TextChanged chains compute, are left to those.
+    ''' the rates and the totals that the TextChanged chains compute, are left to those. A figure
+    ''' keeps its cents, as line 4 (line 2 x the rates) holds them and the next save writes it back.
     ''' </summary>
     Private Sub Sub_FillData()
         Dim dsPage23 As New DataSet
@@ -200,7 +201,7 @@ Partial Public Class ICFMR_Page23
             strSQLFieldNames = ctrl.Tag
             If TypeOf ctrl Is TextBox AndAlso strSQLFieldNames <> "" AndAlso Not CType(ctrl, TextBox).ReadOnly Then
                 drRows = dsPage23.Tables(0).Select("Pg23_refGroupNo = " & (Val(ctrl.Name.Substring(ctrl.Name.Length - 1)) + 1) & " AND Pg23_RefLineNo = " & Val(strSQLFieldNames.Substring(strSQLFieldNames.IndexOf("#") + 1, 1)))
-                ctrl.Text = If(drRows.Length > 0, Val(drRows(0)(strSQLFieldNames.Substring(0, strSQLFieldNames.IndexOf("#"))) & "").ToString("#,###"), "")
+                ctrl.Text = If(drRows.Length > 0, Val(drRows(0)(strSQLFieldNames.Substring(0, strSQLFieldNames.IndexOf("#"))) & "").ToString("#,###.##"), "")
             End If
         Next
         mBlnPageLoad = blnPageLoad

@@ -132,6 +132,24 @@ Public Class Pages7Tests
     End Sub
 
     <Fact>
+    Public Sub Page23_ComputedRevenueKeepsItsCentsWhenReopenedAndSaved()
+        Dim objPage As ICFMR_Page23 = Show(New ICFMR_Page23(800, 600))
+        ' Line 4 is line 2 times line 3's rates: 50 x 86.43 and 30 x 101.12; line 6 adds line 5.
+        TypeAndLeave(objPage.txtMedLimited, "50")
+        TypeAndLeave(objPage.txtMedExt, "30")
+        TypeAndLeave(objPage.txtPervPlusrevenue, "1000")
+        Assert.Equal(8355.1, CDbl(Sql("select Pg23_Total from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 6")), 6)
+
+        ' Shown again, as on coming back to it, the page keeps line 4 as computed, and its next save
+        ' writes it back unchanged.
+        objPage.Show_FormData()
+        Assert.Equal(4321.5, CDbl(objPage.txtTotDirectRateLimited.Text), 6)
+        TypeAndLeave(objPage.txtPervInt, "10")
+        Assert.Equal(4321.5, CDbl(Sql("select Pg23_Limited from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 4")), 6)
+        Assert.Equal(8355.1, CDbl(Sql("select Pg23_Total from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 6")), 6)
+    End Sub
+
+    <Fact>
     Public Sub Page18_FindsTheFirstAndLastLinesOfTheCaptionsRanges()
         ' Page 11 lines 1-18b, page 12 19a-34, page 14 1-21, page 15 22-36d, page 16 37-52b.
         Dim strLines(,) As String = {{"11", "1"}, {"11", "18b"}, {"12", "19a"}, {"12", "34"}, {"14", "1"}, {"14", "21"}, {"15", "22"}, {"15", "36d"}, {"16", "37"}, {"16", "52b"}}
