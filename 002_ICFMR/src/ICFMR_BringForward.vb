@@ -1,8 +1,8 @@
 Imports System.Data.OleDb
 
 ''' <summary>
-''' Utilities > Bring Forward: copies the entries of an earlier cost report (another provider folder
-''' under data) into the open one, line by line on the same schedule lines.
+''' Utilities > Bring Forward: copies the entries of an earlier cost report of the same provider
+''' (another folder under data) into the open one, every page whole.
 ''' </summary>
 Public Class ICFMR_BringForward
     Inherits System.Windows.Forms.Form
@@ -115,6 +115,11 @@ Public Class ICFMR_BringForward
 
     Private strDataPath As String
 
+    ''' <summary>
+    ''' The columns of page 1 that stay the open report's own: its name, number and period.
+    ''' </summary>
+    Private Shared ReadOnly mStrOwnColumns() As String = {"Pg1_FacilityName", "Pg1_ICFMRVendorNo", "Pg1_PeriodForm", "Pg1_PeriodTo"}
+
     Private Sub ICFMR_BringForward_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim strFolder As String
         If System.AppDomain.CurrentDomain.BaseDirectory.IndexOf("bin") > 0 Then
@@ -127,59 +132,70 @@ Public Class ICFMR_BringForward
             BtnBringForward.Enabled = False
             Exit Sub
         End If
-        ' Every provider folder but the open one.
+        ' The provider's earlier reports: the folders named, as New Cost Report names them, by the
+        ' open report's number and a fiscal year end before its own.
         For Each strFolder In System.IO.Directory.GetDirectories(strDataPath)
             strFolder = System.IO.Path.GetFileName(strFolder)
-            If strFolder <> clsCommonFunction.CurrentDataFolderName Then
+            If strFolder.StartsWith(Split(clsCommonFunction.CurrentDataFolderName, "_")(0) & "_") AndAlso Func_YearEnd(strFolder) < Func_YearEnd(clsCommonFunction.CurrentDataFolderName) Then
                 Cmb_Folder.Items.Add(strFolder)
             End If
         Next
     End Sub
 
     ''' <summary>
-    ''' Copies every line that has an entry in strFolder's report onto the line with the same key in
-    ''' the open report (the entry columns both reports have). Returns the number of lines copied.
+    ''' The fiscal year end in a provider folder's name, number_MM-dd-yyyy; the latest date when the
+    ''' name holds none.
+    ''' </summary>
+    Private Shared Function Func_YearEnd(ByVal strFolder As String) As Date
+        Dim dtmEnd As Date
+        If Date.TryParseExact(Mid(strFolder, InStr(strFolder, "_") + 1), "MM-dd-yyyy", Nothing, Globalization.DateTimeStyles.None, dtmEnd) Then Return dtmEnd
+        Return Date.MaxValue
+    End Function
+
+    ''' <summary>
+    ''' Replaces the rows of every page of the open report (ICFMR_EmptyEntries.mStrTables: Schedule E
+    ''' and the adjustments for income with the adjustments and allowable expenses they made
+    ''' included) with those of strFolder's report, under the same keys, in the columns both reports
+    ''' have; page 1 keeps the open report's own name, number and period. Returns the number of rows
+    ''' copied.
     ''' </summary>
     Public Function Func_BringForward(ByVal strFolder As String) As Integer
         Dim conFrom As New OleDbConnection
-        Dim intPage, intCopied As Integer
+        Dim intCopied As Integer
         Dim dtFrom, dtTo As DataTable
         Dim drLine As DataRow
         Dim dcColumn As DataColumn
-        Dim strKey, strColumn As String
+        Dim strTable, strColumn As String
         Dim lstColumns As List(Of String)
-        Dim cmdUpdate As OleDbCommand
+        Dim cmdCopy As OleDbCommand
         conFrom.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strDataPath & strFolder & "\" & strFolder & ".mdb"
         conFrom.Open()
         Try
-            For intPage = 1 To 25
-                dtFrom = ICFMR_EmptyEntries.Func_GetScheduleLines(conFrom, intPage)
-                dtTo = ICFMR_EmptyEntries.Func_GetScheduleLines(clsCommonFunction.con, intPage)
-                If Not dtFrom Is Nothing And Not dtTo Is Nothing Then
-                    strKey = ""
-                    lstColumns = New List(Of String)
-                    For Each dcColumn In dtTo.Columns
-                        If UCase(dcColumn.ColumnName).EndsWith("_PK") Then
-                            strKey = dcColumn.ColumnName
-                        ElseIf ICFMR_EmptyEntries.Func_IsEntryColumn(dcColumn, intPage) And dtFrom.Columns.Contains(dcColumn.ColumnName) Then
-                            lstColumns.Add(dcColumn.ColumnName)
+            For Each strTable In ICFMR_EmptyEntries.mStrTables
+                dtFrom = ICFMR_EmptyEntries.Func_GetTable(conFrom, strTable)
+                dtTo = ICFMR_EmptyEntries.Func_GetTable(clsCommonFunction.con, strTable)
+                If dtFrom Is Nothing Or dtTo Is Nothing Then Continue For
+                lstColumns = New List(Of String)
+                For Each dcColumn In dtTo.Columns
+                    If dtFrom.Columns.Contains(dcColumn.ColumnName) Then lstColumns.Add(dcColumn.ColumnName)
+                Next
+                cmdCopy = New OleDbCommand
+                cmdCopy.Connection = clsCommonFunction.con
+                cmdCopy.CommandText = "DELETE FROM " & strTable
+                cmdCopy.ExecuteNonQuery()
+                cmdCopy.CommandText = "INSERT INTO " & strTable & " (" & String.Join(", ", lstColumns.ToArray()) & ") VALUES (" & _
+                    String.Join(", ", lstColumns.ConvertAll(Function(s) "?").ToArray()) & ")"
+                For Each drLine In dtFrom.Rows
+                    cmdCopy.Parameters.Clear()
+                    For Each strColumn In lstColumns
+                        If strTable = "Page1" And Array.IndexOf(mStrOwnColumns, strColumn) >= 0 And dtTo.Rows.Count > 0 Then
+                            cmdCopy.Parameters.AddWithValue("?", dtTo.Rows(0)(strColumn))
+                        Else
+                            cmdCopy.Parameters.AddWithValue("?", drLine(strColumn))
                         End If
                     Next
-                    If strKey <> "" And lstColumns.Count > 0 Then
-                        For Each drLine In dtFrom.Rows
-                            If Not ICFMR_EmptyEntries.Func_IsEmptyLine(drLine, intPage) Then
-                                cmdUpdate = New OleDbCommand
-                                cmdUpdate.CommandText = "UPDATE Page" & intPage & " SET " & String.Join(" = ?, ", lstColumns.ToArray()) & " = ? WHERE " & strKey & " = ?"
-                                cmdUpdate.Connection = clsCommonFunction.con
-                                For Each strColumn In lstColumns
-                                    cmdUpdate.Parameters.AddWithValue("?", drLine(strColumn))
-                                Next
-                                cmdUpdate.Parameters.AddWithValue("?", drLine(strKey))
-                                intCopied = intCopied + cmdUpdate.ExecuteNonQuery()
-                            End If
-                        Next
-                    End If
-                End If
+                    intCopied = intCopied + cmdCopy.ExecuteNonQuery()
+                Next
             Next
         Finally
             conFrom.Close()
@@ -195,11 +211,11 @@ Public Class ICFMR_BringForward
         End If
         strFolder = Cmb_Folder.SelectedItem.ToString()
         If MessageBox.Show("The entries of " & strFolder & " will be copied into " & clsCommonFunction.CurrentDataFolderName & "," & vbCrLf & _
-            "replacing its entries on the same lines.", "Confirm", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.Cancel Then
+            "replacing its entries; its own name, number and period stay.", "Confirm", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.Cancel Then
             Exit Sub
         End If
         Try
-            LblResult.Text = Func_BringForward(strFolder) & " line(s) brought forward from " & strFolder & "."
+            LblResult.Text = Func_BringForward(strFolder) & " row(s) brought forward from " & strFolder & "."
         Catch ex As Exception
             LblResult.Text = "Bring forward stopped: " & ex.Message
         End Try

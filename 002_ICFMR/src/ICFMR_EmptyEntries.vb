@@ -1,8 +1,8 @@
 Imports System.Data.OleDb
 
 ''' <summary>
-''' Utilities > Empty Entries: lists, page by page, the schedule lines of the open cost report that
-''' hold no entry. Refresh lists them again, so a line filled in the meantime drops out.
+''' Utilities > Empty Entries: lists, page by page, the entries of the open cost report that the user
+''' can make and has left empty. Refresh lists them again, so an entry made in the meantime drops out.
 ''' </summary>
 Public Class ICFMR_EmptyEntries
     Inherits System.Windows.Forms.Form
@@ -59,7 +59,7 @@ Public Class ICFMR_EmptyEntries
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(520, 20)
         Me.Label1.TabIndex = 0
-        Me.Label1.Text = "Schedule lines of the open cost report that have no entry, page by page:"
+        Me.Label1.Text = "Entries of the open cost report left empty, page by page:"
         '
         'LvwEmpty
         '
@@ -137,42 +137,70 @@ Public Class ICFMR_EmptyEntries
 #End Region
 
     ''' <summary>
-    ''' The lines of schedule page intPage (table PageN, columns PgN_): Nothing when the report has
-    ''' no such table or the table has no line numbers (PgN_SrNo).
+    ''' The tables of pages 1 to 25 (table PageN, its columns PgN_; page 6's are named Pg5_).
     ''' </summary>
-    Public Shared Function Func_GetScheduleLines(ByVal conn As OleDbConnection, ByVal intPage As Integer) As DataTable
+    Public Shared ReadOnly mStrTables() As String = {"Page1", "Page2", "Page3a", "Page3b", "Page3c", "Page4", "Page4a", "Page4b", _
+        "Page5", "Page6", "Page7", "Page8", "Page9", "Page10", "Page10Misc", "Page11", "Page12", "Page13", "Page14", "Page15", _
+        "Page16", "Page17", "Page18a", "Page18b", "Page19", "Page20", "Page21", "Page22", "Page23", "Page24", "Page25"}
+
+    ''' <summary>
+    ''' The pages kept in boxes: one row, each column a box.
+    ''' </summary>
+    Public Shared ReadOnly mStrBoxTables() As String = {"Page1", "Page2", "Page5", "Page6", "Page25"}
+
+    ''' <summary>
+    ''' The keys of the lines that nobody types (headings, and the totals a page computes), page by
+    ''' page: page 8 locks grid rows 0, 6, 11, 12, 25, 26, 32 and 33 (ICFMR_Page8.SetEnableValues;
+    ''' key = row + 1), page 15 its headings, keys 1 and 8, and its miscellaneous total, key 23
+    ''' (ICFMR_Page15.SetEnableValues). A page not named here takes its lines without a number for
+    ''' its headings (Func_IsTypedLine).
+    ''' </summary>
+    Public Shared ReadOnly mIntUntypedLines As New Dictionary(Of String, Integer())(StringComparer.OrdinalIgnoreCase) From { _
+        {"Page8", New Integer() {1, 7, 12, 13, 26, 27, 33, 34}}, {"Page15", New Integer() {1, 8, 23}}}
+
+    ''' <summary>
+    ''' The rows of table strTable, or Nothing when the report has no such table.
+    ''' </summary>
+    Public Shared Function Func_GetTable(ByVal conn As OleDbConnection, ByVal strTable As String) As DataTable
         Dim dsLines As New DataSet
         Try
-            Dim daLines As New OleDbDataAdapter("Select * from Page" & intPage, conn)
+            Dim daLines As New OleDbDataAdapter("Select * from " & strTable, conn)
             daLines.Fill(dsLines)
         Catch ex As OleDbException
             Return Nothing
         End Try
-        If Not dsLines.Tables(0).Columns.Contains("Pg" & intPage & "_SrNo") Then
-            Return Nothing
-        End If
         Return dsLines.Tables(0)
     End Function
 
     ''' <summary>
-    ''' A column the user fills in: one of the page's PgN_ columns, other than its key and line
-    ''' number, that holds an amount, a count, a date or a yes/no (the text columns name the line).
+    ''' Whether the user types into the line (drLine of table strTable, its key first and its number
+    ''' in PgN_SrNo): not if mIntUntypedLines names its key, nor, on a page not named there, if it
+    ''' has no number.
     ''' </summary>
-    Public Shared Function Func_IsEntryColumn(ByVal dcColumn As DataColumn, ByVal intPage As Integer) As Boolean
-        Dim strColumn As String = UCase(dcColumn.ColumnName)
-        Return strColumn.StartsWith(UCase("Pg" & intPage & "_")) And Not strColumn.EndsWith("_PK") _
-            And Not strColumn.EndsWith("_SRNO") And Not dcColumn.DataType Is GetType(String)
+    Public Shared Function Func_IsTypedLine(ByVal drLine As DataRow, ByVal strTable As String) As Boolean
+        If mIntUntypedLines.ContainsKey(strTable) Then Return Array.IndexOf(mIntUntypedLines(strTable), CInt(drLine(0))) < 0
+        Return Trim(drLine("Pg" & Mid(strTable, 5) & "_SrNo").ToString()) <> ""
     End Function
 
     ''' <summary>
-    ''' A line has no entry when it has entry columns and every one is empty or zero.
+    ''' A column the user fills in on a line: other than its key and line number, one that holds an
+    ''' amount, a count, a date or a yes/no (the text columns name the line).
     ''' </summary>
-    Public Shared Function Func_IsEmptyLine(ByVal drLine As DataRow, ByVal intPage As Integer) As Boolean
+    Public Shared Function Func_IsEntryColumn(ByVal dcColumn As DataColumn) As Boolean
+        Dim strColumn As String = UCase(dcColumn.ColumnName)
+        Return Not strColumn.EndsWith("_PK") And Not strColumn.EndsWith("_SRNO") And Not dcColumn.DataType Is GetType(String)
+    End Function
+
+    ''' <summary>
+    ''' A line has no entry when it has entry columns and every one is empty or zero; a yes/no that
+    ''' is answered, No as well as Yes, is an entry.
+    ''' </summary>
+    Public Shared Function Func_IsEmptyLine(ByVal drLine As DataRow) As Boolean
         Dim dcColumn As DataColumn
         Dim intEntries As Integer = 0
         For Each dcColumn In drLine.Table.Columns
-            If Func_IsEntryColumn(dcColumn, intPage) Then
-                If Not IsDBNull(drLine(dcColumn)) AndAlso Not (IsNumeric(drLine(dcColumn)) AndAlso CDbl(drLine(dcColumn)) = 0) Then
+            If Func_IsEntryColumn(dcColumn) Then
+                If Not IsDBNull(drLine(dcColumn)) AndAlso (dcColumn.DataType Is GetType(Boolean) OrElse Not (IsNumeric(drLine(dcColumn)) AndAlso CDbl(drLine(dcColumn)) = 0)) Then
                     Return False
                 End If
                 intEntries = intEntries + 1
@@ -182,11 +210,12 @@ Public Class ICFMR_EmptyEntries
     End Function
 
     ''' <summary>
-    ''' Fills the list from the open report: pages 1 to 25, lines with a number and no entry, each
-    ''' shown with its first text column (its description).
+    ''' Fills the list from the open report, page by page: on the pages kept in boxes, each box left
+    ''' empty (named after its column); on the pages of numbered lines, each typed line with no entry
+    ''' (with its number and its first text column, the description).
     ''' </summary>
     Public Sub Sub_ListEmptyEntries()
-        Dim intPage As Integer
+        Dim strTable, strPage As String
         Dim dtLines As DataTable
         Dim drLine As DataRow
         Dim dcColumn, dcDescription As DataColumn
@@ -195,9 +224,20 @@ Public Class ICFMR_EmptyEntries
             LblResult.Text = "No cost report is open."
             Exit Sub
         End If
-        For intPage = 1 To 25
-            dtLines = Func_GetScheduleLines(clsCommonFunction.con, intPage)
-            If Not dtLines Is Nothing Then
+        For Each strTable In mStrTables
+            dtLines = Func_GetTable(clsCommonFunction.con, strTable)
+            If dtLines Is Nothing Then Continue For
+            strPage = Mid(strTable, 5)
+            If Array.IndexOf(mStrBoxTables, strTable) >= 0 Then
+                ' A page whose row is not made yet has every box empty.
+                If dtLines.Rows.Count = 0 Then dtLines.Rows.Add(dtLines.NewRow())
+                For Each dcColumn In dtLines.Columns
+                    If dcColumn.Ordinal > 0 And Trim(dtLines.Rows(0)(dcColumn).ToString()) = "" Then
+                        LvwEmpty.Items.Add(New ListViewItem(New String() {strPage, "", _
+                            System.Text.RegularExpressions.Regex.Replace(Mid(dcColumn.ColumnName, InStr(dcColumn.ColumnName, "_") + 1), "(?<=[a-z])(?=[A-Z0-9])", " ")}))
+                    End If
+                Next
+            ElseIf dtLines.Columns.Contains("Pg" & strPage & "_SrNo") Then
                 dcDescription = Nothing
                 For Each dcColumn In dtLines.Columns
                     If dcDescription Is Nothing And dcColumn.DataType Is GetType(String) And Not UCase(dcColumn.ColumnName).EndsWith("_SRNO") Then
@@ -205,14 +245,14 @@ Public Class ICFMR_EmptyEntries
                     End If
                 Next
                 For Each drLine In dtLines.Rows
-                    If Trim(drLine("Pg" & intPage & "_SrNo").ToString()) <> "" AndAlso Func_IsEmptyLine(drLine, intPage) Then
-                        LvwEmpty.Items.Add(New ListViewItem(New String() {CStr(intPage), drLine("Pg" & intPage & "_SrNo").ToString(), _
+                    If Func_IsTypedLine(drLine, strTable) AndAlso Func_IsEmptyLine(drLine) Then
+                        LvwEmpty.Items.Add(New ListViewItem(New String() {strPage, drLine("Pg" & strPage & "_SrNo").ToString(), _
                             IIf(dcDescription Is Nothing, "", drLine(dcDescription).ToString())}))
                     End If
                 Next
             End If
         Next
-        LblResult.Text = LvwEmpty.Items.Count & " empty line(s) in " & clsCommonFunction.CurrentDataFolderName
+        LblResult.Text = LvwEmpty.Items.Count & " empty entries in " & clsCommonFunction.CurrentDataFolderName
     End Sub
 
     Private Sub ICFMR_EmptyEntries_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

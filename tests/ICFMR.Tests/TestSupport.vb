@@ -22,10 +22,11 @@ Public MustInherit Class TestSupport
     Protected ReadOnly lstPages As New List(Of Form)
 
     ''' <summary>
-    ''' A provider folder number_06-30-2006 in the data folder, its database copied from the template.
+    ''' A provider folder in the data folder, strFolder or else number_06-30-2006, its database copied
+    ''' from the template.
     ''' </summary>
-    Protected Function NewProvider() As String
-        Dim strFolder As String = rndNumber.Next(100000, 999999) & "_06-30-2006"
+    Protected Function NewProvider(Optional ByVal strFolder As String = Nothing) As String
+        If strFolder Is Nothing Then strFolder = rndNumber.Next(100000, 999999) & "_06-30-2006"
         lstFolders.Add(strData & strFolder)
         Directory.CreateDirectory(strData & strFolder)
         File.Copy(strTemplate, FileOf(strFolder))

@@ -23,42 +23,69 @@ Public Class UtilitiesTests
     End Sub
 
     ''' <summary>
-    ''' Cancelled, nothing is copied; accepted, the earlier report's entries are.
+    ''' The list offers the provider's earlier reports only. Cancelled, nothing is copied; accepted,
+    ''' every page of the earlier report comes whole (boxes, answers, added rows in place of the open
+    ''' report's, Schedule E with the adjustment it makes, the adjustments for income), but page 1
+    ''' keeps the open report's own name and period; opening Schedule E and then the schedule page
+    ''' keeps the adjustment.
     ''' </summary>
     <Fact>
-    Public Sub BringForwardCopiesAnEarlierReportsEntries()
+    Public Sub BringForwardCopiesAnEarlierReportWhole()
         Dim strEarlier As String = OpenNewProvider()
-        SetAmount(13, "2", 4200)
-        Dim strOpen As String = OpenNewProvider()
-        Dim frm As New ICFMR_BringForward
-        frm.Show()
-        Assert.DoesNotContain(strOpen, frm.Cmb_Folder.Items.Cast(Of String)())
+        Dim strNumber As String = Split(strEarlier, "_")(0)
+        Sql("UPDATE Page1 SET Pg1_FacilityName = 'Old Name', Pg1_City = 'Baton Rouge'")
+        Sql("UPDATE Page2 SET Pg2_MedicaidClientDays = 5000")
+        Sql("UPDATE Page4 SET Pg4_YesNo = 1 WHERE Pg4_Page4_PK = 1")
+        Sql("INSERT INTO Page3a (Pg3a_Name) VALUES ('Ann Owner')")
+        Sql("UPDATE Page18a SET Pg18a_Amount = 75 WHERE Pg18a_Page18a_PK = 1")
+        Sql("INSERT INTO Page18b (Pg18b_PageNo, Pg18b_ScheduleID, Pg18b_Schedule, Pg18b_SchedLineRef, Pg18b_Amount) VALUES (11, 3, 'A', '2', -40)")
+        SetAmount(11, "2", 1000)
+        ICFMR_TablePage.Sub_PostAdjustments(11)
+        NewProvider(strNumber & "_06-30-2008")
+        NewProvider("9" & strNumber & "_06-30-2005")
+        OpenReport(NewProvider(strNumber & "_06-30-2007"))
+        Sql("UPDATE Page1 SET Pg1_FacilityName = 'New Name', Pg1_PeriodTo = '2007-06-30'")
+        Sql("INSERT INTO Page3a (Pg3a_Name) VALUES ('Later Owner')")
+        Dim frm As ICFMR_BringForward = Show(New ICFMR_BringForward)
+        Assert.Equal(New String() {strEarlier}, frm.Cmb_Folder.Items.Cast(Of String)().ToArray())
         frm.Cmb_Folder.SelectedItem = strEarlier
         Answer(AddressOf frm.BtnBringForward.PerformClick, DialogResult.Cancel)
-        Assert.Equal(DBNull.Value, Amount(13, "2"))
-        Dim lstTexts As List(Of String) = Answer(AddressOf frm.BtnBringForward.PerformClick)
-        frm.Close()
-        Assert.Equal(4200.0, Amount(13, "2"))
-        Assert.Contains("brought forward from " & strEarlier, lstTexts.Last())
+        Assert.Equal(DBNull.Value, Sql("SELECT Pg1_City FROM Page1"))
+        Answer(AddressOf frm.BtnBringForward.PerformClick)
+        Assert.Equal("New Name Baton Rouge", Sql("SELECT Pg1_FacilityName || ' ' || Pg1_City FROM Page1"))
+        Assert.Equal(#6/30/2007#, CDate(Sql("SELECT Pg1_PeriodTo FROM Page1")))
+        Assert.Equal(5000L, Sql("SELECT Pg2_MedicaidClientDays FROM Page2"))
+        Assert.True(CBool(Sql("SELECT Pg4_YesNo FROM Page4 WHERE Pg4_Page4_PK = 1")))
+        Assert.Equal("Ann Owner", Sql("SELECT group_concat(Pg3a_Name) FROM Page3a"))
+        Assert.Equal(75.0, Sql("SELECT Pg18a_Amount FROM Page18a WHERE Pg18a_Page18a_PK = 1"))
+        Show(New ICFMR_Page18(800, 600))
+        Show(New ICFMR_Page11(800, 600))
+        Assert.Equal(-40.0, Sql("SELECT Pg11_Adjustments FROM Page11 WHERE Pg11_SrNo = '2'"))
+        Assert.Equal(960.0, Sql("SELECT Pg11_AllowableExpenses FROM Page11 WHERE Pg11_SrNo = '2'"))
     End Sub
 
     ''' <summary>
-    ''' A line is listed while its entries are empty or zero.
+    ''' Listed: a typed line while its entries are empty or zero, a question not answered, and a box
+    ''' left empty on the pages kept in boxes, even on one whose row is not made yet (page 6). Not
+    ''' listed: a question answered No, and the lines nobody types (page 8's totals, page 15's
+    ''' miscellaneous total).
     ''' </summary>
     <Fact>
-    Public Sub EmptyEntriesListsABlankLineUntilItIsFilled()
+    Public Sub EmptyEntriesListsTheEntriesLeftEmpty()
         OpenNewProvider()
-        Dim frm As New ICFMR_EmptyEntries
-        frm.Show()
-        Dim listed As Func(Of Boolean) = Function() frm.LvwEmpty.Items.Cast(Of ListViewItem)().Any(Function(i) i.Text = "14" And i.SubItems(1).Text = "5")
-        Assert.True(listed())
+        Dim frm As ICFMR_EmptyEntries = Show(New ICFMR_EmptyEntries)
+        Dim listed As Func(Of String, String, Boolean) = Function(strPage, strEntry) frm.LvwEmpty.Items.Cast(Of ListViewItem)().Any( _
+            Function(i) i.Text = strPage And (i.SubItems(1).Text = strEntry Or i.SubItems(2).Text = strEntry))
+        Assert.True(listed("14", "5") And listed("5", "Administrator Name") And listed("6", "No Of Vehicles Owned Or Leased") And listed("8", "1") And listed("15", "37a"))
+        Assert.False(listed("4", "1") Or listed("8", "10") Or listed("8", "30") Or listed("15", "37"))
         SetAmount(14, "5", 0)
+        Sql("UPDATE Page4 SET Pg4_YesNo = NULL WHERE Pg4_Page4_PK = 2")
         frm.BtnRefresh.PerformClick()
-        Assert.True(listed())
+        Assert.True(listed("14", "5") And listed("4", "2"))
         SetAmount(14, "5", 12.5)
+        Sql("UPDATE Page5 SET Pg5_AdministratorName = 'Jo Smith'")
         frm.BtnRefresh.PerformClick()
-        frm.Close()
-        Assert.False(listed())
+        Assert.False(listed("14", "5") Or listed("5", "Administrator Name"))
     End Sub
 
     ''' <summary>
