@@ -122,21 +122,27 @@ Public Class ICFMR_ImpotGLPage
 
     ''' <summary>
     ''' Writes each row's amount into PgN_ExpensePerBooks of line PgN_SrNo on page N of the open
-    ''' report, and returns what was done: the number of lines written and the rows whose line was
-    ''' not found (or that could not be read), which are not written.
+    ''' report, with the line's allowable expenses as the schedule pages compute them (expenses plus
+    ''' the adjustments of page 18), and returns what was done: the number of lines written, the rows
+    ''' whose amount is not a number, and the rows whose line was not found (or that could not be
+    ''' read), which are not written.
     ''' </summary>
     Public Function Func_ImportGL(ByVal strFileName As String) As String
         Dim strRow As String
         Dim strFields() As String
         Dim intPage, intWritten As Integer
         Dim strNotFound As String = ""
+        Dim strNotNumber As String = ""
         Dim blnWritten As Boolean
         Dim cmdUpdate As OleDbCommand
         For Each strRow In System.IO.File.ReadAllLines(strFileName)
             If Trim(strRow) <> "" Then
                 strFields = Split(strRow.Replace("""", ""), ",")
                 blnWritten = False
-                If UBound(strFields) = 2 AndAlso Integer.TryParse(Trim(strFields(0)), intPage) AndAlso IsNumeric(Trim(strFields(2))) Then
+                If UBound(strFields) = 2 AndAlso Not IsNumeric(Trim(strFields(2))) Then
+                    strNotNumber = strNotNumber & vbCrLf & "   " & strRow
+                    Continue For
+                ElseIf UBound(strFields) = 2 AndAlso Integer.TryParse(Trim(strFields(0)), intPage) Then
                     cmdUpdate = New OleDbCommand
                     cmdUpdate.CommandText = "UPDATE Page" & intPage & " SET Pg" & intPage & "_ExpensePerBooks = ? WHERE Pg" & intPage & "_SrNo = ?"
                     cmdUpdate.Connection = clsCommonFunction.con
@@ -147,6 +153,7 @@ Public Class ICFMR_ImpotGLPage
                     Catch ex As OleDbException
                         ' The page has no such table or column: nothing is written.
                     End Try
+                    If blnWritten Then ICFMR_TablePage.Sub_PostAdjustments(intPage)
                 End If
                 If blnWritten Then
                     intWritten = intWritten + 1
@@ -156,6 +163,9 @@ Public Class ICFMR_ImpotGLPage
             End If
         Next
         Func_ImportGL = intWritten & " line(s) imported into " & clsCommonFunction.CurrentDataFolderName & "."
+        If strNotNumber <> "" Then
+            Func_ImportGL = Func_ImportGL & vbCrLf & vbCrLf & "Not written, the amount is not a number:" & strNotNumber
+        End If
         If strNotFound <> "" Then
             Func_ImportGL = Func_ImportGL & vbCrLf & vbCrLf & "Not written, no such schedule line:" & strNotFound
         End If
@@ -177,6 +187,8 @@ Public Class ICFMR_ImpotGLPage
             Exit Sub
         End If
         MessageBox.Show(Func_ImportGL(TxtFileName.Text), "Import General Ledger")
+        ' The page on screen shows the imported figures.
+        clsCommonFunction.FetchAndLoadData()
         Me.Close()
     End Sub
 

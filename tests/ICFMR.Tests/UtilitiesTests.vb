@@ -89,24 +89,33 @@ Public Class UtilitiesTests
     End Sub
 
     ''' <summary>
-    ''' A row is written only onto an existing line of a page that has expense-per-books amounts;
-    ''' a missing line, a page without such amounts and an unreadable row are reported.
+    ''' A row is written only onto an existing line of a page that has expense-per-books amounts,
+    ''' with its allowable expenses (expenses plus page 18's adjustments), and the page on screen
+    ''' shows it; an amount that is not a number is reported as such, a missing line, a page without
+    ''' such amounts and an unreadable row as no such line.
     ''' </summary>
     <Fact>
     Public Sub ImportWritesAmountsAndReportsMissingLines()
         OpenNewProvider()
+        Sql("INSERT INTO Page18b (Pg18b_PageNo, Pg18b_ScheduleID, Pg18b_SchedLineRef, Pg18b_Amount) VALUES (11, 4, '3', -500)")
+        clsCommonFunction.objPage11 = Show(New ICFMR_Page11(800, 600))
+        clsCommonFunction.objfrmName = "ICFMR_Page11"
         Dim strFile As String = NewRoot() & "gl.csv"
-        File.WriteAllLines(strFile, New String() {"Page,Line,Amount", "11,3,1500.25", """15"",""37a"",""80""", "11,99,7", "8,1,5", ""})
+        File.WriteAllLines(strFile, New String() {"Page,Line,Amount", "11,3,1500.25", """15"",""37a"",""80""", "11,4,n/a", "11,99,7", "8,1,5", "11;5", ""})
         Dim frm As New ICFMR_ImpotGLPage
         frm.Show()
         frm.TxtFileName.Text = strFile
         Dim strReport As String = Answer(AddressOf frm.BtnImport.PerformClick).Last()
+        Dim strShown As String = clsCommonFunction.objPage11.Controls.Find("txtTotAllowableExpenses", True)(0).Text
+        clsCommonFunction.objPage11 = Nothing
+        clsCommonFunction.objfrmName = ""
         Assert.Equal(1500.25, Amount(11, "3"))
+        Assert.Equal(1000.25, Sql("SELECT Pg11_AllowableExpenses FROM Page11 WHERE Pg11_SrNo = '3'"))
+        Assert.Equal("1,000", strShown)
         Assert.Equal(80.0, Amount(15, "37a"))
         Assert.StartsWith("2 line(s) imported", strReport)
-        Assert.Contains("11,99,7", strReport)
-        Assert.Contains("8,1,5", strReport)
-        Assert.Contains("Page,Line,Amount", strReport)
+        Assert.Contains("the amount is not a number:" & vbCrLf & "   Page,Line,Amount" & vbCrLf & "   11,4,n/a" & vbCrLf, strReport)
+        Assert.EndsWith("no such schedule line:" & vbCrLf & "   11,99,7" & vbCrLf & "   8,1,5" & vbCrLf & "   11;5", strReport)
     End Sub
 
     ''' <summary>
