@@ -305,6 +305,8 @@ Public Class ICFMR_TablePage
     ''' </summary>
     Public Shared Function Func_UntypedKeys(ByVal intPage As Integer) As Integer()
         Select Case intPage
+            ' Page 8 locks grid rows 0, 6, 11, 12, 25, 26, 32 and 33 (ICFMR_Page8.SetEnableValues).
+            Case 8 : Return New Integer() {1, 7, 12, 13, 26, 27, 33, 34}
             Case 9 : Return ICFMR_Page9.IntUntypedKeys
             Case 10 : Return ICFMR_Page10.IntUntypedKeys
             Case 11 : Return ICFMR_Page11.IntUntypedKeys
