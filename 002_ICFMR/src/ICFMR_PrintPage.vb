@@ -61,15 +61,6 @@ Public Class ICFMR_PrintPage
         ' On Cancel the method returns without touching the progress bar or the report path.
         If dResult = DialogResult.OK Then
             sFilename = objSavefile.FileName
-            ' An existing file is removed first. If it cannot be deleted, nothing is merged.
-            If IO.File.Exists(sFilename) Then
-                Try
-                    IO.File.Delete(sFilename)
-                Catch objException As Exception
-                    MsgBox("ERROR ICFMR_PrintPage::Sub_MergeReports could not delete " & sFilename)
-                    Exit Sub
-                End Try
-            End If
             intSelectOption = 0
             ProgressBar.Visible = True
             ' Cleared so that only reports from this run are split and merged below.
@@ -84,6 +75,17 @@ Public Class ICFMR_PrintPage
                 ProgressBar.Value = intSelectOption
                 ProgressBar.Update()
             Next
+            ' An existing file is removed once the pages are exported, so that a failed export keeps it. If it
+            ' cannot be deleted, nothing is merged.
+            If IO.File.Exists(sFilename) Then
+                Try
+                    IO.File.Delete(sFilename)
+                Catch objException As Exception
+                    MsgBox("ERROR ICFMR_PrintPage::Sub_MergeReports could not delete " & sFilename)
+                    ProgressBar.Visible = False
+                    Exit Sub
+                End Try
+            End If
             sList = clsCommonFunction.mStrReportPath
             oFso = sList.Split(",")
             pdfe.MergeFiles(sFilename, oFso)

@@ -8,6 +8,7 @@ Public Class PdfMerge
     ''' caller is not told.
     ''' </summary>
     Public Sub MergeFiles(ByVal destinationFile As String, ByVal sourceFiles As String())
+        Dim objOutput As System.IO.FileStream = Nothing
         Try
             Dim f As Integer = 0
             Dim reader As iTextSharp.text.pdf.PdfReader = New iTextSharp.text.pdf.PdfReader(sourceFiles(f))
@@ -15,8 +16,9 @@ Public Class PdfMerge
 
             ' The first page of the first file sets the starting page size.
             Dim document As New iTextSharp.text.Document(reader.GetPageSizeWithRotation(1))
+            objOutput = New System.IO.FileStream(destinationFile, IO.FileMode.Create)
             Dim writer As iTextSharp.text.pdf.PdfWriter = _
-                    iTextSharp.text.pdf.PdfWriter.GetInstance(document, New System.IO.FileStream(destinationFile, IO.FileMode.Create))
+                    iTextSharp.text.pdf.PdfWriter.GetInstance(document, objOutput)
             writer.ViewerPreferences = 32
             document.Open()
             Dim cb As iTextSharp.text.pdf.PdfContentByte = writer.DirectContent
@@ -69,6 +71,9 @@ Public Class PdfMerge
         Catch e As Exception
             Console.Error.WriteLine(e.Message)
             Console.Error.WriteLine(e.StackTrace)
+        Finally
+            ' The file is closed, written or not: the document does not close it.
+            If objOutput IsNot Nothing Then objOutput.Close()
         End Try
     End Sub
 

@@ -77,30 +77,34 @@ Namespace CrystalDecisions.CrystalReports.Engine
         ''' </summary>
         Friend Sub WritePdf(ByVal report As ReportDocument, ByVal fileName As String, ByVal strNote As String)
             Dim objDocument As New Document(PageSize.LETTER)
-            PdfWriter.GetInstance(objDocument, New FileStream(fileName, FileMode.Create))
-            objDocument.Open()
-            If strNote IsNot Nothing Then objDocument.Add(New Paragraph(strNote, New Font(Font.HELVETICA, 9)))
-            For Each objPart As ReportPart In Layout(report)
-                If objPart.Kind = PartKind.Table Then
-                    Dim objTable As New PdfPTable(objPart.Rows(0).Length)
-                    objTable.WidthPercentage = 100
-                    ' The column names repeat on each page (iTextSharp writes no table that has only header rows).
-                    If objPart.Rows.Count > 1 Then objTable.HeaderRows = 1
-                    objTable.SpacingBefore = 4
-                    objTable.SpacingAfter = 4
-                    For intRow As Integer = 0 To objPart.Rows.Count - 1
-                        For Each strCell As String In objPart.Rows(intRow)
-                            objTable.AddCell(New Phrase(strCell, New Font(Font.HELVETICA, 7, If(intRow = 0, Font.BOLD, Font.NORMAL))))
+            ' The file is closed when the report is written (the document does not close it), as the next export
+            ' writes the same name.
+            Using objStream As New FileStream(fileName, FileMode.Create)
+                PdfWriter.GetInstance(objDocument, objStream)
+                objDocument.Open()
+                If strNote IsNot Nothing Then objDocument.Add(New Paragraph(strNote, New Font(Font.HELVETICA, 9)))
+                For Each objPart As ReportPart In Layout(report)
+                    If objPart.Kind = PartKind.Table Then
+                        Dim objTable As New PdfPTable(objPart.Rows(0).Length)
+                        objTable.WidthPercentage = 100
+                        ' The column names repeat on each page (iTextSharp writes no table that has only header rows).
+                        If objPart.Rows.Count > 1 Then objTable.HeaderRows = 1
+                        objTable.SpacingBefore = 4
+                        objTable.SpacingAfter = 4
+                        For intRow As Integer = 0 To objPart.Rows.Count - 1
+                            For Each strCell As String In objPart.Rows(intRow)
+                                objTable.AddCell(New Phrase(strCell, New Font(Font.HELVETICA, 7, If(intRow = 0, Font.BOLD, Font.NORMAL))))
+                            Next
                         Next
-                    Next
-                    objDocument.Add(objTable)
-                ElseIf objPart.Kind = PartKind.Heading Then
-                    objDocument.Add(New Paragraph(objPart.Rows(0)(0), New Font(Font.HELVETICA, 12, Font.BOLD)))
-                Else
-                    objDocument.Add(New Paragraph(objPart.Rows(0)(0), New Font(Font.HELVETICA, 9)))
-                End If
-            Next
-            objDocument.Close()
+                        objDocument.Add(objTable)
+                    ElseIf objPart.Kind = PartKind.Heading Then
+                        objDocument.Add(New Paragraph(objPart.Rows(0)(0), New Font(Font.HELVETICA, 12, Font.BOLD)))
+                    Else
+                        objDocument.Add(New Paragraph(objPart.Rows(0)(0), New Font(Font.HELVETICA, 9)))
+                    End If
+                Next
+                objDocument.Close()
+            End Using
         End Sub
 
         ''' <summary>

@@ -79,8 +79,10 @@ Public Class ReportsTests
 
     ''' <summary>
     ''' The Reports page with the given print option and pages, its Print Schedule(s) button pressed; returns the dialogs.
+    ''' The forms it opens, other than message boxes, go to onForm if given.
     ''' </summary>
-    Private Shared Function PressPrint(ByVal strOption As String, ByVal blnBlank As Boolean, ByVal intIndexes() As Integer) As List(Of String)
+    Private Shared Function PressPrint(ByVal strOption As String, ByVal blnBlank As Boolean, ByVal intIndexes() As Integer,
+                                       Optional ByVal onForm As Action(Of Form) = Nothing) As List(Of String)
         Using frmPrint As New ICFMR_PrintPage(800, 600)
             frmPrint.Show()
             CType(frmPrint.Controls.Find(strOption, True)(0), RadioButton).Checked = True
@@ -88,7 +90,7 @@ Public Class ReportsTests
             For Each intIndex As Integer In intIndexes
                 frmPrint.ListBox1.SetSelected(intIndex, True)
             Next
-            Return Answer(AddressOf frmPrint.Button2.PerformClick)
+            Return Answer(AddressOf frmPrint.Button2.PerformClick, DialogResult.OK, onForm)
         End Using
     End Function
 
@@ -224,5 +226,31 @@ Public Class ReportsTests
         clsCommonFunction.DataFileOpen = blnOpen
         Dim lstSeen As List(Of String) = PressPrint("r3", False, If(intIndex < 0, New Integer() {}, {intIndex}))
         Assert.Equal(strMessage, String.Join(vbLf, lstSeen))
+    End Sub
+
+    <Fact>
+    Public Sub MergedPdfKeepsTheChosenFileOnAFailedExportAndRepeats()
+        Dim strChosen As String = mStrTemp & "Chosen.pdf"
+        ' The Save dialog: the file name typed in (its second plain box; the first holds the file type) and Save pressed,
+        ' once the timer is free to answer the question whether to replace the file.
+        Dim onSave As Action(Of Form) =
+            Sub(frm)
+                Dim cboName As ComboBox = frm.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).Last()
+                If cboName.Text <> "" Then Return
+                cboName.Text = strChosen
+                frm.BeginInvoke(New Action(AddressOf frm.AcceptButton.PerformClick))
+            End Sub
+        File.WriteAllText(strChosen, "earlier")
+        Using objHeld As New FileStream(mStrTemp & "Page8.pdf", FileMode.Create, FileAccess.Write, FileShare.None)
+            Assert.ThrowsAny(Of Exception)(Sub() PressPrint("r5", False, {7, 8}, onSave))
+        End Using
+        Assert.Equal("earlier", File.ReadAllText(strChosen))
+
+        For intRun As Integer = 1 To 2
+            Assert.Contains("already exists", Assert.Single(PressPrint("r5", False, {7, 8}, onSave)))
+            Using objFree As New FileStream(strChosen, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            End Using
+            Assert.Equal(2, PageTexts(strChosen).Count)
+        Next
     End Sub
 End Class
