@@ -13,7 +13,7 @@ Public Class ValidationEditsReportRunner
         _QueryList = New SortedList
         _QueryList.Add("Page8Line30", "SELECT Pg8_Page8_PK, Pg8_BalanceSheetAmt FROM Page8 WHERE Pg8_Page8_PK =34")
         _QueryList.Add("Page9Line47", "SELECT Pg9_Page9_PK, Pg9_BalanceSheetAmt FROM Page9 WHERE Pg9_Page9_PK = 26")
-        _QueryList.Add("Page23Line2SumAll", "SELECT Pg23_Total FROM Page23")
+        _QueryList.Add("Page23Line2SumAll", "SELECT Pg23_Total FROM Page23 WHERE Pg23_RefLineNo = 2")
         ' SrNo filters use quoted literals, so they compare as text. The Page8 and Page9 filters
         ' compare numeric keys.
         _QueryList.Add("Page13EducationalExpenses", "SELECT Pg13_SrNo, Pg13_ExpensePerBooks, Pg13_AllowableExpenses FROM Page13 WHERE  Pg13_SrNo ='12'")

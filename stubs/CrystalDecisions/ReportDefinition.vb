@@ -82,6 +82,12 @@ Namespace CrystalDecisions.CrystalReports.Engine
         End Sub
 
         Public Property Text() As String = ""
+
+        ''' <summary>
+        ''' The comparison of bound figures that the layout states with the text, if any (ReportClass); the
+        ''' text is shown marked where the figures break it.
+        ''' </summary>
+        Friend Property Check() As String = ""
     End Class
 
     ''' <summary>

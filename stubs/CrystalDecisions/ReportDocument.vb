@@ -115,7 +115,9 @@ Namespace CrystalDecisions.CrystalReports.Engine
     ''' <summary>
     ''' Base of the typed reports. Their layout is the plain text resource named ResourceName beside the typed
     ''' report's class (ICFMRReports.ICFMR_Rpt_Page3.rpt): one report object a line, "&lt;kind&gt; &lt;name&gt;",
-    ''' kind being a ReportObjectKind; other lines (a ' comment) are skipped. With no such resource the layout is empty.
+    ''' kind being a ReportObjectKind, a text object's text after its name; other lines (a ' comment) are skipped.
+    ''' A text "&lt;figure&gt; &lt;op&gt; &lt;figure&gt; : &lt;text&gt;" states a comparison of bound figures
+    ''' with its text (ReportRenderer). With no such resource the layout is empty.
     ''' </summary>
     Public Class ReportClass
         Inherits ReportDocument
@@ -127,9 +129,14 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 If objStream Is Nothing Then Return
                 Using objReader As New StreamReader(objStream)
                     Do While objReader.Peek() >= 0
-                        Dim strParts() As String = objReader.ReadLine().Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
-                        If strParts.Length = 2 AndAlso Not strParts(0).StartsWith("'") Then
-                            objDefinition.ReportObjects.Add(CType([Enum].Parse(GetType(ReportObjectKind), strParts(0)), ReportObjectKind), strParts(1))
+                        Dim strParts() As String = objReader.ReadLine().Split(New Char() {" "c}, 3, StringSplitOptions.RemoveEmptyEntries)
+                        If strParts.Length >= 2 AndAlso Not strParts(0).StartsWith("'") Then
+                            Dim objItem As ReportObject = objDefinition.ReportObjects.Add(CType([Enum].Parse(GetType(ReportObjectKind), strParts(0)), ReportObjectKind), strParts(1))
+                            If strParts.Length = 3 Then
+                                Dim intColon As Integer = strParts(2).IndexOf(" : ")
+                                CType(objItem, TextObject).Text = strParts(2).Substring(intColon + 1).TrimStart(":"c, " "c)
+                                If intColon > 0 Then CType(objItem, TextObject).Check = strParts(2).Substring(0, intColon)
+                            End If
                         End If
                     Loop
                 End Using

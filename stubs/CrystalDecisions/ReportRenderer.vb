@@ -1,6 +1,7 @@
 ' Stand-in for the Crystal Reports renderer, which can't be had here: lays a report out for the PDF file and
-' the viewer. A report shows its name, the texts set on its text objects, its bound rows (the column names,
-' then the values) and then each of its subreports in the same way.
+' the viewer. A report shows its name, the texts set on its text objects (marked where the bound figures break
+' the comparison its layout states with a text), its bound rows (the column names, then the values) and then
+' each of its subreports in the same way.
 Imports System.IO
 Imports System.Text
 Imports iTextSharp.text
@@ -44,7 +45,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
             lstParts.Add(New ReportPart(PartKind.Heading, report.Name))
             For Each objItem As ReportObject In report.ReportDefinition.ReportObjects
                 If TypeOf objItem Is TextObject AndAlso Trim(CType(objItem, TextObject).Text) <> "" Then
-                    lstParts.Add(New ReportPart(PartKind.Text, CType(objItem, TextObject).Text))
+                    lstParts.Add(New ReportPart(PartKind.Text, If(Holds(report, CType(objItem, TextObject).Check), "", "*** FAILED *** ") & CType(objItem, TextObject).Text))
                 End If
             Next
             For Each objTable As DataTable In report.BoundTables
@@ -71,6 +72,33 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 End If
             Next
         End Sub
+
+        ''' <summary>
+        ''' Whether the bound figures meet the comparison "&lt;figure&gt; &lt;op&gt; &lt;figure&gt;" (op one of
+        ''' = &lt;&gt; &lt; &lt;= &gt; &gt;=); with none, the text holds. A figure "[subreport.]column" is the sum
+        ''' of that column over the rows bound to the report or to its subreport, an empty value counting 0.
+        ''' </summary>
+        Private Function Holds(ByVal report As ReportDocument, ByVal strCheck As String) As Boolean
+            If strCheck = "" Then Return True
+            Dim strParts() As String = strCheck.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            Dim decLeft As Decimal = Figure(report, strParts(0))
+            Dim decRight As Decimal = Figure(report, strParts(2))
+            Return (strParts(1).Contains("<") AndAlso decLeft < decRight) OrElse (strParts(1).Contains(">") AndAlso decLeft > decRight) _
+                OrElse (strParts(1).Contains("=") AndAlso decLeft = decRight)
+        End Function
+
+        Private Function Figure(ByVal report As ReportDocument, ByVal strFigure As String) As Decimal
+            Dim intDot As Integer = strFigure.IndexOf("."c)
+            Dim strColumn As String = strFigure.Substring(intDot + 1)
+            If intDot > 0 Then report = report.OpenSubreport(strFigure.Substring(0, intDot))
+            For Each objTable As DataTable In report.BoundTables
+                If objTable.Columns.Contains(strColumn) Then
+                    For Each objRow As DataRow In objTable.Rows
+                        If Not IsDBNull(objRow(strColumn)) Then Figure += Convert.ToDecimal(objRow(strColumn))
+                    Next
+                End If
+            Next
+        End Function
 
         ''' <summary>
         ''' Writes the report as a PDF file, strNote (if any) on top.

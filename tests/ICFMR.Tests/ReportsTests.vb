@@ -253,4 +253,23 @@ Public Class ReportsTests
             Assert.Equal(2, PageTexts(strChosen).Count)
         Next
     End Sub
+
+    <Fact>
+    Public Sub ValidationEditsMarkTheEditsTheFiguresBreak()
+        ' Page 8 line 30 123456 against page 9 line 47 654321, and page 23's days 7.75 against 3650, break their edits.
+        Dim strFailed As Func(Of String) =
+            Function() String.Join(vbLf, Answer(Sub() clsCommonFunction.Sub_ShowReport(25, "Show"))(0).Split(Chr(10)).Where(Function(s) s.StartsWith("*** FAILED ***")))
+        Dim strSeen As String = strFailed()
+        Assert.Equal(2, strSeen.Split(Chr(10)).Length)
+        Assert.Contains("Total assets (page 8, line 30) equal total liabilities and capital", strSeen)
+        Assert.Contains("Total Medicaid days by level (page 23, line 2) equal the Medicaid client days", strSeen)
+
+        ' Now those are met, and 13 clients for 12 places and bad debts allowed above their books break theirs.
+        Sql("UPDATE Page9 SET Pg9_BalanceSheetAmt = 123456 WHERE Pg9_Page9_PK = 26; UPDATE Page23 SET Pg23_Total = 3650 WHERE Pg23_RefLineNo = 2;" &
+            "UPDATE Page2 SET Pg2_ClientsInFacilityAtEnd = 13; UPDATE Page15 SET Pg15_AllowableExpenses = 100.01 WHERE Pg15_Page15_PK = 16")
+        strSeen = strFailed()
+        Assert.Equal(2, strSeen.Split(Chr(10)).Length)
+        Assert.Contains("Clients in the facility at the end of the period are not more than the licensed capacity", strSeen)
+        Assert.Contains("Bad debts (page 15, line 34)", strSeen)
+    End Sub
 End Class
