@@ -207,11 +207,12 @@ Public Class ICFMR_PrintPage
 
                             Next
                             clsCommonFunction.ArrIndex = clsCommonFunction.StrIndex.Split(",")
-                            ' Only the first selected schedule is shown here. ArrIndex keeps the
-                            ' full list in clsCommonFunction.
+                            ' The first selected schedule is shown here; the viewer's context menu
+                            ' moves through the list ArrIndex keeps, which is let go when it closes.
                             clsCommonFunction.IntLastIndexSelected = clsCommonFunction.ArrIndex(0)
 
                             clsCommonFunction.Sub_ShowReport(clsCommonFunction.ArrIndex(0), "Show")
+                            clsCommonFunction.ArrIndex = Nothing
 
                         Catch ex As Exception
                             Throw New Exception(ex.ToString)

@@ -1,5 +1,6 @@
 ''' <summary>
-''' Screen preview of clsCommonFunction.ObjReport, opened as a dialog by Sub_ShowReport ("Show").
+''' Screen preview of clsCommonFunction.ObjReport, opened as a dialog by Sub_ShowReport ("Show"). Its context
+''' menu moves to the next and the previous chosen schedule and prints the one shown.
 ''' The caller supplies the size, applied when the form loads; a width or height of 0 fills the
 ''' screen's working area.
 ''' </summary>
@@ -35,14 +36,33 @@ Public Class ICFMR_ReportViewer
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents CrystalReportViewer1 As CrystalDecisions.Windows.Forms.CrystalReportViewer
+    Friend WithEvents mnuReport As System.Windows.Forms.ContextMenu
+    Friend WithEvents mnuNext As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPrevious As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPrint As System.Windows.Forms.MenuItem
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.CrystalReportViewer1 = New CrystalDecisions.Windows.Forms.CrystalReportViewer
+        Me.mnuReport = New System.Windows.Forms.ContextMenu
+        Me.mnuNext = New System.Windows.Forms.MenuItem
+        Me.mnuPrevious = New System.Windows.Forms.MenuItem
+        Me.mnuPrint = New System.Windows.Forms.MenuItem
         Me.SuspendLayout()
+        '
+        'mnuReport
+        '
+        Me.mnuReport.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuNext, Me.mnuPrevious, Me.mnuPrint})
+        Me.mnuNext.Index = 0
+        Me.mnuNext.Text = "&Next Schedule"
+        Me.mnuPrevious.Index = 1
+        Me.mnuPrevious.Text = "Pre&vious Schedule"
+        Me.mnuPrint.Index = 2
+        Me.mnuPrint.Text = "&Print..."
         '
         'CrystalReportViewer1
         '
         Me.CrystalReportViewer1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.CrystalReportViewer1.Location = New System.Drawing.Point(0, 0)
+        Me.CrystalReportViewer1.ContextMenu = Me.mnuReport
         Me.CrystalReportViewer1.Name = "CrystalReportViewer1"
         Me.CrystalReportViewer1.Size = New System.Drawing.Size(792, 566)
         Me.CrystalReportViewer1.TabIndex = 0
@@ -77,6 +97,38 @@ Public Class ICFMR_ReportViewer
     ''' </summary>
     Private Sub ICFMR_ReportViewer_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The place of the schedule shown (IntLastIndexSelected) among the chosen ones (ArrIndex, which ends in an
+    ''' empty entry); -1 where the preview is not of a chosen list.
+    ''' </summary>
+    Private Function Func_ShownPosition() As Integer
+        If clsCommonFunction.ArrIndex Is Nothing Then Return -1
+        Return Array.IndexOf(CType(clsCommonFunction.ArrIndex, String()), CStr(clsCommonFunction.IntLastIndexSelected))
+    End Function
+
+    Private Sub mnuReport_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuReport.Popup
+        Dim intPosition As Integer = Func_ShownPosition()
+        mnuPrevious.Enabled = intPosition > 0
+        mnuNext.Enabled = intPosition >= 0 AndAlso clsCommonFunction.ArrIndex(intPosition + 1) <> ""
+    End Sub
+
+    ''' <summary>
+    ''' Shows the next or the previous chosen schedule in place of the one shown.
+    ''' </summary>
+    Private Sub mnuNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuNext.Click, mnuPrevious.Click
+        clsCommonFunction.IntLastIndexSelected = clsCommonFunction.ArrIndex(Func_ShownPosition() + If(sender Is mnuNext, 1, -1))
+        clsCommonFunction.Sub_BindReport(clsCommonFunction.IntLastIndexSelected)
+        clsCommonFunction.setdatabaselogon()
+        CrystalReportViewer1.ReportSource = clsCommonFunction.ObjReport
+    End Sub
+
+    ''' <summary>
+    ''' Prints the schedule shown on the printer the user picks.
+    ''' </summary>
+    Private Sub mnuPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPrint.Click
+        clsCommonFunction.Sub_ShowReport(clsCommonFunction.IntLastIndexSelected, "PrintDialog")
     End Sub
 
 End Class

@@ -2126,7 +2126,7 @@ Public Class clsCommonFunction
     ''' <summary>
     ''' Builds the report for IntIndex, then outputs it according to StrType. "Merge" exports a PDF,
     ''' "PrintDialog" asks for a printer, "Print" prints to the report's printer and "Show" opens
-    ''' the viewer. Any other value only builds ObjReport. Every output branch calls
+    ''' the viewer, IntIndex kept as the one shown. Any other value only builds ObjReport. Every output branch calls
     ''' setdatabaselogon first, so the report tables read from the open provider file.
     ''' </summary>
     Public Shared Sub Sub_ShowReport(ByVal IntIndex As Integer, ByVal StrType As String)
@@ -2190,6 +2190,7 @@ Public Class clsCommonFunction
         End If
         If StrType = "Show" Then
 
+            IntLastIndexSelected = IntIndex
             setdatabaselogon()
 
             Dim obj As ICFMR_ReportViewer

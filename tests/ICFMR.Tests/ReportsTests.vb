@@ -272,4 +272,49 @@ Public Class ReportsTests
         Assert.Contains("Clients in the facility at the end of the period are not more than the licensed capacity", strSeen)
         Assert.Contains("Bad debts (page 15, line 34)", strSeen)
     End Sub
+
+    <Fact>
+    Public Sub PreviewPagesThroughTheChosenSchedulesAndPrintsTheOneShown()
+        Dim strPrinted As String = Path.Combine(strBase, "Printed")
+        Directory.CreateDirectory(strPrinted)
+        Dim strBefore As String() = Directory.GetFiles(strPrinted)
+        Dim lstShown As New List(Of String)
+        Dim lstEnabled As New List(Of Boolean)
+        Dim blnDone As Boolean = False
+        ' The viewer's context menu, once the timer is free to accept the print dialog: offered, then Next, Next,
+        ' offered, Previous and Print.
+        PressPrint("r3", False, {10, 18, 24},
+            Sub(frm)
+                If Not TypeOf frm Is ICFMR_ReportViewer Then
+                    frm.AcceptButton.PerformClick()
+                ElseIf Not blnDone Then
+                    blnDone = True
+                    Dim mnu As Func(Of String, Menu) = Function(strName) CType(frm.GetType().GetProperty(strName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), Menu)
+                    frm.BeginInvoke(New Action(
+                        Sub()
+                            Try
+                                For Each strStep As String In {"mnuReport", "mnuNext", "mnuNext", "mnuReport", "mnuPrevious", "mnuPrint"}
+                                    If strStep = "mnuReport" Then
+                                        Raise(mnu(strStep), "OnPopup", EventArgs.Empty)
+                                        lstEnabled.AddRange({CType(mnu("mnuPrevious"), MenuItem).Enabled, CType(mnu("mnuNext"), MenuItem).Enabled})
+                                    Else
+                                        CType(mnu(strStep), MenuItem).PerformClick()
+                                    End If
+                                    lstShown.Add(frm.Controls(0).Text.Trim().Split(Chr(13), Chr(10))(0))
+                                Next
+                            Catch ex As Exception
+                                lstShown.Add(ex.Message)
+                            Finally
+                                frm.Close()
+                            End Try
+                        End Sub))
+                End If
+            End Sub)
+
+        Assert.Equal({"ICFMR_Rpt_Page11", "ICFMR_Rpt_Page19", "ICFMR_Rpt_Page25", "ICFMR_Rpt_Page25", "ICFMR_Rpt_Page19", "ICFMR_Rpt_Page19"}, lstShown)
+        Assert.Equal({False, True, True, False}, lstEnabled)
+        Dim strFile As String = Directory.GetFiles(strPrinted).Except(strBefore).Single()
+        Assert.StartsWith("ICFMR_Rpt_Page19_", Path.GetFileName(strFile))
+        Assert.Null(clsCommonFunction.ArrIndex)
+    End Sub
 End Class
