@@ -61,15 +61,6 @@ Public Class ICFMR_PrintPage
         ' On Cancel the method returns without touching the progress bar or the report path.
         If dResult = DialogResult.OK Then
             sFilename = objSavefile.FileName
-            ' An existing file is removed first. If it cannot be deleted, nothing is merged.
-            If IO.File.Exists(sFilename) Then
-                Try
-                    IO.File.Delete(sFilename)
-                Catch objException As Exception
-                    MsgBox("ERROR ICFMR_PrintPage::Sub_MergeReports could not delete " & sFilename)
-                    Exit Sub
-                End Try
-            End If
             intSelectOption = 0
             ProgressBar.Visible = True
             ' Cleared so that only reports from this run are split and merged below.
@@ -84,6 +75,17 @@ Public Class ICFMR_PrintPage
                 ProgressBar.Value = intSelectOption
                 ProgressBar.Update()
             Next
+            ' An existing file is removed once the pages are exported, so that a failed export keeps it. If it
+            ' cannot be deleted, nothing is merged.
+            If IO.File.Exists(sFilename) Then
+                Try
+                    IO.File.Delete(sFilename)
+                Catch objException As Exception
+                    MsgBox("ERROR ICFMR_PrintPage::Sub_MergeReports could not delete " & sFilename)
+                    ProgressBar.Visible = False
+                    Exit Sub
+                End Try
+            End If
             sList = clsCommonFunction.mStrReportPath
             oFso = sList.Split(",")
             pdfe.MergeFiles(sFilename, oFso)
@@ -205,11 +207,12 @@ Public Class ICFMR_PrintPage
 
                             Next
                             clsCommonFunction.ArrIndex = clsCommonFunction.StrIndex.Split(",")
-                            ' Only the first selected schedule is shown here. ArrIndex keeps the
-                            ' full list in clsCommonFunction.
+                            ' The first selected schedule is shown here; the viewer's context menu
+                            ' moves through the list ArrIndex keeps, which is let go when it closes.
                             clsCommonFunction.IntLastIndexSelected = clsCommonFunction.ArrIndex(0)
 
                             clsCommonFunction.Sub_ShowReport(clsCommonFunction.ArrIndex(0), "Show")
+                            clsCommonFunction.ArrIndex = Nothing
 
                         Catch ex As Exception
                             Throw New Exception(ex.ToString)

@@ -79,8 +79,10 @@ Public Class ReportsTests
 
     ''' <summary>
     ''' The Reports page with the given print option and pages, its Print Schedule(s) button pressed; returns the dialogs.
+    ''' The forms it opens, other than message boxes, go to onForm if given.
     ''' </summary>
-    Private Shared Function PressPrint(ByVal strOption As String, ByVal blnBlank As Boolean, ByVal intIndexes() As Integer) As List(Of String)
+    Private Shared Function PressPrint(ByVal strOption As String, ByVal blnBlank As Boolean, ByVal intIndexes() As Integer,
+                                       Optional ByVal onForm As Action(Of Form) = Nothing) As List(Of String)
         Using frmPrint As New ICFMR_PrintPage(800, 600)
             frmPrint.Show()
             CType(frmPrint.Controls.Find(strOption, True)(0), RadioButton).Checked = True
@@ -88,7 +90,7 @@ Public Class ReportsTests
             For Each intIndex As Integer In intIndexes
                 frmPrint.ListBox1.SetSelected(intIndex, True)
             Next
-            Return Answer(AddressOf frmPrint.Button2.PerformClick)
+            Return Answer(AddressOf frmPrint.Button2.PerformClick, DialogResult.OK, onForm)
         End Using
     End Function
 
@@ -224,5 +226,95 @@ Public Class ReportsTests
         clsCommonFunction.DataFileOpen = blnOpen
         Dim lstSeen As List(Of String) = PressPrint("r3", False, If(intIndex < 0, New Integer() {}, {intIndex}))
         Assert.Equal(strMessage, String.Join(vbLf, lstSeen))
+    End Sub
+
+    <Fact>
+    Public Sub MergedPdfKeepsTheChosenFileOnAFailedExportAndRepeats()
+        Dim strChosen As String = mStrTemp & "Chosen.pdf"
+        ' The Save dialog: the file name typed in (its second plain box; the first holds the file type) and Save pressed,
+        ' once the timer is free to answer the question whether to replace the file.
+        Dim onSave As Action(Of Form) =
+            Sub(frm)
+                Dim cboName As ComboBox = frm.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).Last()
+                If cboName.Text <> "" Then Return
+                cboName.Text = strChosen
+                frm.BeginInvoke(New Action(AddressOf frm.AcceptButton.PerformClick))
+            End Sub
+        File.WriteAllText(strChosen, "earlier")
+        Using objHeld As New FileStream(mStrTemp & "Page8.pdf", FileMode.Create, FileAccess.Write, FileShare.None)
+            Assert.ThrowsAny(Of Exception)(Sub() PressPrint("r5", False, {7, 8}, onSave))
+        End Using
+        Assert.Equal("earlier", File.ReadAllText(strChosen))
+
+        For intRun As Integer = 1 To 2
+            Assert.Contains("already exists", Assert.Single(PressPrint("r5", False, {7, 8}, onSave)))
+            Using objFree As New FileStream(strChosen, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            End Using
+            Assert.Equal(2, PageTexts(strChosen).Count)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ValidationEditsMarkTheEditsTheFiguresBreak()
+        ' Page 8 line 30 123456 against page 9 line 47 654321, and page 23's days 7.75 against 3650, break their edits.
+        Dim strFailed As Func(Of String) =
+            Function() String.Join(vbLf, Answer(Sub() clsCommonFunction.Sub_ShowReport(25, "Show"))(0).Split(Chr(10)).Where(Function(s) s.StartsWith("*** FAILED ***")))
+        Dim strSeen As String = strFailed()
+        Assert.Equal(2, strSeen.Split(Chr(10)).Length)
+        Assert.Contains("Total assets (page 8, line 30) equal total liabilities and capital", strSeen)
+        Assert.Contains("Total Medicaid days by level (page 23, line 2) equal the Medicaid client days", strSeen)
+
+        ' Now those are met, and 13 clients for 12 places and bad debts allowed above their books break theirs.
+        Sql("UPDATE Page9 SET Pg9_BalanceSheetAmt = 123456 WHERE Pg9_Page9_PK = 26; UPDATE Page23 SET Pg23_Total = 3650 WHERE Pg23_RefLineNo = 2;" &
+            "UPDATE Page2 SET Pg2_ClientsInFacilityAtEnd = 13; UPDATE Page15 SET Pg15_AllowableExpenses = 100.01 WHERE Pg15_Page15_PK = 16")
+        strSeen = strFailed()
+        Assert.Equal(2, strSeen.Split(Chr(10)).Length)
+        Assert.Contains("Clients in the facility at the end of the period are not more than the licensed capacity", strSeen)
+        Assert.Contains("Bad debts (page 15, line 34)", strSeen)
+    End Sub
+
+    <Fact>
+    Public Sub PreviewPagesThroughTheChosenSchedulesAndPrintsTheOneShown()
+        Dim strPrinted As String = Path.Combine(strBase, "Printed")
+        Directory.CreateDirectory(strPrinted)
+        Dim strBefore As String() = Directory.GetFiles(strPrinted)
+        Dim lstShown As New List(Of String)
+        Dim lstEnabled As New List(Of Boolean)
+        Dim blnDone As Boolean = False
+        ' The viewer's context menu, once the timer is free to accept the print dialog: offered, then Next, Next,
+        ' offered, Previous and Print.
+        PressPrint("r3", False, {10, 18, 24},
+            Sub(frm)
+                If Not TypeOf frm Is ICFMR_ReportViewer Then
+                    frm.AcceptButton.PerformClick()
+                ElseIf Not blnDone Then
+                    blnDone = True
+                    Dim mnu As Func(Of String, Menu) = Function(strName) CType(frm.GetType().GetProperty(strName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), Menu)
+                    frm.BeginInvoke(New Action(
+                        Sub()
+                            Try
+                                For Each strStep As String In {"mnuReport", "mnuNext", "mnuNext", "mnuReport", "mnuPrevious", "mnuPrint"}
+                                    If strStep = "mnuReport" Then
+                                        Raise(mnu(strStep), "OnPopup", EventArgs.Empty)
+                                        lstEnabled.AddRange({CType(mnu("mnuPrevious"), MenuItem).Enabled, CType(mnu("mnuNext"), MenuItem).Enabled})
+                                    Else
+                                        CType(mnu(strStep), MenuItem).PerformClick()
+                                    End If
+                                    lstShown.Add(frm.Controls(0).Text.Trim().Split(Chr(13), Chr(10))(0))
+                                Next
+                            Catch ex As Exception
+                                lstShown.Add(ex.Message)
+                            Finally
+                                frm.Close()
+                            End Try
+                        End Sub))
+                End If
+            End Sub)
+
+        Assert.Equal({"ICFMR_Rpt_Page11", "ICFMR_Rpt_Page19", "ICFMR_Rpt_Page25", "ICFMR_Rpt_Page25", "ICFMR_Rpt_Page19", "ICFMR_Rpt_Page19"}, lstShown)
+        Assert.Equal({False, True, True, False}, lstEnabled)
+        Dim strFile As String = Directory.GetFiles(strPrinted).Except(strBefore).Single()
+        Assert.StartsWith("ICFMR_Rpt_Page19_", Path.GetFileName(strFile))
+        Assert.Null(clsCommonFunction.ArrIndex)
     End Sub
 End Class
