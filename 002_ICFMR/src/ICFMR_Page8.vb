@@ -110,6 +110,10 @@ Public Class ICFMR_Page8
 
             ' Cleared here as well, so the blank and editable layouts never stack.
             DgScheduleC.TableStyles.Clear()
+            ' Deactive whitened the highlight as the page was left; Mono paints the rows that Enter,
+            ' Tab and the arrows select in the grid's own colour, so their amounts would show white
+            ' on white on every later visit.
+            DgScheduleC.ResetSelectionBackColor()
             If DataFileOpen = True Then
                 DgScheduleC.Enabled = True
                 Show_EnableGridData()
@@ -146,6 +150,9 @@ Public Class ICFMR_Page8
 
             Dim com As New OleDbCommand
             com.CommandText = "Select distinct Pg8_Page8_PK,Pg8_SrNo,Pg8_Description,Pg8_BalanceSheetAmt from  Page8"
+            ' The grid lets go of the table while it is refilled (it is bound again below): Mono's grid
+            ' would move to a row it has not made yet, fail there, and ignore every later cell move.
+            DgScheduleC.DataSource = Nothing
             dsData.Clear()
             com.Connection = clsCommonFunction.con
             dadata.SelectCommand = com

@@ -59,6 +59,24 @@ Public Class Pages7Tests
         Assert.Equal(1000.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 12"))
     End Sub
 
+    <Fact>
+    Public Sub Page8_TakesAmountsAgainWhenShownAgainAfterAnotherPage()
+        Dim objPage As ICFMR_Page8 = Show(New ICFMR_Page8(800, 600))
+        objPage.DgScheduleC.CurrentCell = New DataGridCell(3, 2)
+        objPage.DgScheduleC(3, 2) = 500
+        ' Another page's label leaves page 8; page 8's label shows it again, refilled.
+        objPage.Deactive()
+        objPage.Show_GridData()
+        ' The rows that Enter selects show their amounts in the highlight again, not white on white.
+        Assert.NotEqual(System.Drawing.Color.White, objPage.DgScheduleC.SelectionBackColor)
+        objPage.DgScheduleC.CurrentCell = New DataGridCell(4, 2)
+        Assert.Equal(New DataGridCell(4, 2), objPage.DgScheduleC.CurrentCell)
+        objPage.DgScheduleC(4, 2) = 700
+        Sub_Key(objPage, Keys.Enter)
+        Assert.Equal(700.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 5"))
+        Assert.Equal(1200.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 34"))
+    End Sub
+
     ''' <summary>Right-clicks line 9 of page 8 and answers the dialog with strText, by OK or Cancel.</summary>
     Private Sub Sub_Rename(ByVal objPage As ICFMR_Page8, ByVal strText As String, ByVal blnOK As Boolean)
         objPage.DgScheduleC.CurrentCell = New DataGridCell(10, 1)
