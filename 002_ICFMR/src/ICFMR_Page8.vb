@@ -606,6 +606,8 @@ Public Class ICFMR_Page8
                                 Catch ex As Exception
                                     MsgBox(ex.Message)
                                 End Try
+                                ' Back to the amount of the line renamed, as the right-click rename ends.
+                                DgScheduleC.CurrentCell = New DataGridCell(DgCel.RowNumber, 2)
                             End If
                         End If
 

@@ -77,10 +77,15 @@ Public Class Pages7Tests
         Assert.Equal(1200.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 34"))
     End Sub
 
-    ''' <summary>Right-clicks line 9 of page 8 and answers the dialog with strText, by OK or Cancel.</summary>
-    Private Sub Sub_Rename(ByVal objPage As ICFMR_Page8, ByVal strText As String, ByVal blnOK As Boolean)
+    ''' <summary>
+    ''' Right-clicks line 9 of page 8, or presses Ctrl+F5 there, and answers the dialog with strText, by OK
+    ''' or Cancel.
+    ''' </summary>
+    Private Sub Sub_Rename(ByVal objPage As ICFMR_Page8, ByVal strText As String, ByVal blnOK As Boolean, Optional ByVal blnKey As Boolean = False)
         objPage.DgScheduleC.CurrentCell = New DataGridCell(10, 1)
-        Answer(Sub() Raise(objPage, "DgScheduleC_MouseUp", objPage.DgScheduleC, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)),
+        Answer(Sub()
+                   If blnKey Then Sub_Key(objPage, Keys.Control Or Keys.F5) Else Raise(objPage, "DgScheduleC_MouseUp", objPage.DgScheduleC, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+               End Sub,
                onForm:=Sub(frm)
                            CType(frm, ICFMR_UpdateSpecify).txtSpecify.Text = strText
                            If blnOK Then CType(frm, ICFMR_UpdateSpecify).btnOK.PerformClick() Else CType(frm, ICFMR_UpdateSpecify).btnCancel.PerformClick()
@@ -95,6 +100,16 @@ Public Class Pages7Tests
         Assert.Equal("Deposits with vendors", objPage.DgScheduleC(10, 1))
         Sub_Rename(objPage, "Not kept", False)
         Assert.Equal("Deposits with vendors", Sql("select Pg8_Description from Page8 where Pg8_Page8_PK = 11"))
+    End Sub
+
+    <Fact>
+    Public Sub Page8_CtrlF5RenameEndsOnTheLinesAmountAsTheRightClickDoes()
+        Dim objPage As ICFMR_Page8 = Show(New ICFMR_Page8(800, 600))
+        Sub_Rename(objPage, "Utility deposits", True, True)
+        Assert.Equal("Utility deposits", Sql("select Pg8_Description from Page8 where Pg8_Page8_PK = 11"))
+        Assert.Equal(New DataGridCell(10, 2), objPage.DgScheduleC.CurrentCell)
+        ' Leaving the page (another schedule label) then saves without an error.
+        objPage.Deactive()
     End Sub
 
     <Fact>
