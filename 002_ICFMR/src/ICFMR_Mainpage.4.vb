@@ -386,93 +386,94 @@ Partial Public Class ICFMR_Mainpage
             ' focus change happens.
             If DataFileOpen = True Then
                 ' Only the page named in objfrmName is deactivated. A case with no body, or a name
-                ' not listed, does nothing. Each page is checked for Nothing because the name can
-                ' refer to a page that was already closed.
+                ' not listed, does nothing. A page that is Nothing or closed is passed over, because
+                ' the name can refer to a page that was already closed (Bring Forward and Empty
+                ' Entries close the current page).
                 Select Case objfrmName
                     Case "ICFMR_Page1"
                     Case "ICFMR_Page2"
                     Case "ICFMR_Page3"
-                        If Not objPage3 Is Nothing Then
+                        If Not Func_PageIfOpen(objPage3) Is Nothing Then
                             objPage3.Deactive()
                         End If
 
                     Case "ICFMR_Page4"
-                        If Not objPage4 Is Nothing Then
+                        If Not Func_PageIfOpen(objPage4) Is Nothing Then
                             objPage4.Deactive()
                         End If
 
                     Case "ICFMR_Page5"
                     Case "ICFMR_Page6"
                     Case "ICFMR_Page10"
-                        If Not objPage10 Is Nothing Then
+                        If Not Func_PageIfOpen(objPage10) Is Nothing Then
                             objPage10.Deactive()
                         End If
 
                     Case "ICFMR_Page11"
-                        If Not objPage11 Is Nothing Then
+                        If Not Func_PageIfOpen(objPage11) Is Nothing Then
                             objPage11.Deactive()
                         End If
 
                     Case "ICFMR_Page12"
                     Case "ICFMR_Page13"
-                        If Not objPage13 Is Nothing Then
+                        If Not Func_PageIfOpen(objPage13) Is Nothing Then
                             objPage13.Deactive()
                         End If
 
                     Case "ICFMR_Page14"
-                        If Not objPage14 Is Nothing Then
+                        If Not Func_PageIfOpen(objPage14) Is Nothing Then
                             objPage14.Deactive()
                         End If
 
                     Case "ICFMR_Page15"
-                        If Not objPage15 Is Nothing Then
+                        If Not Func_PageIfOpen(objPage15) Is Nothing Then
                             objPage15.Deactive()
                         End If
 
                     Case "ICFMR_Page16"
-                        If Not objPage16 Is Nothing Then
+                        If Not Func_PageIfOpen(objPage16) Is Nothing Then
                             objPage16.Deactive()
                         End If
 
                     Case "ICFMR_Page17"
                     Case "ICFMR_Page8"
-                        If Not objPage8 Is Nothing Then
+                        If Not Func_PageIfOpen(objPage8) Is Nothing Then
                             objPage8.Deactive()
                         End If
 
                     Case "ICFMR_Page7"
-                        If Not objPage7 Is Nothing Then
+                        If Not Func_PageIfOpen(objPage7) Is Nothing Then
                             objPage7.Deactive()
                         End If
 
                     Case "ICFMR_Page18a"
-                        If Not objPage18a Is Nothing Then
+                        If Not Func_PageIfOpen(objPage18a) Is Nothing Then
                             objPage18a.Deactive()
                         End If
 
                     Case "ICFMR_Page18b"
-                        If Not objPage18b Is Nothing Then
+                        If Not Func_PageIfOpen(objPage18b) Is Nothing Then
                             objPage18b.Deactive()
                         End If
 
                     Case "ICFMR_Page19"
                     Case "ICFMR_Page22"
-                        If Not objPage22 Is Nothing Then
+                        If Not Func_PageIfOpen(objPage22) Is Nothing Then
                             objPage22.Deactive()
                         End If
 
                     Case "ICFMR_Page21"
-                        If Not objPage21 Is Nothing Then
+                        If Not Func_PageIfOpen(objPage21) Is Nothing Then
                             objPage21.Deactive()
                         End If
 
                     Case "ICFMR_Page9"
-                        If Not objPage9 Is Nothing Then
+                        If Not Func_PageIfOpen(objPage9) Is Nothing Then
                             objPage9.Deactive()
                         End If
 
                     Case "ICFMR_Page20"
-                        If Not objPage20 Is Nothing Then
+                        If Not Func_PageIfOpen(objPage20) Is Nothing Then
                             objPage20.Deactive()
                         End If
 

@@ -143,10 +143,11 @@ Partial Public Class ICFMR_Mainpage
 
     ''' <summary>
     ''' The page while it is open; Nothing when it was never made or has been closed (Bring Forward
-    ''' and Empty Entries close the current page), so that its label makes it anew.
+    ''' and Empty Entries close the current page), so that its label makes it anew, and while it is
+    ''' made anew and not yet shown, so that calldeactivate passes it over.
     ''' </summary>
     Private Function Func_PageIfOpen(ByVal objPage As Form) As Form
-        If objPage Is Nothing OrElse objPage.IsDisposed Then
+        If objPage Is Nothing OrElse objPage.IsDisposed OrElse Not objPage.Visible Then
             Return Nothing
         End If
         Return objPage

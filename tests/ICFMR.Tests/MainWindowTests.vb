@@ -30,9 +30,9 @@ Public Class MainWindowTests
         SqlOn(FileOf(NewFolder), "UPDATE Page1 SET Pg1_FacilityName = ?", strFacility)
     End Function
 
-    Private Sub ClickLabel(ByVal lbl As Label)
-        Answer(Sub() Raise(lbl, "OnClick", EventArgs.Empty))
-    End Sub
+    Private Function ClickLabel(ByVal lbl As Label) As List(Of String)
+        Return Answer(Sub() Raise(lbl, "OnClick", EventArgs.Empty))
+    End Function
 
     ''' <summary>
     ''' Answers as TestSupport.Answer does, and also clicks OK on the opening notice (ticking its box if
@@ -254,19 +254,21 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' Bring Forward closes the current page; its label then makes it anew.
+    ''' Bring Forward closes the current page; the next label passes it over (page 8's grid fails on a
+    ''' closed page), and its own label makes it anew.
     ''' </summary>
     <Fact>
-    Public Sub APageClosedByBringForwardOpensAgain()
+    Public Sub APageClosedByBringForwardIsPassedOverAndOpensAgain()
         OpenNewReport("Again Home")
-        ClickLabel(frmMain.Lblpage3)
-        Dim frmPage As Form = clsCommonFunction.objPage3
+        ClickLabel(frmMain.Lblpage8)
+        Dim frmPage As Form = clsCommonFunction.objPage8
         frmMain.MenuItem5.PerformClick()
         CType(clsCommonFunction.objfrm, Form).Close()
         Assert.True(frmPage.IsDisposed)
-        ClickLabel(frmMain.Lblpage3)
-        Assert.NotSame(frmPage, clsCommonFunction.objPage3)
-        Assert.True(clsCommonFunction.objPage3.Visible)
+        Assert.Empty(ClickLabel(frmMain.Lblpage8))
+        Assert.NotSame(frmPage, clsCommonFunction.objPage8)
+        Assert.True(clsCommonFunction.objPage8.Visible)
+        Assert.Empty(ClickLabel(frmMain.Lblpage9))
     End Sub
 
     <Fact>
