@@ -257,6 +257,14 @@ Partial Public Class ICFMR_Mainpage
         Sub_ShowPage(Lblpage24, "   Schedule K - Direct Care Floor Limitation Calculation  [Pg 24]", "ICFMR_Page24", clsCommonFunction.objPage24)
     End Sub
 
+    ''' <summary>
+    ''' Opening a menu lets the open page save what is being typed, as a schedule label does, before
+    ''' a command changes or closes the report.
+    ''' </summary>
+    Private Sub Mnu_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuFile.Popup, MnuCostReports.Popup, MnuUtilities.Popup
+        calldeactivate()
+    End Sub
+
     Private Sub MnuexistCR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuexistCR.Click
         ViewOrSelectListOfProviderFolders()
     End Sub

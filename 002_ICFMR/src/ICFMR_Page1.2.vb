@@ -60,9 +60,6 @@ Partial Public Class ICFMR_Page1
     ''' Catch.
     ''' </summary>
     Private Sub ExecutePage1Update(ByVal sql As String, ByVal value As Object)
-        ' Under Mono the main window's menu takes no focus, so a box can lose focus only once
-        ' another report is open: its value belongs to the report this page shows.
-        If LastDataSelected <> CurrentDataSelected Then Exit Sub
         cmd.CommandText = sql
         cmd.Connection = clsCommonFunction.Con
         cmd.Parameters.Clear()
@@ -108,7 +105,6 @@ Partial Public Class ICFMR_Page1
         Dim ctlParent As Control
         Dim ctl As Control
         mBlnLoadData = True
-        LastDataSelected = CurrentDataSelected
         Try
             ds.Tables.Clear()
             da = New OleDb.OleDbDataAdapter("select * from Page1", clsCommonFunction.con)

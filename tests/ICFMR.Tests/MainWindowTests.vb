@@ -271,6 +271,27 @@ Public Class MainWindowTests
         Assert.Empty(ClickLabel(frmMain.Lblpage9))
     End Sub
 
+    ''' <summary>
+    ''' What page 1 is still typing is saved into its own report as a menu opens, before a command there
+    ''' opens another report.
+    ''' </summary>
+    <Fact>
+    Public Sub OpeningAMenuSavesWhatPage1IsTyping()
+        Dim strSecond As String = NewFolder("Second Home")
+        Dim strFirst As String = OpenNewReport("First Home")
+        ClickLabel(frmMain.Lblpage1)
+        Dim txt As TextBox = clsCommonFunction.objPage1.Txtemailid
+        ' The page puts the focus on its first date box, whose Leave sends it on to the second: the box is
+        ' reached on the second call.
+        txt.Focus()
+        txt.Focus()
+        txt.Text = "office@first.org"
+        Raise(frmMain.MnuCostReports, "OnPopup", EventArgs.Empty)
+        OpenFromMenu(strSecond)
+        Assert.Equal("office@first.org", SqlOn(FileOf(strFirst), "SELECT Pg1_Email FROM Page1"))
+        Assert.Equal(DBNull.Value, Sql("SELECT Pg1_Email FROM Page1"))
+    End Sub
+
     <Fact>
     Public Sub ReportsAndBackToSchedules()
         OpenNewReport("Report Home")

@@ -70,14 +70,6 @@ Public Class Page1Tests
     End Sub
 
     <Fact>
-    Public Sub Save_IsDroppedOnceAnotherReportIsOpen()
-        mPage.dataselected()
-        clsCommonFunction.CurrentDataSelected = "7654321_06-30-2006"
-        TypeAndLeave(mPage.Txtcity, "Baton Rouge")
-        Assert.Equal(DBNull.Value, Sql("select Pg1_City from Page1"))
-    End Sub
-
-    <Fact>
     Public Sub TypeOfControl_IsTheOneBoxChecked()
         mPage.dataselected()
         mPage.Chkgother.Checked = True
