@@ -141,11 +141,11 @@ Partial Public Class ICFMR_Mainpage
                     strdirectoryname1 = farrsplit1(3)
                     If farrsplit1(2) = "Data" And farrsplit1(3) = strdirectoryname1 And farrsplit1(4) = "AccessDB.mdb" Then
                     End If
-                    ' Form1 is shown unless the folder's ICFMR_DontShow row turned it off.
+                    ' Form1 is shown unless the folder's ICFMR_DontShow row turned it off, and
+                    ' answered before the pages are filled, as when opening from the menu.
                     If clsCommonFunction.DontShowAgain Then
                     Else
-                        objFrmMsgBox.BringToFront()
-                        objFrmMsgBox.Show()
+                        objFrmMsgBox.ShowDialog()
 
                     End If
 

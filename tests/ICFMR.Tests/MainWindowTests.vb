@@ -192,8 +192,8 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' The folder dialog returns "/" paths here; the report opens under its bare folder name. A folder that
-    ''' is not directly under data is refused.
+    ''' The folder dialog returns "/" paths here; the report opens under its bare folder name, its notice
+    ''' answered within the command. A folder that is not directly under data is refused.
     ''' </summary>
     <Fact>
     Public Sub BrowsingOpensTheChosenFolder()
@@ -201,7 +201,7 @@ Public Class MainWindowTests
         frmMain.Show()
         Dim mnu As MenuItem = frmMain.MnuexistCR
         Assert.Empty(Answer(Sub() mnu.PerformClick(), strBrowse:=strData & strFolder & "/Info"))
-        Application.OpenForms.OfType(Of Form1)().Single().Close()
+        Assert.Equal(1, intNotices)
         Assert.EndsWith("data/" & strFolder & "/" & strFolder & ".mdb", ReportFile())
         Assert.Equal(strFolder, clsCommonFunction.CurrentDataFolderName)
         Assert.Equal(strFolder, clsCommonFunction.CurrentDataSelected)
