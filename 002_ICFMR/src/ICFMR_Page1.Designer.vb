@@ -887,7 +887,6 @@ Partial Class ICFMR_Page1
         '
         'ICFMR_Page1
         '
-        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.BackColor = System.Drawing.Color.White
         Me.ClientSize = New System.Drawing.Size(640, 512)
         Me.ControlBox = False

@@ -551,7 +551,6 @@
         '
         'ICFMR_Page6
         '
-        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.BackColor = System.Drawing.Color.White
         Me.ClientSize = New System.Drawing.Size(766, 430)
         Me.ControlBox = False
