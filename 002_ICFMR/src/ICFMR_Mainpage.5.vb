@@ -102,11 +102,14 @@ Partial Public Class ICFMR_Mainpage
     End Sub
 
     ''' <summary>
-    ''' Back from the Reports page: opens again the page of the schedule label clicked last.
+    ''' Back from the Reports page: opens again the page of the schedule label clicked last; with none
+    ''' clicked yet, shows the schedule list's caption.
     ''' </summary>
     Public Sub pagedisplay()
         If Not lblname Is Nothing Then
             InvokeOnClick(Panel1.Controls(lblname), EventArgs.Empty)
+        Else
+            Lblmain.Text = "   " & Lblschedule.Text
         End If
     End Sub
 
