@@ -175,8 +175,8 @@ Public Class ICFMR_pageRestore
                     Exit Sub
                 End If
                 ' The database is closed before it is overwritten. The Finally block reopens it
-                ' only when it is closed, so cancelling before this point leaves the current
-                ' connection alone.
+                ' only when it is closed and a report is open, so cancelling before this point
+                ' leaves the current connection alone, and with no report open nothing is reopened.
                 clsCommonFunction.con.Close()
                 zipin = New ZipInputStream(File.OpenRead(FilesList(FilesList_Count)))
 
@@ -224,6 +224,9 @@ Public Class ICFMR_pageRestore
                 End If
             End If
 
+            ' A restore can make a provider folder anew: the Cost Reports menu is built again, as
+            ' the delete does.
+            clsCommonFunction.ObjMainForm.Sub_FormReportsMenu()
             clsCommonFunction.strRestoreFlag = True
             MessageBox.Show("Upload Completed Successfully!", "ICF/MR v12")
 
@@ -235,7 +238,7 @@ Public Class ICFMR_pageRestore
                 zipin.Close()
             End If
 
-            If clsCommonFunction.con.State = ConnectionState.Closed Then
+            If clsCommonFunction.con.State = ConnectionState.Closed And clsCommonFunction.DataFileOpen Then
                 ' For "P1.zip" this opens data\P1\P1.mdb and makes P1 the current provider.
                 strDataSourcef = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strPath & strRestoreProviderFileName.Replace(".zip", "") & "\" & strRestoreProviderFileName.Replace(".zip", ".mdb")
                 clsCommonFunction.con.ConnectionString = strDataSourcef

@@ -78,6 +78,9 @@ Public Class ICFMR_pageDeleteProvider
                         CurrentDataSelected = "Data"
                         Page_ShowGridData()
                         ObjMainForm.Sub_SetTopLabel()
+                        ' The menus that belong to an open report return to their state at start.
+                        ObjMenuItem.Enabled = False
+                        ObjMenuItemFile.MenuItems(7).Enabled = False
                     End If
                     MsgBox("Folder deleted successfuly !....")
                     Me.Close()

@@ -211,6 +211,20 @@ Public Class MainWindowTests
         Assert.Equal("Invalid cost report folder! ", Answer(Sub() mnu.PerformClick(), strBrowse:=strData & strFolder & "/inner/Info").Single())
     End Sub
 
+    ''' <summary>
+    ''' Deletes the provider folder through File > Delete Cost Report, answering Yes; returns the last message.
+    ''' </summary>
+    Private Function DeleteReport(ByVal strFolder As String) As String
+        Dim frm As New ICFMR_pageDeleteProvider
+        frm.Show()
+        frm.txt_prono.Text = strFolder.Split("_"c)(0)
+        frm.DateTimePicker1.Value = New Date(2006, 6, 30)
+        Return Answer(Sub() frm.Btn_delete.PerformClick(), DialogResult.Yes).Last()
+    End Function
+
+    ''' <summary>
+    ''' Deleting the open report also returns the menus that belong to an open report to their state at start.
+    ''' </summary>
     <Fact>
     Public Sub DeletingRemovesTheFolderAndLeavesTheBlankReportWhenItWasOpen()
         Dim strOther As String = NewFolder("Other Home")
@@ -218,17 +232,38 @@ Public Class MainWindowTests
         frmMain.Show()
         OpenFromMenu(strOpen)
         For Each strFolder As String In New String() {strOther, strOpen}
-            Dim frm As New ICFMR_pageDeleteProvider
-            frm.Show()
-            frm.txt_prono.Text = strFolder.Split("_"c)(0)
-            frm.DateTimePicker1.Value = New Date(2006, 6, 30)
-            Assert.Equal("Folder deleted successfuly !....", Answer(Sub() frm.Btn_delete.PerformClick(), DialogResult.Yes).Last())
+            Assert.Equal("Folder deleted successfuly !....", DeleteReport(strFolder))
             Assert.False(Directory.Exists(strData & strFolder))
             Assert.DoesNotContain(strFolder, ReportsMenu().Select(Function(m) m.Text))
             Assert.Equal(strFolder = strOther, clsCommonFunction.DataFileOpen)
+            Assert.Equal(strFolder = strOther, frmMain.MnuUtilities.Enabled)
+            Assert.Equal(strFolder = strOther, frmMain.Mnuprint.Enabled)
         Next
         Assert.EndsWith("/AccessDbBlank.mdb", ReportFile())
         Assert.StartsWith("   Please add or select", frmMain.Label1.Text)
+    End Sub
+
+    ''' <summary>
+    ''' With the open report deleted, an upload of its backup reopens nothing, and the restored report is
+    ''' listed in the Cost Reports menu.
+    ''' </summary>
+    <Fact>
+    Public Sub AnUploadWithNoReportOpenReopensNothingAndListsTheRestoredReport()
+        Dim strFolder As String = OpenNewReport("Restore Home")
+        Dim strBackup As String = Path.GetTempPath() & Guid.NewGuid().ToString("N") & "/BACKUP1/"
+        lstFolders.Add(Path.GetDirectoryName(strBackup.TrimEnd("/"c)))
+        Directory.CreateDirectory(strBackup)
+        File.WriteAllText(strBackup & "ICFMR.ID", "")
+        ICFMR_Download.ZipFile(FileOf(strFolder), strBackup & strFolder & ".zip", 6, 2048)
+        DeleteReport(strFolder)
+        Dim frm As New ICFMR_pageRestore
+        frm.Show()
+        frm.Cmb_Drive.SelectedIndex = frm.Cmb_Drive.Items.Add(Path.GetDirectoryName(strBackup.TrimEnd("/"c)) & "/")
+        Assert.Equal("Upload Completed Successfully!", Answer(Sub() frm.Button1.PerformClick()).Last())
+        Assert.False(clsCommonFunction.DataFileOpen)
+        Assert.EndsWith("/AccessDbBlank.mdb", ReportFile())
+        Assert.True(File.Exists(FileOf(strFolder)))
+        Assert.Contains(strFolder, ReportsMenu().Select(Function(m) m.Text))
     End Sub
 
     <Fact>
