@@ -250,15 +250,15 @@ Public Class MainWindowTests
     <Fact>
     Public Sub AnUploadWithNoReportOpenReopensNothingAndListsTheRestoredReport()
         Dim strFolder As String = OpenNewReport("Restore Home")
-        Dim strBackup As String = Path.GetTempPath() & Guid.NewGuid().ToString("N") & "/BACKUP1/"
-        lstFolders.Add(Path.GetDirectoryName(strBackup.TrimEnd("/"c)))
-        Directory.CreateDirectory(strBackup)
-        File.WriteAllText(strBackup & "ICFMR.ID", "")
-        ICFMR_Download.ZipFile(FileOf(strFolder), strBackup & strFolder & ".zip", 6, 2048)
+        Dim strRoot As String = Path.GetTempPath() & Guid.NewGuid().ToString("N") & "/"
+        lstFolders.Add(strRoot)
+        Directory.CreateDirectory(strRoot & "BACKUP1")
+        File.WriteAllText(strRoot & "BACKUP1/ICFMR.ID", "")
+        ICFMR_Download.ZipFile(FileOf(strFolder), strRoot & "BACKUP1/" & strFolder & ".zip", 6, 2048)
         DeleteReport(strFolder)
         Dim frm As New ICFMR_pageRestore
         frm.Show()
-        frm.Cmb_Drive.SelectedIndex = frm.Cmb_Drive.Items.Add(Path.GetDirectoryName(strBackup.TrimEnd("/"c)) & "/")
+        frm.Cmb_Drive.SelectedIndex = frm.Cmb_Drive.Items.Add(strRoot)
         Assert.Equal("Upload Completed Successfully!", Answer(Sub() frm.Button1.PerformClick()).Last())
         Assert.False(clsCommonFunction.DataFileOpen)
         Assert.EndsWith("/AccessDbBlank.mdb", ReportFile())
