@@ -102,11 +102,14 @@ Partial Public Class ICFMR_Mainpage
     End Sub
 
     ''' <summary>
-    ''' Back from the Reports page: opens again the page of the schedule label clicked last.
+    ''' Back from the Reports page: opens again the page of the schedule label clicked last; with none
+    ''' clicked yet, shows the schedule list's caption.
     ''' </summary>
     Public Sub pagedisplay()
         If Not lblname Is Nothing Then
             InvokeOnClick(Panel1.Controls(lblname), EventArgs.Empty)
+        Else
+            Lblmain.Text = "   " & Lblschedule.Text
         End If
     End Sub
 
@@ -143,10 +146,11 @@ Partial Public Class ICFMR_Mainpage
 
     ''' <summary>
     ''' The page while it is open; Nothing when it was never made or has been closed (Bring Forward
-    ''' and Empty Entries close the current page), so that its label makes it anew.
+    ''' and Empty Entries close the current page), so that its label makes it anew, and while it is
+    ''' made anew and not yet shown, so that calldeactivate passes it over.
     ''' </summary>
     Private Function Func_PageIfOpen(ByVal objPage As Form) As Form
-        If objPage Is Nothing OrElse objPage.IsDisposed Then
+        If objPage Is Nothing OrElse objPage.IsDisposed OrElse Not objPage.Visible Then
             Return Nothing
         End If
         Return objPage
@@ -254,6 +258,14 @@ Partial Public Class ICFMR_Mainpage
     Private Sub Lblpage24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lblpage24.Click
         clsCommonFunction.objPage24 = If(Func_PageIfOpen(clsCommonFunction.objPage24), New ICFMR_Page24(setwidth(), setheight()))
         Sub_ShowPage(Lblpage24, "   Schedule K - Direct Care Floor Limitation Calculation  [Pg 24]", "ICFMR_Page24", clsCommonFunction.objPage24)
+    End Sub
+
+    ''' <summary>
+    ''' Opening a menu lets the open page save what is being typed, as a schedule label does, before
+    ''' a command changes or closes the report.
+    ''' </summary>
+    Private Sub Mnu_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuFile.Popup, MnuCostReports.Popup, MnuUtilities.Popup
+        calldeactivate()
     End Sub
 
     Private Sub MnuexistCR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuexistCR.Click

@@ -30,9 +30,9 @@ Public Class MainWindowTests
         SqlOn(FileOf(NewFolder), "UPDATE Page1 SET Pg1_FacilityName = ?", strFacility)
     End Function
 
-    Private Sub ClickLabel(ByVal lbl As Label)
-        Answer(Sub() Raise(lbl, "OnClick", EventArgs.Empty))
-    End Sub
+    Private Function ClickLabel(ByVal lbl As Label) As List(Of String)
+        Return Answer(Sub() Raise(lbl, "OnClick", EventArgs.Empty))
+    End Function
 
     ''' <summary>
     ''' Answers as TestSupport.Answer does, and also clicks OK on the opening notice (ticking its box if
@@ -192,8 +192,8 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' The folder dialog returns "/" paths here; the report opens under its bare folder name. A folder that
-    ''' is not directly under data is refused.
+    ''' The folder dialog returns "/" paths here; the report opens under its bare folder name, its notice
+    ''' answered within the command. A folder that is not directly under data is refused.
     ''' </summary>
     <Fact>
     Public Sub BrowsingOpensTheChosenFolder()
@@ -201,7 +201,7 @@ Public Class MainWindowTests
         frmMain.Show()
         Dim mnu As MenuItem = frmMain.MnuexistCR
         Assert.Empty(Answer(Sub() mnu.PerformClick(), strBrowse:=strData & strFolder & "/Info"))
-        Application.OpenForms.OfType(Of Form1)().Single().Close()
+        Assert.Equal(1, intNotices)
         Assert.EndsWith("data/" & strFolder & "/" & strFolder & ".mdb", ReportFile())
         Assert.Equal(strFolder, clsCommonFunction.CurrentDataFolderName)
         Assert.Equal(strFolder, clsCommonFunction.CurrentDataSelected)
@@ -211,6 +211,20 @@ Public Class MainWindowTests
         Assert.Equal("Invalid cost report folder! ", Answer(Sub() mnu.PerformClick(), strBrowse:=strData & strFolder & "/inner/Info").Single())
     End Sub
 
+    ''' <summary>
+    ''' Deletes the provider folder through File > Delete Cost Report, answering Yes; returns the last message.
+    ''' </summary>
+    Private Function DeleteReport(ByVal strFolder As String) As String
+        Dim frm As New ICFMR_pageDeleteProvider
+        frm.Show()
+        frm.txt_prono.Text = strFolder.Split("_"c)(0)
+        frm.DateTimePicker1.Value = New Date(2006, 6, 30)
+        Return Answer(Sub() frm.Btn_delete.PerformClick(), DialogResult.Yes).Last()
+    End Function
+
+    ''' <summary>
+    ''' Deleting the open report also returns the menus that belong to an open report to their state at start.
+    ''' </summary>
     <Fact>
     Public Sub DeletingRemovesTheFolderAndLeavesTheBlankReportWhenItWasOpen()
         Dim strOther As String = NewFolder("Other Home")
@@ -218,17 +232,38 @@ Public Class MainWindowTests
         frmMain.Show()
         OpenFromMenu(strOpen)
         For Each strFolder As String In New String() {strOther, strOpen}
-            Dim frm As New ICFMR_pageDeleteProvider
-            frm.Show()
-            frm.txt_prono.Text = strFolder.Split("_"c)(0)
-            frm.DateTimePicker1.Value = New Date(2006, 6, 30)
-            Assert.Equal("Folder deleted successfuly !....", Answer(Sub() frm.Btn_delete.PerformClick(), DialogResult.Yes).Last())
+            Assert.Equal("Folder deleted successfuly !....", DeleteReport(strFolder))
             Assert.False(Directory.Exists(strData & strFolder))
             Assert.DoesNotContain(strFolder, ReportsMenu().Select(Function(m) m.Text))
             Assert.Equal(strFolder = strOther, clsCommonFunction.DataFileOpen)
+            Assert.Equal(strFolder = strOther, frmMain.MnuUtilities.Enabled)
+            Assert.Equal(strFolder = strOther, frmMain.Mnuprint.Enabled)
         Next
         Assert.EndsWith("/AccessDbBlank.mdb", ReportFile())
         Assert.StartsWith("   Please add or select", frmMain.Label1.Text)
+    End Sub
+
+    ''' <summary>
+    ''' With the open report deleted, an upload of its backup reopens nothing, and the restored report is
+    ''' listed in the Cost Reports menu.
+    ''' </summary>
+    <Fact>
+    Public Sub AnUploadWithNoReportOpenReopensNothingAndListsTheRestoredReport()
+        Dim strFolder As String = OpenNewReport("Restore Home")
+        Dim strRoot As String = Path.GetTempPath() & Guid.NewGuid().ToString("N") & "/"
+        lstFolders.Add(strRoot)
+        Directory.CreateDirectory(strRoot & "BACKUP1")
+        File.WriteAllText(strRoot & "BACKUP1/ICFMR.ID", "")
+        ICFMR_Download.ZipFile(FileOf(strFolder), strRoot & "BACKUP1/" & strFolder & ".zip", 6, 2048)
+        DeleteReport(strFolder)
+        Dim frm As New ICFMR_pageRestore
+        frm.Show()
+        frm.Cmb_Drive.SelectedIndex = frm.Cmb_Drive.Items.Add(strRoot)
+        Assert.Equal("Upload Completed Successfully!", Answer(Sub() frm.Button1.PerformClick()).Last())
+        Assert.False(clsCommonFunction.DataFileOpen)
+        Assert.EndsWith("/AccessDbBlank.mdb", ReportFile())
+        Assert.True(File.Exists(FileOf(strFolder)))
+        Assert.Contains(strFolder, ReportsMenu().Select(Function(m) m.Text))
     End Sub
 
     <Fact>
@@ -254,19 +289,42 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' Bring Forward closes the current page; its label then makes it anew.
+    ''' Bring Forward closes the current page; the next label passes it over (page 8's grid fails on a
+    ''' closed page), and its own label makes it anew.
     ''' </summary>
     <Fact>
-    Public Sub APageClosedByBringForwardOpensAgain()
+    Public Sub APageClosedByBringForwardIsPassedOverAndOpensAgain()
         OpenNewReport("Again Home")
-        ClickLabel(frmMain.Lblpage3)
-        Dim frmPage As Form = clsCommonFunction.objPage3
+        ClickLabel(frmMain.Lblpage8)
+        Dim frmPage As Form = clsCommonFunction.objPage8
         frmMain.MenuItem5.PerformClick()
         CType(clsCommonFunction.objfrm, Form).Close()
         Assert.True(frmPage.IsDisposed)
-        ClickLabel(frmMain.Lblpage3)
-        Assert.NotSame(frmPage, clsCommonFunction.objPage3)
-        Assert.True(clsCommonFunction.objPage3.Visible)
+        Assert.Empty(ClickLabel(frmMain.Lblpage8))
+        Assert.NotSame(frmPage, clsCommonFunction.objPage8)
+        Assert.True(clsCommonFunction.objPage8.Visible)
+        Assert.Empty(ClickLabel(frmMain.Lblpage9))
+    End Sub
+
+    ''' <summary>
+    ''' What page 1 is still typing is saved into its own report as a menu opens, before a command there
+    ''' opens another report.
+    ''' </summary>
+    <Fact>
+    Public Sub OpeningAMenuSavesWhatPage1IsTyping()
+        Dim strSecond As String = NewFolder("Second Home")
+        Dim strFirst As String = OpenNewReport("First Home")
+        ClickLabel(frmMain.Lblpage1)
+        Dim txt As TextBox = clsCommonFunction.objPage1.Txtemailid
+        ' The page puts the focus on its first date box, whose Leave sends it on to the second: the box is
+        ' reached on the second call.
+        txt.Focus()
+        txt.Focus()
+        txt.Text = "office@first.org"
+        Raise(frmMain.MnuCostReports, "OnPopup", EventArgs.Empty)
+        OpenFromMenu(strSecond)
+        Assert.Equal("office@first.org", SqlOn(FileOf(strFirst), "SELECT Pg1_Email FROM Page1"))
+        Assert.Equal(DBNull.Value, Sql("SELECT Pg1_Email FROM Page1"))
     End Sub
 
     <Fact>
