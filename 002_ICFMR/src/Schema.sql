@@ -2,7 +2,8 @@
 -- relies on. The build makes the template files from this text with the sqlite3 command-line tool
 -- (data/AccessDB.mdb, AccessDbBlank.mdb, AccessBlankReportDB.mdb); the program reaches them through
 -- the OleDb stand-in in stubs/OleDb. Keys are INTEGER PRIMARY KEY (numbered by the database when
--- left empty), amounts DOUBLE, dates DATETIME, yes/no BOOLEAN. Page6 keeps its columns' Pg5_ names.
+-- left empty), amounts DOUBLE, dates DATETIME, yes/no BOOLEAN; line numbers (_SrNo) compare as Jet's
+-- text does, whatever the case. Page6 keeps its columns' Pg5_ names.
 -- Page18Desc and Page22_Qry are made by the program itself; Page25's Pg25_State is added by
 -- UpdateDatabaseOnLoad.
 
@@ -35,7 +36,7 @@ CREATE TABLE Page3c (Pg3c_Page3c_PK INTEGER PRIMARY KEY, Pg3c_OwnerOfLeasedAsset
 
 -- Ownership continued: questions answered yes or no (the first one decides the report's related
 -- organization sections), related organizations (4a), owners' interests in other facilities (4b).
-CREATE TABLE Page4 (Pg4_Page4_PK INTEGER PRIMARY KEY, Pg4_SrNo TEXT, Pg4_Question TEXT, Pg4_YesNo BOOLEAN);
+CREATE TABLE Page4 (Pg4_Page4_PK INTEGER PRIMARY KEY, Pg4_SrNo TEXT COLLATE NOCASE, Pg4_Question TEXT, Pg4_YesNo BOOLEAN);
 INSERT INTO Page4 VALUES
   (1, '1', 'Does the facility buy services, facilities or supplies from related organizations?', 0),
   (2, '2', 'Do any owners, officers or directors have an interest in other health care facilities?', 0);
@@ -56,7 +57,7 @@ CREATE TABLE Page6 (Pg6_Page6_PK INTEGER PRIMARY KEY, Pg5_NoOfVehiclesOwnedOrLea
   Pg5_Others_Desc TEXT, Pg5_OthersAmt DOUBLE);
 
 -- Staffing pattern.
-CREATE TABLE Page7 (Pg7_Page7_PK INTEGER PRIMARY KEY, Pg7_SrNo TEXT, Pg7_Position TEXT,
+CREATE TABLE Page7 (Pg7_Page7_PK INTEGER PRIMARY KEY, Pg7_SrNo TEXT COLLATE NOCASE, Pg7_Position TEXT,
   Pg7_NoOfEmployees INTEGER, Pg7_HoursPaid DOUBLE);
 INSERT INTO Page7 (Pg7_Page7_PK, Pg7_SrNo, Pg7_Position) VALUES (1, '1', 'Administrator'), (2, '2', 'QMRP'),
   (3, '3', 'Registered nurses'), (4, '4', 'Licensed practical nurses'), (5, '5', 'Direct care workers'),
@@ -66,7 +67,7 @@ INSERT INTO Page7 (Pg7_Page7_PK, Pg7_SrNo, Pg7_Position) VALUES (1, '1', 'Admini
 -- Balance sheet, assets: grid row r is key r + 1. Headings 1, 13, 27 and row key 7 carry no amount;
 -- 6, 16, 18, 20, 22, 24 are deductions; 11 and 32 are the renamable "Other (Specify)" lines 9 and 28;
 -- 12, 26, 33 subtotals; 34 total assets (line 30).
-CREATE TABLE Page8 (Pg8_Page8_PK INTEGER PRIMARY KEY, Pg8_SrNo TEXT, Pg8_Description TEXT, Pg8_BalanceSheetAmt DOUBLE);
+CREATE TABLE Page8 (Pg8_Page8_PK INTEGER PRIMARY KEY, Pg8_SrNo TEXT COLLATE NOCASE, Pg8_Description TEXT, Pg8_BalanceSheetAmt DOUBLE);
 INSERT INTO Page8 VALUES (1, NULL, 'Current Assets', NULL), (2, '1', 'Cash on hand and in banks', 0),
   (3, '2', 'Temporary investments', 0), (4, '3', 'Notes receivable', 0), (5, '4', 'Accounts receivable', 0),
   (6, '5', 'Less: allowance for uncollectible accounts', 0), (7, NULL, 'Other current assets', NULL),
@@ -84,7 +85,7 @@ INSERT INTO Page8 VALUES (1, NULL, 'Current Assets', NULL), (2, '1', 'Cash on ha
   (34, '30', 'Total assets', 0);
 
 -- Balance sheet, liabilities and capital; key 26 is total liabilities and capital (line 47).
-CREATE TABLE Page9 (Pg9_Page9_PK INTEGER PRIMARY KEY, Pg9_SrNo TEXT, Pg9_Description TEXT, Pg9_BalanceSheetAmt DOUBLE);
+CREATE TABLE Page9 (Pg9_Page9_PK INTEGER PRIMARY KEY, Pg9_SrNo TEXT COLLATE NOCASE, Pg9_Description TEXT, Pg9_BalanceSheetAmt DOUBLE);
 INSERT INTO Page9 VALUES (1, NULL, 'Current Liabilities', NULL), (2, '31', 'Accounts payable', 0),
   (3, '32', 'Notes payable', 0), (4, '33', 'Accrued salaries and wages', 0), (5, '34', 'Accrued payroll taxes', 0),
   (6, '35', 'Accrued interest', 0), (7, '36', 'Current portion of long-term debt', 0),
@@ -97,7 +98,7 @@ INSERT INTO Page9 VALUES (1, NULL, 'Current Liabilities', NULL), (2, '31', 'Acco
   (24, NULL, 'Other (Specify)', 0), (25, '46', 'Total capital', 0), (26, '47', 'Total liabilities and capital', 0);
 
 -- Income statement; key 25 is the beauty or barber shop line, Page10Misc the miscellaneous revenue.
-CREATE TABLE Page10 (Pg10_Page10_PK INTEGER PRIMARY KEY, Pg10_SrNo TEXT, Pg10_Description TEXT, Pg10_Amount DOUBLE);
+CREATE TABLE Page10 (Pg10_Page10_PK INTEGER PRIMARY KEY, Pg10_SrNo TEXT COLLATE NOCASE, Pg10_Description TEXT, Pg10_Amount DOUBLE);
 INSERT INTO Page10 (Pg10_Page10_PK, Pg10_SrNo, Pg10_Description) VALUES (1, NULL, 'Revenue from Client Care'),
   (2, '48', 'Medicaid'), (3, '49', 'Medicare'), (4, '50', 'Private pay'), (5, '51', 'Other payers'),
   (6, '52', 'Total client care revenue'), (7, NULL, 'Other Revenue'), (8, '53', 'Interest income'),
@@ -114,27 +115,27 @@ CREATE TABLE Page10Misc (Pg10Misc_Page10Misc_PK INTEGER PRIMARY KEY, Pg10Misc_De
 -- adjustments (page 18) and allowable expenses. Key 1 of pages 11, 13, 14, 15 and 17 is a heading.
 -- The lines are numbered within the ranges of the pages' captions: page 11 lines 1-18b, 12 19a-34,
 -- 14 1-21, 15 22-36d and 16 37-52b; page 18 finds a line by its page and number.
-CREATE TABLE Page11 (Pg11_Page11_PK INTEGER PRIMARY KEY, Pg11_SrNo TEXT, Pg11_Description TEXT,
+CREATE TABLE Page11 (Pg11_Page11_PK INTEGER PRIMARY KEY, Pg11_SrNo TEXT COLLATE NOCASE, Pg11_Description TEXT,
   Pg11_ExpensePerBooks DOUBLE, Pg11_Adjustments DOUBLE, Pg11_AllowableExpenses DOUBLE);
 INSERT INTO Page11 (Pg11_Page11_PK, Pg11_SrNo, Pg11_Description) VALUES (1, NULL, 'Direct Care Salaries and Wages'),
   (2, '1', 'QMRP'), (3, '2', 'Registered nurses'), (4, '3', 'Licensed practical nurses'), (5, '4', 'Direct care workers'),
   (6, '5', 'Direct care supervisors'), (7, '6', 'Physical therapy'), (8, '7', 'Occupational therapy'),
   (9, '8', 'Speech therapy'), (10, '9', 'Psychology'), (11, '10', 'Social work'), (12, '18a', 'Recreation'),
   (13, '18b', 'Other direct care salaries');
-CREATE TABLE Page12 (Pg12_Page12_PK INTEGER PRIMARY KEY, Pg12_SrNo TEXT, Pg12_Description TEXT,
+CREATE TABLE Page12 (Pg12_Page12_PK INTEGER PRIMARY KEY, Pg12_SrNo TEXT COLLATE NOCASE, Pg12_Description TEXT,
   Pg12_ExpensePerBooks DOUBLE, Pg12_Adjustments DOUBLE, Pg12_AllowableExpenses DOUBLE);
 INSERT INTO Page12 (Pg12_Page12_PK, Pg12_SrNo, Pg12_Description) VALUES (1, '19a', 'Payroll taxes - direct care'),
   (2, '19b', 'Employee benefits - direct care'), (3, '20', 'Contract direct care services'),
   (4, '21', 'Medical and nursing supplies'), (5, '22', 'Training and habilitation supplies'),
   (6, '34', 'Other direct care costs');
-CREATE TABLE Page13 (Pg13_Page13_PK INTEGER PRIMARY KEY, Pg13_SrNo TEXT, Pg13_Description TEXT,
+CREATE TABLE Page13 (Pg13_Page13_PK INTEGER PRIMARY KEY, Pg13_SrNo TEXT COLLATE NOCASE, Pg13_Description TEXT,
   Pg13_ExpensePerBooks DOUBLE, Pg13_Adjustments DOUBLE, Pg13_AllowableExpenses DOUBLE);
 INSERT INTO Page13 (Pg13_Page13_PK, Pg13_SrNo, Pg13_Description) VALUES (1, NULL, 'Care Related Costs'),
   (2, '1', 'Dietary salaries'), (3, '2', 'Raw food'), (4, '3', 'Dietary supplies'), (5, '4', 'Social services'),
   (6, '5', 'Activities and recreation'), (7, '6', 'Medical director'), (8, '7', 'Pharmacy consultant'),
   (9, '8', 'Dietitian consultant'), (10, '9', 'Laboratory and X-ray'), (11, '10', 'Transportation of clients'),
   (12, '11', 'Medical records'), (13, '12', 'Educational expenses'), (14, '13', 'Other care related costs');
-CREATE TABLE Page14 (Pg14_Page14_PK INTEGER PRIMARY KEY, Pg14_SrNo TEXT, Pg14_Description TEXT,
+CREATE TABLE Page14 (Pg14_Page14_PK INTEGER PRIMARY KEY, Pg14_SrNo TEXT COLLATE NOCASE, Pg14_Description TEXT,
   Pg14_ExpensePerBooks DOUBLE, Pg14_Adjustments DOUBLE, Pg14_AllowableExpenses DOUBLE);
 INSERT INTO Page14 (Pg14_Page14_PK, Pg14_SrNo, Pg14_Description) VALUES (1, NULL, 'Administrative and Operating Costs'),
   (2, '1', 'Administrator'), (3, '2', 'Assistant administrator'), (4, '3', 'Office and clerical salaries'),
@@ -145,7 +146,7 @@ INSERT INTO Page14 (Pg14_Page14_PK, Pg14_SrNo, Pg14_Description) VALUES (1, NULL
   (17, '16', 'Telephone'), (18, '17', 'Office supplies and printing'), (19, '18', 'Postage'),
   (20, '19', 'Data processing'), (21, '21', 'Contract services');
 -- Keys 1 and 8 are headings, 19-22 the miscellaneous lines, 23 their total.
-CREATE TABLE Page15 (Pg15_Page15_PK INTEGER PRIMARY KEY, Pg15_SrNo TEXT, Pg15_Description TEXT,
+CREATE TABLE Page15 (Pg15_Page15_PK INTEGER PRIMARY KEY, Pg15_SrNo TEXT COLLATE NOCASE, Pg15_Description TEXT,
   Pg15_ExpensePerBooks DOUBLE, Pg15_Adjustments DOUBLE, Pg15_AllowableExpenses DOUBLE);
 INSERT INTO Page15 (Pg15_Page15_PK, Pg15_SrNo, Pg15_Description) VALUES (1, NULL, 'Administrative and General'),
   (2, '22', 'Accounting and auditing'), (3, '23', 'Legal fees'), (4, '24a', 'Management fees'),
@@ -157,11 +158,11 @@ INSERT INTO Page15 (Pg15_Page15_PK, Pg15_SrNo, Pg15_Description) VALUES (1, NULL
   (21, '36c', NULL), (22, '36d', NULL), (23, '36', 'Total miscellaneous');
 -- The page 15 report reads the total's expense per books as a number.
 UPDATE Page15 SET Pg15_ExpensePerBooks = 0, Pg15_Adjustments = 0, Pg15_AllowableExpenses = 0 WHERE Pg15_Page15_PK = 23;
-CREATE TABLE Page16 (Pg16_Page16_PK INTEGER PRIMARY KEY, Pg16_SrNo TEXT, Pg16_Description TEXT,
+CREATE TABLE Page16 (Pg16_Page16_PK INTEGER PRIMARY KEY, Pg16_SrNo TEXT COLLATE NOCASE, Pg16_Description TEXT,
   Pg16_ExpensePerBooks DOUBLE, Pg16_Adjustments DOUBLE, Pg16_AllowableExpenses DOUBLE);
 INSERT INTO Page16 (Pg16_Page16_PK, Pg16_SrNo, Pg16_Description) VALUES (1, '37', 'Interest - working capital'),
   (2, '52a', 'Amortization of organization costs'), (3, '52b', 'Other administrative and operating costs');
-CREATE TABLE Page17 (Pg17_Page17_PK INTEGER PRIMARY KEY, Pg17_SrNo TEXT, Pg17_Description TEXT,
+CREATE TABLE Page17 (Pg17_Page17_PK INTEGER PRIMARY KEY, Pg17_SrNo TEXT COLLATE NOCASE, Pg17_Description TEXT,
   Pg17_ExpensePerBooks DOUBLE, Pg17_Adjustments DOUBLE, Pg17_AllowableExpenses DOUBLE);
 INSERT INTO Page17 (Pg17_Page17_PK, Pg17_SrNo, Pg17_Description) VALUES (1, NULL, 'Capital Costs'),
   (2, '1', 'Depreciation - buildings and improvements'), (3, '2', 'Depreciation - equipment'),
@@ -172,7 +173,7 @@ INSERT INTO Page17 (Pg17_Page17_PK, Pg17_SrNo, Pg17_Description) VALUES (1, NULL
 
 -- Adjustments for income (18a) and Schedule E, one row per adjustment of a schedule line (18b:
 -- page 11-17 and that page's line key).
-CREATE TABLE Page18a (Pg18a_Page18a_PK INTEGER PRIMARY KEY, Pg18a_SrNo TEXT, Pg18a_Description TEXT, Pg18a_Amount DOUBLE);
+CREATE TABLE Page18a (Pg18a_Page18a_PK INTEGER PRIMARY KEY, Pg18a_SrNo TEXT COLLATE NOCASE, Pg18a_Description TEXT, Pg18a_Amount DOUBLE);
 INSERT INTO Page18a (Pg18a_Page18a_PK, Pg18a_SrNo, Pg18a_Description) VALUES (1, '1', 'Interest income'),
   (2, '2', 'Vending machines'), (3, '3', 'Beauty or barber shop'), (4, '4', 'Meals sold to employees and guests'),
   (5, '5', 'Telephone'), (6, '6', 'Rental income'), (7, '7', 'Purchase discounts and rebates'), (8, '8', 'Other');
@@ -180,7 +181,7 @@ CREATE TABLE Page18b (Pg18b_Page18b_PK INTEGER PRIMARY KEY, Pg18b_PageNo INTEGER
   Pg18b_Schedule TEXT, Pg18b_SchedLineRef TEXT, Pg18b_Explanation TEXT, Pg18b_Amount DOUBLE);
 
 -- Costs per day by category (the figures are computed from pages 2 and 11-17).
-CREATE TABLE Page19 (Pg19_Page19_PK INTEGER PRIMARY KEY, Pg19_SrNo TEXT, Pg19_Description TEXT);
+CREATE TABLE Page19 (Pg19_Page19_PK INTEGER PRIMARY KEY, Pg19_SrNo TEXT COLLATE NOCASE, Pg19_Description TEXT);
 INSERT INTO Page19 VALUES (1, 'A', 'Direct care'), (2, 'B', 'Care related'), (3, 'C', 'Administrative and operating'),
   (4, 'D', 'Capital'), (5, NULL, 'Total');
 
@@ -195,7 +196,7 @@ CREATE TABLE Page23 (Pg23_Page23_PK INTEGER PRIMARY KEY, Pg23_refGroupNo INTEGER
   Pg23_Intermittent DOUBLE, Pg23_Limited DOUBLE, Pg23_Extensive DOUBLE, Pg23_Pervasive DOUBLE, Pg23_Total DOUBLE);
 
 -- Direct care floor limitation.
-CREATE TABLE Page24 (Pg24_Page24_PK INTEGER PRIMARY KEY, Pg24_SrNo TEXT, Pg24_Description TEXT, Pg24_Amount DOUBLE);
+CREATE TABLE Page24 (Pg24_Page24_PK INTEGER PRIMARY KEY, Pg24_SrNo TEXT COLLATE NOCASE, Pg24_Description TEXT, Pg24_Amount DOUBLE);
 INSERT INTO Page24 (Pg24_Page24_PK, Pg24_SrNo, Pg24_Description) VALUES (1, '1', 'Direct care rate'),
   (2, '2', 'Medicaid client days'), (3, '3', 'Direct care revenue (line 1 x line 2)'), (4, '4', 'Floor percentage'),
   (5, '5', 'Direct care floor (line 3 x line 4)'), (6, '6', 'Allowable direct care costs (Schedule A)'),

@@ -184,8 +184,9 @@ Public Class Pages7Tests
 
     <Fact>
     Public Sub Page18_FindsTheFirstAndLastLinesOfTheCaptionsRanges()
-        ' Page 11 lines 1-18b, page 12 19a-34, page 14 1-21, page 15 22-36d, page 16 37-52b.
-        Dim strLines(,) As String = {{"11", "1"}, {"11", "18b"}, {"12", "19a"}, {"12", "34"}, {"14", "1"}, {"14", "21"}, {"15", "22"}, {"15", "36d"}, {"16", "37"}, {"16", "52b"}}
+        ' Page 11 lines 1-18b, page 12 19a-34, page 14 1-21, page 15 22-36d, page 16 37-52b; a line
+        ' number is found whatever its case, as Jet compares text.
+        Dim strLines(,) As String = {{"11", "1"}, {"11", "18B"}, {"12", "19a"}, {"12", "34"}, {"14", "1"}, {"14", "21"}, {"15", "22"}, {"15", "36d"}, {"16", "37"}, {"16", "52b"}}
         Dim objPage18 As ICFMR_Page18 = Show(New ICFMR_Page18(800, 600))
         Dim dv As DataView = CType(CType(objPage18.Controls.Find("pnlPage", True)(0).Controls(0), DataGrid).DataSource, DataView)
         For i As Integer = 0 To strLines.GetLength(0) - 1
