@@ -708,11 +708,12 @@ Public Class ICFMR_Page8
     Private Sub DgScheduleC_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DgScheduleC.CurrentCellChanged
 
         ' Rows 0, 12 and 26 are headings and row 6 is outside every subtotal. The amount column's
-        ' editing box is made read-only and emptied there, so nothing typed on those rows shows.
+        ' editing box is made read-only there, so nothing is typed on those rows. It is not emptied:
+        ' the grid starts no edit on them, so the box still holds the cell left, and the grid took an
+        ' emptied box for typing, which it wrote into the next row (Inventories after row 6).
         If DgScheduleC.CurrentRowIndex = 0 Or DgScheduleC.CurrentRowIndex = 6 Or DgScheduleC.CurrentRowIndex = 12 Or DgScheduleC.CurrentRowIndex = 26 Then
             Dim txtsel As TextBox = GetEmbeddedTextBox(2, True)
             txtsel.ReadOnly = True
-            txtsel.Text = ""
 
         End If
 
@@ -752,9 +753,10 @@ Public Class ICFMR_Page8
 
     End Sub
     ''' <summary>
-    ''' Saves grid edits to Page8. When enterpressed = 1, it sends every pending dsData change in
-    ''' one Update and refreshes the total. Otherwise it reloads Page8, copies the current grid row
-    ''' into the matching reloaded row, and sends that.
+    ''' Saves grid edits to Page8. When enterpressed = 1, or when dsData holds a changed row (one
+    ''' typed in and left by a click), it sends every pending dsData change in one Update and
+    ''' refreshes the total. Otherwise it reloads Page8, copies the current grid row into the
+    ''' matching reloaded row, and sends that.
     ''' </summary>
     Private Function cellupdate()
         Dim DgCel As DataGridCell
@@ -768,6 +770,7 @@ Public Class ICFMR_Page8
 
         End If
 
+        If dsData.HasChanges Then enterpressed = 1
         If enterpressed = 1 Then
             Dim dsdata1 As New DataSet
             ' The command builder derives its UPDATE from dadata's SelectCommand, so dadata must

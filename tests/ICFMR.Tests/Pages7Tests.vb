@@ -78,6 +78,23 @@ Public Class Pages7Tests
     End Sub
 
     ''' <summary>
+    ''' Down from row 5 passes the "Other current assets" heading (the page moves to row 6, the grid
+    ''' on to row 7); the amount typed on Inventories is stored once a click leaves the row.
+    ''' </summary>
+    <Fact>
+    Public Sub Page8_AmountTypedBelowAHeadingIsStoredWhenAClickLeavesIt()
+        Dim objPage As ICFMR_Page8 = Show(New ICFMR_Page8(800, 600))
+        objPage.DgScheduleC.CurrentCell = New DataGridCell(5, 2)
+        Sub_Key(objPage, Keys.Down)
+        objPage.DgScheduleC.CurrentCell = New DataGridCell(7, 2)
+        TypeIn(objPage.DgScheduleC, 7, 2, "3000")
+        objPage.DgScheduleC.CurrentCell = New DataGridCell(9, 2)
+        Assert.Equal(3000.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 8"))
+        objPage.Deactive()
+        Assert.Equal(3000.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 34"))
+    End Sub
+
+    ''' <summary>
     ''' Right-clicks line 9 of page 8, or presses Ctrl+F5 there, and answers the dialog with strText, by OK
     ''' or Cancel.
     ''' </summary>
