@@ -10,41 +10,33 @@ Partial Public Class ICFMR_Page23
 
 #Region "Function AdditionRow"
     ''' <summary>
-    ''' Sums four input boxes into control5, treating a blank input as zero and writing that zero
-    ''' back into the box. It is declared as a Function but returns nothing. Callers use it only for
-    ''' its effect on the boxes.
+    ''' Sums four input boxes into control5, a blank input counted as zero and left blank. It is
+    ''' declared as a Function but returns nothing. Callers use it only for its effect on the boxes.
     ''' </summary>
     Private Function AdditionRow(ByVal control1 As TextBox, ByVal control2 As TextBox, ByVal control3 As TextBox, ByVal control4 As TextBox, ByVal control5 As TextBox)
         Try
-            ' Writing "0" into a blank box is itself a text change. It raises that box's own
-            ' TextChanged handler, which recalculates and saves before this call continues. Each
-            ' nested call can only fill the boxes still blank, so the nesting depth is bounded by
-            ' the four inputs.
-            If control1.Text.ToString() = "" Then
-                control1.Text = 0
-            End If
-            If control2.Text.ToString() = "" Then
-                control2.Text = 0
-            End If
-            If control3.Text.ToString() = "" Then
-                control3.Text = 0
-            End If
-            If control4.Text.ToString() = "" Then
-                control4.Text = 0
-            End If
             ' A changed total raises the total box's TextChanged handler, which carries the change
             ' onward: count total to product total, then product total into ComputeLine6. Example:
-            ' inputs 3, blank, 2.5 and 4 leave the blank as 0 and the total as 9.5. CDbl parses
-            ' with the current culture, so the decimal separator follows regional settings.
-            control5.Text = CDbl(control1.Text) + CDbl(control2.Text) + CDbl(control3.Text) + CDbl(control4.Text)
+            ' inputs 3, blank, 2.5 and 4 give the total 9.5. CDbl parses with the current culture,
+            ' so the decimal separator follows regional settings.
+            control5.Text = Func_Amount(control1) + Func_Amount(control2) + Func_Amount(control3) + Func_Amount(control4)
 
         Catch Excep As Exception
             ' Text that CDbl cannot read in any of the four boxes ends up here, and the total
-            ' keeps its previous value. Boxes already filled with 0 before the failure keep that
-            ' 0.
+            ' keeps its previous value.
             MessageBox.Show("Error Occurred while calculating Total", Excep.Message.ToString)
         End Try
 
+    End Function
+
+    ''' <summary>
+    ''' The figure in a box, 0 while it is blank. A blank box is not filled with 0: that 0 put the
+    ''' caret before it, so that 6500 typed into the box, or typed after its figure was deleted,
+    ''' was read as 65000.
+    ''' </summary>
+    Private Function Func_Amount(ByVal txtBox As TextBox) As Double
+        If txtBox.Text = "" Then Return 0
+        Return CDbl(txtBox.Text)
     End Function
 #End Region
 #Region "Function MultiplyRow"
@@ -56,14 +48,8 @@ Partial Public Class ICFMR_Page23
     ''' </summary>
     Private Function MultiplyRow(ByVal control1 As TextBox, ByVal Control2 As TextBox, ByVal control3 As TextBox)
         Try
-            ' Writing 0 into a blank count raises that count box's handler, which runs its whole
-            ' chain before this product is computed.
-            If control1.Text.ToString() = "" Then
-                control1.Text = 0
-            End If
-
-            ' Only the count was defaulted above, so a blank rate box reaches CDbl unchanged.
-            control3.Text = CDbl(control1.Text) * CDbl(Control2.Text)
+            ' A blank count counts as 0; a blank rate box reaches CDbl unchanged.
+            control3.Text = Func_Amount(control1) * CDbl(Control2.Text)
         Catch Excep As Exception
 
         End Try
@@ -120,8 +106,8 @@ Partial Public Class ICFMR_Page23
     ''' txtDirectRateLim rather than txtDirectRateLimited.
     ''' </summary>
     Private Sub txtMedInt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedInt.TextChanged
-        ' While the shared restore flag is set, this handler returns before filling blanks,
-        ' recalculating or saving. In this file only the period 0 Int count handler and the Ext
+        ' While the shared restore flag is set, this handler returns before recalculating or
+        ' saving. In this file only the period 0 Int count handler and the Ext
         ' count handlers of all four periods test the flag. The other handlers run their chain
         ' regardless.
         If clsCommonFunction.strRestoreFlag = True Then
@@ -728,24 +714,14 @@ Partial Public Class ICFMR_Page23
     End Sub
 
     ''' <summary>
-    ''' Sets control3 to the summed product total plus the revenue box, writing any blank input back
-    ''' as 0. Example: 1803 and 200 give 2003. A conversion error is caught without a message, and
+    ''' Sets control3 to the summed product total plus the revenue box, a blank input counted as 0.
+    ''' Example: 1803 and 200 give 2003. A conversion error is caught without a message, and
     ''' control3 keeps its previous value.
     ''' </summary>
     Private Function ComputeLine6(ByVal control1 As TextBox, ByVal Control2 As TextBox, ByVal control3 As TextBox)
         Try
-            ' The 0 written here raises that box's handler, and both possible callers' handlers
-            ' call ComputeLine6 again before this one finishes.
-            If control1.Text.ToString() = "" Then
-                control1.Text = 0
-            End If
-            If Control2.Text.ToString() = "" Then
-                Control2.Text = 0
-            End If
-
-            ' Both operands have already been defaulted, so an empty box cannot reach CDbl here.
             ' Only text that does not parse as a number can fail.
-            control3.Text = CDbl(control1.Text) + CDbl(Control2.Text)
+            control3.Text = Func_Amount(control1) + Func_Amount(Control2)
 
         Catch Excep As Exception
 

@@ -183,6 +183,25 @@ Public Class Pages7Tests
     End Sub
 
     <Fact>
+    Public Sub Page23_DaysTypedAtTheCaretAreTheDaysStored()
+        Dim objPage As ICFMR_Page23 = Show(New ICFMR_Page23(800, 600))
+        TypeAndLeave(objPage.txtMedInt, "1000")
+        ' Typed key by key: line 2's 1,000 deleted and 3000 typed; then 6500 at the start of the box
+        ' beside it, which holds nothing.
+        objPage.txtMedInt.SelectAll()
+        For Each strKey As String In {"", "3", "0", "0", "0"}
+            objPage.txtMedInt.SelectedText = strKey
+        Next
+        objPage.txtMedLimited.SelectionStart = 0
+        For Each strKey As String In {"6", "5", "0", "0"}
+            objPage.txtMedLimited.SelectedText = strKey
+        Next
+        Assert.Equal(3000.0, Sql("select Pg23_Intermittent from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 2"))
+        Assert.Equal(6500.0, Sql("select Pg23_Limited from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 2"))
+        Assert.Equal("", objPage.txtMedExt.Text)
+    End Sub
+
+    <Fact>
     Public Sub Page18_FindsTheFirstAndLastLinesOfTheCaptionsRanges()
         ' Page 11 lines 1-18b, page 12 19a-34, page 14 1-21, page 15 22-36d, page 16 37-52b; a line
         ' number is found whatever its case, as Jet compares text.
