@@ -1471,6 +1471,7 @@ Public Class clsCommonFunction
                 ObjReport = New ICFMRReports.ICFMR_Rpt_Page24
                 If BlnAccessBlankDB = True Then
                 Else
+                    ICFMR_Page24.Sub_StoreLines()
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextFacilityName = ObjReport.ReportDefinition.ReportObjects("TXTfACILITYNAME")
                     TextFacilityName.Text = GetFacilityName()
