@@ -125,6 +125,17 @@ Public Class Pages7Tests
     End Sub
 
     <Fact>
+    Public Sub Page15_HeadingsTakeNoExpense()
+        Dim objPage As ICFMR_Page15 = Show(New ICFMR_Page15(800, 600))
+        ' Rows 0 and 7, "Administrative and General" and "Other Administrative Costs", open no box; row 6 does.
+        For Each intRow As Integer In {0, 7, 6}
+            objPage.DgPage15.CurrentCell = New DataGridCell(intRow, 2)
+            Application.DoEvents()
+            Assert.Equal(intRow = 6, CType(objPage.DgPage15.TableStyles(0).GridColumnStyles(2), DataGridTextBoxColumn).TextBox.Visible)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub Page15_MiscellaneousTotalsTakeThePage15AdjustmentsOfPage18b()
         Sql("update Page15 set Pg15_ExpensePerBooks = 500 where Pg15_Page15_PK = 19")
         Sql("insert into Page18b (Pg18b_PageNo, Pg18b_ScheduleID, Pg18b_Amount) values (15, 19, -100), (15, 20, 40), (14, 19, 999)")
