@@ -142,6 +142,17 @@ Public Class Pages7Tests
     End Sub
 
     <Fact>
+    Public Sub Page15_HeadingsTakeNoExpense()
+        Dim objPage As ICFMR_Page15 = Show(New ICFMR_Page15(800, 600))
+        ' Rows 0 and 7, "Administrative and General" and "Other Administrative Costs", open no box; row 6 does.
+        For Each intRow As Integer In {0, 7, 6}
+            objPage.DgPage15.CurrentCell = New DataGridCell(intRow, 2)
+            Application.DoEvents()
+            Assert.Equal(intRow = 6, CType(objPage.DgPage15.TableStyles(0).GridColumnStyles(2), DataGridTextBoxColumn).TextBox.Visible)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub Page15_MiscellaneousTotalsTakeThePage15AdjustmentsOfPage18b()
         Sql("update Page15 set Pg15_ExpensePerBooks = 500 where Pg15_Page15_PK = 19")
         Sql("insert into Page18b (Pg18b_PageNo, Pg18b_ScheduleID, Pg18b_Amount) values (15, 19, -100), (15, 20, 40), (14, 19, 999)")
@@ -197,6 +208,25 @@ Public Class Pages7Tests
         TypeAndLeave(objPage.txtPervInt, "10")
         Assert.Equal(4321.5, CDbl(Sql("select Pg23_Limited from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 4")), 6)
         Assert.Equal(8355.1, CDbl(Sql("select Pg23_Total from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 6")), 6)
+    End Sub
+
+    <Fact>
+    Public Sub Page23_DaysTypedAtTheCaretAreTheDaysStored()
+        Dim objPage As ICFMR_Page23 = Show(New ICFMR_Page23(800, 600))
+        TypeAndLeave(objPage.txtMedInt, "1000")
+        ' Typed key by key: line 2's 1,000 deleted and 3000 typed; then 6500 at the start of the box
+        ' beside it, which holds nothing.
+        objPage.txtMedInt.SelectAll()
+        For Each strKey As String In {"", "3", "0", "0", "0"}
+            objPage.txtMedInt.SelectedText = strKey
+        Next
+        objPage.txtMedLimited.SelectionStart = 0
+        For Each strKey As String In {"6", "5", "0", "0"}
+            objPage.txtMedLimited.SelectedText = strKey
+        Next
+        Assert.Equal(3000.0, Sql("select Pg23_Intermittent from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 2"))
+        Assert.Equal(6500.0, Sql("select Pg23_Limited from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 2"))
+        Assert.Equal("", objPage.txtMedExt.Text)
     End Sub
 
     <Fact>
