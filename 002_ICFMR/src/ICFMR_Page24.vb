@@ -25,15 +25,4 @@ Public Class ICFMR_Page24
         Sub_SetLine(6, Math.Round(GetAllowableExpensesPage12(), 2))
         Sub_SetLine(7, Math.Round(Math.Max(0, Func_Line(5) - Func_Line(6)), 2))
     End Sub
-
-    ''' <summary>
-    ''' Computes and stores the lines as showing the page does, so that the page 24 report prints
-    ''' Schedule A's allowable costs as they are now, not as they were when the page was last shown.
-    ''' </summary>
-    Public Shared Sub Sub_StoreLines()
-        Using objPage As New ICFMR_Page24(0, 0)
-            objPage.Show_GridData()
-            objPage.Deactive()
-        End Using
-    End Sub
 End Class

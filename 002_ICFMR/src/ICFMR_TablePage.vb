@@ -321,6 +321,18 @@ Public Class ICFMR_TablePage
     End Function
 
     ''' <summary>
+    ''' Computes and stores the lines of objPage, a page that is not shown, as showing it does, so
+    ''' that its report prints the lines it takes from other pages (page 10's total expenses, page
+    ''' 24's Schedule A costs) as they are now, not as they were when the page was last shown.
+    ''' </summary>
+    Public Shared Sub Sub_StoreLines(ByVal objPage As ICFMR_TablePage)
+        Using objPage
+            objPage.Show_GridData()
+            objPage.Deactive()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The page's computing routine: it gives each line it computes its value through Sub_SetLine.
     ''' The untyped lines it does not set, headings, are cleared.
     ''' </summary>

@@ -1071,6 +1071,7 @@ Public Class clsCommonFunction
 
                 If BlnAccessBlankDB = True Then
                 Else
+                    ICFMR_TablePage.Sub_StoreLines(New ICFMR_Page10(0, 0))
 
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextFacilityName = ObjReport.ReportDefinition.ReportObjects("TXTfACILITYNAME")
@@ -1471,7 +1472,7 @@ Public Class clsCommonFunction
                 ObjReport = New ICFMRReports.ICFMR_Rpt_Page24
                 If BlnAccessBlankDB = True Then
                 Else
-                    ICFMR_Page24.Sub_StoreLines()
+                    ICFMR_TablePage.Sub_StoreLines(New ICFMR_Page24(0, 0))
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextFacilityName = ObjReport.ReportDefinition.ReportObjects("TXTfACILITYNAME")
                     TextFacilityName.Text = GetFacilityName()

@@ -269,11 +269,15 @@ Public Class TablePagesTests
     End Sub
 
     <Fact>
-    Public Sub Page24ReportTakesScheduleAAsItIsWhenPrinted()
-        ' Stored when Schedule A was 12,234.56; it is 13,234.56 by the time page 24 is printed, and
-        ' the floor exceeds it by 865.44 to the cent.
+    Public Sub ReportsOfPages10And24TakeTheSchedulesAsTheyAreWhenPrinted()
+        ' Stored when Schedule A was 12,234.56; it is 13,234.56 by the time pages 10 and 24 are
+        ' printed: page 10's total expenses (key 29) are that, and page 24's floor exceeds it by
+        ' 865.44 to the cent.
         Sql("Update Page24 set Pg24_Amount = case Pg24_Page24_PK when 1 then 5 when 2 then 3000 when 3 then 15000 when 4 then 0.94 when 5 then 14100 when 6 then 12234.56 else 1865.44 end")
         Sql("Update Page11 set Pg11_AllowableExpenses = 13234.56 where Pg11_Page11_PK = 2")
+        Sql("Update Page11 set Pg11_ExpensePerBooks = 13234.56 where Pg11_Page11_PK = 2")
+        clsCommonFunction.Sub_BindReport(9)
+        Assert.Equal(13234.56, Func_Amount(10, 29))
         clsCommonFunction.Sub_BindReport(23)
         Assert.Equal(13234.56, Func_Amount(24, 6))
         Assert.Equal(865.44, Func_Amount(24, 7))
