@@ -220,6 +220,14 @@ Public Class ICFMR_BringForward
             LblResult.Text = "Bring forward stopped: " & ex.Message
         End Try
         MessageBox.Show(LblResult.Text, "Bring Forward")
+        ' The form closes, as the import's does, and the schedule page on screen is shown again as its
+        ' label shows it (made anew if it was closed as this form opened) with the entries now in the
+        ' report; with objfrmName cleared, calldeactivate does not first save what it held over them.
+        Me.Close()
+        If Not clsCommonFunction.mBlnReportPageLoaded Then
+            clsCommonFunction.objfrmName = ""
+            clsCommonFunction.ObjMainForm.pagedisplay()
+        End If
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click

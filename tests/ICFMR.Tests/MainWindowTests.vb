@@ -307,6 +307,33 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
+    ''' Once Bring Forward is done, the page on screen shows what was brought: page 1, left open while the
+    ''' form closed another page, and page 10, closed as the form opened and made anew.
+    ''' </summary>
+    <Fact>
+    Public Sub BringForwardShowsWhatItBroughtOnThePageOnScreen()
+        Dim strEarlier As String = NewFolder("Forward Home")
+        SqlOn(FileOf(strEarlier), "UPDATE Page1 SET Pg1_City = 'Baton Rouge'")
+        Dim strLater As String = NewProvider(Split(strEarlier, "_")(0) & "_06-30-2007")
+        frmMain.Show()
+        OpenFromMenu(strLater)
+        Dim bringForward As Action =
+            Sub()
+                frmMain.MenuItem5.PerformClick()
+                Dim frm As ICFMR_BringForward = clsCommonFunction.objfrm
+                frm.Cmb_Folder.SelectedItem = strEarlier
+                Assert.Equal(2, Answer(AddressOf frm.BtnBringForward.PerformClick).Count)
+            End Sub
+        ClickLabel(frmMain.Lblpage9)
+        ClickLabel(frmMain.Lblpage1)
+        bringForward()
+        Assert.Equal("Baton Rouge", clsCommonFunction.objPage1.Txtcity.Text)
+        ClickLabel(frmMain.Lblpage10)
+        bringForward()
+        Assert.True(clsCommonFunction.objPage10.Visible)
+    End Sub
+
+    ''' <summary>
     ''' What page 1 is still typing is saved into its own report as a menu opens, before a command there
     ''' opens another report.
     ''' </summary>

@@ -46,6 +46,8 @@ Public Class UtilitiesTests
         OpenReport(NewProvider(strNumber & "_06-30-2007"))
         Sql("UPDATE Page1 SET Pg1_FacilityName = 'New Name', Pg1_PeriodTo = '2007-06-30'")
         Sql("INSERT INTO Page3a (Pg3a_Name) VALUES ('Later Owner')")
+        ' Once done, Bring Forward shows the page on screen again through the main window.
+        clsCommonFunction.ObjMainForm = New ICFMR_Mainpage
         Dim frm As ICFMR_BringForward = Show(New ICFMR_BringForward)
         Assert.Equal(New String() {strEarlier}, frm.Cmb_Folder.Items.Cast(Of String)().ToArray())
         frm.Cmb_Folder.SelectedItem = strEarlier
