@@ -16,5 +16,15 @@ Namespace Global.AxMSMask
                 Text = value
             End Set
         End Property
+
+        ''' <summary>
+        ''' A click gives the box the focus, as it does the ActiveX box and a TextBox: Mono's MaskedTextBox,
+        ''' clicked while its form doesn't hold the focus, is made the form's active control but gets no focus,
+        ''' so what is typed next is lost.
+        ''' </summary>
+        Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
+            Focus()
+            MyBase.OnMouseDown(e)
+        End Sub
     End Class
 End Namespace
