@@ -636,6 +636,9 @@ Public Class ICFMR_Page6
 
     Private Sub txtNoVehiclesOwnedLeased_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNoVehiclesOwnedLeased.LostFocus
         Call Sub_UpdateData(sender.name)
+        ' The page puts the focus here as it opens. An empty box is not saved, so it stays empty
+        ' rather than showing a 0 that the report doesn't hold (and that a typed 3 would make 30).
+        If txtNoVehiclesOwnedLeased.Text = "" Then Exit Sub
         Dim floatval As Double
         floatval = Val(Replace(Replace(txtNoVehiclesOwnedLeased.Text, ",", ""), ".00", ""))
         txtNoVehiclesOwnedLeased.Text = floatval.ToString("#,0")

@@ -31,6 +31,10 @@ Public Class Pages7Tests
     <Fact>
     Public Sub Page6_FieldIsSavedWhenLeftAndShownAgain()
         Dim objPage As ICFMR_Page6 = Show(New ICFMR_Page6(800, 600))
+        ' The box the page focuses as it opens, left empty, stays empty: no 0 that the report doesn't hold.
+        TypeAndLeave(objPage.txtNoVehiclesOwnedLeased, "")
+        Assert.Equal("", objPage.txtNoVehiclesOwnedLeased.Text)
+        Assert.Equal(DBNull.Value, Sql("select Pg5_NoOfVehiclesOwnedOrLeased from Page6"))
         TypeAndLeave(objPage.txtAmtFirstMort, "150000")
         Assert.Equal(150000.0, Sql("select Pg5_FMAmt from Page6"))
 
