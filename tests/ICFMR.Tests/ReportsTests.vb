@@ -232,11 +232,13 @@ Public Class ReportsTests
     Public Sub MergedPdfKeepsTheChosenFileOnAFailedExportAndRepeats()
         Dim strChosen As String = mStrTemp & "Chosen.pdf"
         ' The Save dialog: the file name typed in (its second plain box; the first holds the file type) and Save pressed,
-        ' once the timer is free to answer the question whether to replace the file.
+        ' once the timer is free to answer the question whether to replace the file. Its Personal folder is chosen first:
+        ' it starts in the folder Mono's dialogs last used, and where that is Desktop, missing here, Save only complains.
         Dim onSave As Action(Of Form) =
             Sub(frm)
                 Dim cboName As ComboBox = frm.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).Last()
                 If cboName.Text <> "" Then Return
+                Raise(frm.Controls.Cast(Of Control)().SelectMany(Function(c) c.Controls.Cast(Of Control)()).First(Function(c) c.Text = "Personal"), "OnClick", EventArgs.Empty)
                 cboName.Text = strChosen
                 frm.BeginInvoke(New Action(AddressOf frm.AcceptButton.PerformClick))
             End Sub
