@@ -234,11 +234,14 @@ Public Class ReportsTests
         ' The Save dialog: the file name typed in (its second plain box; the first holds the file type) and Save pressed,
         ' once the timer is free to answer the question whether to replace the file. Its Personal folder is chosen first:
         ' it starts in the folder Mono's dialogs last used, and where that is Desktop, missing here, Save only complains.
+        ' Save waits a second (20 ticks) for the folder's list, which Mono makes on a thread that fails, and ends the
+        ' process, if the dialog is gone by then.
         Dim onSave As Action(Of Form) =
             Sub(frm)
                 Dim cboName As ComboBox = frm.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).Last()
-                If cboName.Text <> "" Then Return
-                Raise(frm.Controls.Cast(Of Control)().SelectMany(Function(c) c.Controls.Cast(Of Control)()).First(Function(c) c.Text = "Personal"), "OnClick", EventArgs.Empty)
+                frm.Tag = Val(frm.Tag & "") + 1
+                If frm.Tag = 1 Then Raise(frm.Controls.Cast(Of Control)().SelectMany(Function(c) c.Controls.Cast(Of Control)()).First(Function(c) c.Text = "Personal"), "OnClick", EventArgs.Empty)
+                If frm.Tag <> 20 Then Return
                 cboName.Text = strChosen
                 frm.BeginInvoke(New Action(AddressOf frm.AcceptButton.PerformClick))
             End Sub
