@@ -148,7 +148,7 @@ Partial Class ICFMR_PrintPage
         Me.c1.Enabled = False
         Me.c1.Location = New System.Drawing.Point(56, 72)
         Me.c1.Name = "c1"
-        Me.c1.Size = New System.Drawing.Size(192, 16)
+        Me.c1.Size = New System.Drawing.Size(232, 16)
         Me.c1.TabIndex = 7
         Me.c1.Text = "Show Print Dialog for Each Form"
         '
@@ -165,7 +165,7 @@ Partial Class ICFMR_PrintPage
         Me.r3.Checked = True
         Me.r3.Location = New System.Drawing.Point(32, 24)
         Me.r3.Name = "r3"
-        Me.r3.Size = New System.Drawing.Size(208, 16)
+        Me.r3.Size = New System.Drawing.Size(256, 16)
         Me.r3.TabIndex = 5
         Me.r3.TabStop = True
         Me.r3.Text = "Screen Preview (with Printer option)"
@@ -219,7 +219,6 @@ Partial Class ICFMR_PrintPage
         '
         'ICFMR_PrintPage
         '
-        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.AutoSize = False
         Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.CausesValidation = False
