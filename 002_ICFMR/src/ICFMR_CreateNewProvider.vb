@@ -29,7 +29,7 @@ Public Class ICFMR_CreateNewProvider
         ElseIf txtNewProvNo.Text.Trim = "" Or DtpNewProvFisYrEnd.Text.Trim = "" Then
             MsgBox("Provider number and provider's fiscal year end date must be entered", MsgBoxStyle.Critical, "Error")
             txtNewProvNo.Select()
-        ElseIf DtpNewProvFisYrEnd.Value <= "07/01/2005" Or DtpNewProvFisYrEnd.Value >= "06/29/2007" Then
+        ElseIf DtpNewProvFisYrEnd.Value <= #07/01/2005# Or DtpNewProvFisYrEnd.Value >= #06/29/2007# Then
             MsgBox("Provider's Fiscal Year End should be between 07/01/2005 and 06/29/2007." + vbCrLf + vbCrLf + _
             "For additional information, please visit Contoso Solutions at" + vbCrLf + _
             "www.contoso.example or e-mail John Doe at john.doe@contoso.example.", MsgBoxStyle.Information, "Information")
@@ -63,6 +63,8 @@ Public Class ICFMR_CreateNewProvider
                         MsgBox("New provider directory created.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Information")
                         Me.Close()
                     Catch ex As Exception
+                        ' A folder left without its database would refuse every retry as existing.
+                        If Directory.Exists(Path) And Not File.Exists(Path + "\" + NewSubFolder + ".mdb") Then Directory.Delete(Path)
                         MessageBox.Show("Err Msg: " + ex.Message)
                         If ex.InnerException IsNot Nothing Then
                             MessageBox.Show("Inner Exc: " + ex.InnerException.ToString())

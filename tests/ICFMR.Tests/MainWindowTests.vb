@@ -112,7 +112,19 @@ Public Class MainWindowTests
         lstFolders.Add(strData & strFolder)
         frm.txtNewProvName.Text = "Maple House"
         frm.txtNewProvNo.Text = strNo
-        Dim lstTexts As List(Of String) = Answer(Sub() frm.BtnAddProv.PerformClick())
+        ' Without its template the report is not made, and nothing is left that refuses the next try.
+        File.Delete(strData & "AccessDB.mdb")
+        Assert.Equal("Error Occurred while creating New Provider", Answer(Sub() frm.BtnAddProv.PerformClick()).Last())
+        File.Copy(strTemplate, strData & "AccessDB.mdb")
+        ' That try runs under a day-first culture, where the fiscal year end is checked against the same dates.
+        Dim objCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Dim lstTexts As List(Of String)
+        Try
+            lstTexts = Answer(Sub() frm.BtnAddProv.PerformClick())
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = objCulture
+        End Try
         Assert.Equal("New provider directory created.", lstTexts.Last())
         Assert.True(File.Exists(FileOf(strFolder)))
         Assert.Contains(strFolder, ReportsMenu().Select(Function(m) m.Text))
