@@ -4,8 +4,8 @@ Public Class PdfMerge
 
     ''' <summary>
     ''' Merges the files in array order, one outline entry per source titled by its file name. An
-    ''' empty array or an unreadable file throws, and the error only goes to standard error, so the
-    ''' caller is not told.
+    ''' empty array or an unreadable file ends the merge, and the error is shown in a message box as
+    ''' well as written to standard error.
     ''' </summary>
     Public Sub MergeFiles(ByVal destinationFile As String, ByVal sourceFiles As String())
         Dim objOutput As System.IO.FileStream = Nothing
@@ -71,6 +71,7 @@ Public Class PdfMerge
         Catch e As Exception
             Console.Error.WriteLine(e.Message)
             Console.Error.WriteLine(e.StackTrace)
+            MsgBox("ERROR PdfMerge::MergeFiles could not merge " & destinationFile & " - " & e.Message)
         Finally
             ' The file is closed, written or not: the document does not close it.
             If objOutput IsNot Nothing Then objOutput.Close()

@@ -128,6 +128,10 @@ Public Class ReportsTests
             Next
         Next
         Assert.Equal(lstMerged.Count, intFirst)
+
+        ' A page file that is gone fails the merge, and the message says so.
+        File.Delete(mStrTemp & "Page1.pdf")
+        Assert.StartsWith("ERROR PdfMerge::MergeFiles could not merge", Answer(Sub() Call New PdfMerge().MergeFiles(strMerged, clsCommonFunction.mStrReportPath.Split(","c))).Single())
     End Sub
 
     <Theory>
