@@ -74,7 +74,8 @@ Partial Public Class ICFMR_Mainpage
                         fDirectoryExists = True
                     End If
                 Next
-                If fDirectoryExists = False Then
+                ' A folder without the database named after it is refused too, before the open one is closed.
+                If fDirectoryExists = False Or Not System.IO.File.Exists(strdbpath) Then
                     MsgBox("Invalid cost report folder! ", MsgBoxStyle.Critical, "Error")
                     Exit Sub
                 End If
@@ -190,6 +191,7 @@ Partial Public Class ICFMR_Mainpage
         objPage = New ICFMR_ImpotGLPage()
         ' ShowDialog blocks the main form until the import page closes.
         objPage.ShowDialog()
+        objPage.Dispose()
 
     End Sub
 

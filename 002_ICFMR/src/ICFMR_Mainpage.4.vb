@@ -299,6 +299,13 @@ Partial Public Class ICFMR_Mainpage
         End If
 
         If Not objPage23 Is Nothing Then
+            newheight = setheight()
+            newwidth = setwidth()
+            NewLocation = New Point
+            NewLocation = setlocation()
+            objPage23.Location = NewLocation
+            objPage23.Height = newheight
+            objPage23.Width = newwidth
         End If
 
         If Not objPage24 Is Nothing Then
