@@ -1,3 +1,5 @@
+Imports System.Globalization
+
 Partial Public Class ICFMR_Page23
     Inherits System.Windows.Forms.Form
 
@@ -585,10 +587,10 @@ Partial Public Class ICFMR_Page23
         ' stops at other stray text: "12abc" gives 12.
         strVal = Val(Replace(txtPervInt.Text, ",", ""))
         ' "#,###" has no fraction digits and prints nothing for zero. 1234 becomes "1,234", 1234.6
-        ' becomes "1,235", and blank, zero or non-numeric text leaves the box empty. Reformatting
-        ' an already formatted value gives the same text, so repeated focus changes do not alter
-        ' it.
-        txtPervInt.Text = strVal.ToString("#,###")
+        ' becomes "1,235", and blank, zero or non-numeric text leaves the box empty. The thousands
+        ' are parted by commas whatever the regional settings, so reformatting an already
+        ' formatted value gives the same text, and repeated focus changes do not alter it.
+        txtPervInt.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
@@ -597,7 +599,7 @@ Partial Public Class ICFMR_Page23
     Private Sub txtPervLimited_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPervLimited.LostFocus
         Dim strVal As Double
         strVal = Val(Replace(txtPervLimited.Text, ",", ""))
-        txtPervLimited.Text = strVal.ToString("#,###")
+        txtPervLimited.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
@@ -606,7 +608,7 @@ Partial Public Class ICFMR_Page23
     Private Sub txtPervExt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPervExt.LostFocus
         Dim strVal As Double
         strVal = Val(Replace(txtPervExt.Text, ",", ""))
-        txtPervExt.Text = strVal.ToString("#,###")
+        txtPervExt.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
@@ -615,7 +617,7 @@ Partial Public Class ICFMR_Page23
     Private Sub txtPervPerv_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPervPerv.LostFocus
         Dim strVal As Double
         strVal = Val(Replace(txtPervPerv.Text, ",", ""))
-        txtPervPerv.Text = strVal.ToString("#,###")
+        txtPervPerv.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
@@ -625,7 +627,7 @@ Partial Public Class ICFMR_Page23
     Private Sub txtMedInt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMedInt.LostFocus
         Dim strVal As Double
         strVal = Val(Replace(txtMedInt.Text, ",", ""))
-        txtMedInt.Text = strVal.ToString("#,###")
+        txtMedInt.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
@@ -634,7 +636,7 @@ Partial Public Class ICFMR_Page23
     Private Sub txtMedLimited_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMedLimited.LostFocus
         Dim strVal As Double
         strVal = Val(Replace(txtMedLimited.Text, ",", ""))
-        txtMedLimited.Text = strVal.ToString("#,###")
+        txtMedLimited.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
@@ -643,7 +645,7 @@ Partial Public Class ICFMR_Page23
     Private Sub txtMedExt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMedExt.LostFocus
         Dim strVal As Double
         strVal = Val(Replace(txtMedExt.Text, ",", ""))
-        txtMedExt.Text = strVal.ToString("#,###")
+        txtMedExt.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
 
@@ -653,16 +655,17 @@ Partial Public Class ICFMR_Page23
     Private Sub txtMedPerv_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMedPerv.LostFocus
         Dim strVal As Double
         strVal = Val(Replace(txtMedPerv.Text, ",", ""))
-        txtMedPerv.Text = strVal.ToString("#,###")
+        txtMedPerv.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
-    ''' Same parse and format rules as txtPervInt.
+    ''' Same parse and format rules as txtPervInt, but the cents that this box's decimal check lets
+    ''' through are kept: 1234.56 becomes "1,234.56".
     ''' </summary>
     Private Sub txtPervPlusrevenue_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervPlusrevenue.LostFocus
         Dim strVal As Double
         strVal = Val(Replace(txtPervPlusrevenue.Text, ",", ""))
-        txtPervPlusrevenue.Text = strVal.ToString("#,###")
+        txtPervPlusrevenue.Text = strVal.ToString("#,###.##", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
@@ -672,7 +675,7 @@ Partial Public Class ICFMR_Page23
     Private Sub txtPervInt1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPervInt1.LostFocus
         Dim strVal As Double
         strVal = Val(Replace(txtPervInt1.Text, ",", ""))
-        txtPervInt1.Text = strVal.ToString("#,###")
+        txtPervInt1.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
@@ -681,7 +684,7 @@ Partial Public Class ICFMR_Page23
     Private Sub txtPervLimited1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPervLimited1.LostFocus
         Dim strVal As Double
         strVal = Val(Replace(txtPervLimited1.Text, ",", ""))
-        txtPervLimited1.Text = strVal.ToString("#,###")
+        txtPervLimited1.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
@@ -690,7 +693,7 @@ Partial Public Class ICFMR_Page23
     Private Sub txtPervExt1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPervExt1.LostFocus
         Dim strVal As Double
         strVal = Val(Replace(txtPervExt1.Text, ",", ""))
-        txtPervExt1.Text = strVal.ToString("#,###")
+        txtPervExt1.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
@@ -699,6 +702,6 @@ Partial Public Class ICFMR_Page23
     Private Sub txtPervPerv1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPervPerv1.LostFocus
         Dim strVal As Double
         strVal = Val(Replace(txtPervPerv1.Text, ",", ""))
-        txtPervPerv1.Text = strVal.ToString("#,###")
+        txtPervPerv1.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 End Class

@@ -4,6 +4,7 @@ Imports VB = Microsoft.VisualBasic
 Imports System.Data.OleDb
 Imports CrystalDecisions
 Imports System.Drawing.Printing
+Imports System.Globalization
 Partial Public Class ICFMR_Page23
     Inherits System.Windows.Forms.Form
 
@@ -21,27 +22,27 @@ Partial Public Class ICFMR_Page23
         CurValue = Val(Replace((txtMedInt1.Text), ",", ""))
         ' "#,###" rounds to a whole number and prints nothing for zero. So 1234.56 shows as
         ' "1,235", -1234 as "-1,234", and an empty, zero or unreadable entry leaves the box blank
-        ' rather than "0". The group separator comes from the current culture, while only commas
-        ' are stripped on the next pass.
-        txtMedInt1.Text = CurValue.ToString("#,###")
+        ' rather than "0". The group separator is a comma whatever the regional settings, the
+        ' one stripped on the next pass and by the save.
+        txtMedInt1.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtMedLimited1_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedLimited1.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtMedLimited1.Text), ",", ""))
-        txtMedLimited1.Text = CurValue.ToString("#,###")
+        txtMedLimited1.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtMedExt1_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedExt1.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtMedExt1.Text), ",", ""))
-        txtMedExt1.Text = CurValue.ToString("#,###")
+        txtMedExt1.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtMedPerv1_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedPerv1.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtMedPerv1.Text), ",", ""))
-        txtMedPerv1.Text = CurValue.ToString("#,###")
+        txtMedPerv1.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
@@ -51,7 +52,7 @@ Partial Public Class ICFMR_Page23
     Private Sub txtPervPlusrevenue1_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervPlusrevenue1.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtPervPlusrevenue1.Text), ",", ""))
-        txtPervPlusrevenue1.Text = CurValue.ToString("#,###")
+        txtPervPlusrevenue1.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
@@ -62,109 +63,109 @@ Partial Public Class ICFMR_Page23
     Private Sub txtPervInt2_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervInt2.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtPervInt2.Text), ",", ""))
-        txtPervInt2.Text = CurValue.ToString("#,###")
+        txtPervInt2.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtPervLimited2_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervLimited2.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtPervLimited2.Text), ",", ""))
-        txtPervLimited2.Text = CurValue.ToString("#,###")
+        txtPervLimited2.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtPervExt2_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervExt2.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtPervExt2.Text), ",", ""))
-        txtPervExt2.Text = CurValue.ToString("#,###")
+        txtPervExt2.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtPervPerv2_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervPerv2.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtPervPerv2.Text), ",", ""))
-        txtPervPerv2.Text = CurValue.ToString("#,###")
+        txtPervPerv2.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtMedInt2_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedInt2.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtMedInt2.Text), ",", ""))
-        txtMedInt2.Text = CurValue.ToString("#,###")
+        txtMedInt2.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtMedLimited2_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedLimited2.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtMedLimited2.Text), ",", ""))
-        txtMedLimited2.Text = CurValue.ToString("#,###")
+        txtMedLimited2.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtMedExt2_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedExt2.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtMedExt2.Text), ",", ""))
-        txtMedExt2.Text = CurValue.ToString("#,###")
+        txtMedExt2.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtMedPerv2_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedPerv2.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtMedPerv2.Text), ",", ""))
-        txtMedPerv2.Text = CurValue.ToString("#,###")
+        txtMedPerv2.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtPervPlusrevenue2_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervPlusrevenue2.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtPervPlusrevenue2.Text), ",", ""))
-        txtPervPlusrevenue2.Text = CurValue.ToString("#,###")
+        txtPervPlusrevenue2.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtPervInt3_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervInt3.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtPervInt3.Text), ",", ""))
-        txtPervInt3.Text = CurValue.ToString("#,###")
+        txtPervInt3.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtPervLimited3_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervLimited3.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtPervLimited3.Text), ",", ""))
-        txtPervLimited3.Text = CurValue.ToString("#,###")
+        txtPervLimited3.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtPervExt3_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervExt3.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtPervExt3.Text), ",", ""))
-        txtPervExt3.Text = CurValue.ToString("#,###")
+        txtPervExt3.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtPervPerv3_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervPerv3.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtPervPerv3.Text), ",", ""))
-        txtPervPerv3.Text = CurValue.ToString("#,###")
+        txtPervPerv3.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtMedInt3_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedInt3.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtMedInt3.Text), ",", ""))
-        txtMedInt3.Text = CurValue.ToString("#,###")
+        txtMedInt3.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtMedLimited3_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedLimited3.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtMedLimited3.Text), ",", ""))
-        txtMedLimited3.Text = CurValue.ToString("#,###")
+        txtMedLimited3.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtMedExt3_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedExt3.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtMedExt3.Text), ",", ""))
-        txtMedExt3.Text = CurValue.ToString("#,###")
+        txtMedExt3.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtMedPerv3_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedPerv3.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtMedPerv3.Text), ",", ""))
-        txtMedPerv3.Text = CurValue.ToString("#,###")
+        txtMedPerv3.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     Private Sub txtPervPlusrevenue3_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervPlusrevenue3.LostFocus
         Dim CurValue As Double
         CurValue = Val(Replace((txtPervPlusrevenue3.Text), ",", ""))
-        txtPervPlusrevenue3.Text = CurValue.ToString("#,###")
+        txtPervPlusrevenue3.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
     ''' <summary>
     ''' Blanks all 52 boxes, period by period in declaration order. It is declared without a return

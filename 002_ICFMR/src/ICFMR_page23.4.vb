@@ -3,6 +3,7 @@ Imports System.Drawing
 Imports System.Drawing.Color
 Imports Microsoft.VisualBasic
 Imports System.Windows.Forms
+Imports System.Globalization
 
 
 Partial Public Class ICFMR_Page23
@@ -17,13 +18,14 @@ Partial Public Class ICFMR_Page23
         Try
             ' A changed total raises the total box's TextChanged handler, which carries the change
             ' onward: count total to product total, then product total into ComputeLine6. Example:
-            ' inputs 3, blank, 2.5 and 4 give the total 9.5. CDbl parses with the current culture,
-            ' so the decimal separator follows regional settings.
-            control5.Text = Func_Amount(control1) + Func_Amount(control2) + Func_Amount(control3) + Func_Amount(control4)
+            ' inputs 3, blank, 2.5 and 4 give the total 9.5. The total is written with a period for
+            ' the decimals, as Func_Amount and the save's Val read it, whatever the regional
+            ' settings.
+            control5.Text = (Func_Amount(control1) + Func_Amount(control2) + Func_Amount(control3) + Func_Amount(control4)).ToString(CultureInfo.InvariantCulture)
 
         Catch Excep As Exception
-            ' Text that CDbl cannot read in any of the four boxes ends up here, and the total
-            ' keeps its previous value.
+            ' Text that cannot be read as a number in any of the four boxes ends up here, and the
+            ' total keeps its previous value.
             MessageBox.Show("Error Occurred while calculating Total", Excep.Message.ToString)
         End Try
 
@@ -32,10 +34,12 @@ Partial Public Class ICFMR_Page23
     ''' <summary>
     ''' The figure in a box, 0 while it is blank. A blank box is not filled with 0: that 0 put the
     ''' caret before it, so that 6500 typed into the box, or typed after its figure was deleted,
-    ''' was read as 65000.
+    ''' was read as 65000. The figure is read as the boxes show it, 1,234.5 whatever the regional
+    ''' settings; a figure that Sub_FillData shows with the regional separators is read by CDbl.
     ''' </summary>
     Private Function Func_Amount(ByVal txtBox As TextBox) As Double
         If txtBox.Text = "" Then Return 0
+        If Double.TryParse(txtBox.Text, NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, Func_Amount) Then Return Func_Amount
         Return CDbl(txtBox.Text)
     End Function
 #End Region
@@ -48,8 +52,8 @@ Partial Public Class ICFMR_Page23
     ''' </summary>
     Private Function MultiplyRow(ByVal control1 As TextBox, ByVal Control2 As TextBox, ByVal control3 As TextBox)
         Try
-            ' A blank count counts as 0; a blank rate box reaches CDbl unchanged.
-            control3.Text = Func_Amount(control1) * CDbl(Control2.Text)
+            ' A blank count counts as 0; a blank rate box reaches Double.Parse unchanged.
+            control3.Text = (Func_Amount(control1) * Double.Parse(Control2.Text, CultureInfo.InvariantCulture)).ToString(CultureInfo.InvariantCulture)
         Catch Excep As Exception
 
         End Try
@@ -75,7 +79,6 @@ Partial Public Class ICFMR_Page23
     Private Sub txtPervLimited_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervLimited.TextChanged
         mBlnClearData = True
         AdditionRow(txtPervInt, txtPervLimited, txtPervExt, txtPervPerv, txtPervTotal)
-        Sub_UpdateData()
         If mBlnPageLoad = False Then
             mBlnClearData = False
         End If
@@ -721,7 +724,7 @@ Partial Public Class ICFMR_Page23
     Private Function ComputeLine6(ByVal control1 As TextBox, ByVal Control2 As TextBox, ByVal control3 As TextBox)
         Try
             ' Only text that does not parse as a number can fail.
-            control3.Text = Func_Amount(control1) + Func_Amount(Control2)
+            control3.Text = (Func_Amount(control1) + Func_Amount(Control2)).ToString(CultureInfo.InvariantCulture)
 
         Catch Excep As Exception
 

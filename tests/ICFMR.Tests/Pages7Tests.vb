@@ -181,6 +181,17 @@ Public Class Pages7Tests
         objPage = Show(New ICFMR_Page23(800, 600))
         Assert.Equal("10", objPage.txtPervInt.Text)
         Assert.Equal("77.79", objPage.txtDirectRateInt.Text)
+
+        ' Left twice where the regional settings part thousands with an apostrophe, 1234 stays 1234.
+        Dim objCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-CH")
+        Try
+            TypeAndLeave(objPage.txtPervInt, "1234")
+            Raise(objPage.txtPervInt, "OnLostFocus", EventArgs.Empty)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = objCulture
+        End Try
+        Assert.Equal(1234.0, Sql("select Pg23_Intermittent from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 1"))
     End Sub
 
     <Fact>
@@ -212,6 +223,10 @@ Public Class Pages7Tests
         TypeAndLeave(objPage.txtPervInt, "10")
         Assert.Equal(4321.5, CDbl(Sql("select Pg23_Limited from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 4")), 6)
         Assert.Equal(8355.1, CDbl(Sql("select Pg23_Total from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 6")), 6)
+
+        ' Line 5 typed with the cents that its decimal check allows keeps them when left.
+        TypeAndLeave(objPage.txtPervPlusrevenue, "1000.25")
+        Assert.Equal(1000.25, CDbl(Sql("select Pg23_Total from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 5")), 6)
     End Sub
 
     <Fact>
