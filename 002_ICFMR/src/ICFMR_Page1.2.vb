@@ -394,9 +394,9 @@ Partial Public Class ICFMR_Page1
             End If
 
             If Chkdatefrom.Checked = True Then
-                ' The # delimiters mark a date literal in Jet/Access SQL. The date text comes from
-                ' converting the picker value with the current culture.
-                cmd.CommandText = "update Page1 set Pg1_PeriodForm = # " & Dtpfrom.Value & " #"
+                ' The # delimiters mark a date literal in Jet/Access SQL, which Jet reads month
+                ' first, so the date is written month first whatever the regional settings.
+                cmd.CommandText = "update Page1 set Pg1_PeriodForm = # " & Dtpfrom.Value.ToString(Globalization.CultureInfo.InvariantCulture) & " #"
             Else
                 ' Unchecking stores Null rather than keeping the last chosen date.
                 cmd.CommandText = "update Page1 set Pg1_PeriodForm = Null "
@@ -425,7 +425,7 @@ Partial Public Class ICFMR_Page1
             End If
 
             If Chkdate2.Checked = True Then
-                cmd.CommandText = "update Page1 set Pg1_DeteCompleted = # " & Dtpdatecmp.Value() & " #"
+                cmd.CommandText = "update Page1 set Pg1_DeteCompleted = # " & Dtpdatecmp.Value().ToString(Globalization.CultureInfo.InvariantCulture) & " #"
             Else
                 cmd.CommandText = "update Page1 set Pg1_DeteCompleted =  Null  "
             End If
@@ -476,6 +476,7 @@ Partial Public Class ICFMR_Page1
     Protected Overrides Sub OnActivated(ByVal e As EventArgs)
         Chkdatefrom.Focus()
         Chkdatefrom.Select()
+        MyBase.OnActivated(e)
     End Sub
 
     Public Overrides ReadOnly Property Focused As Boolean
@@ -488,6 +489,7 @@ Partial Public Class ICFMR_Page1
     Protected Overrides Sub OnEnter(ByVal e As System.EventArgs)
         Chkdatefrom.Focus()
         Chkdatefrom.Select()
+        MyBase.OnEnter(e)
     End Sub
 
     Private Sub ICFMR_Page1_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter

@@ -67,6 +67,22 @@ Public Class Page1Tests
         mPage.Chkdate2.Checked = True
         mPage.Dtpdatecmp.Value = New Date(2025, 9, 16)
         Assert.Equal(New Date(2025, 9, 16), CDate(Sql("select Pg1_DeteCompleted from Page1")))
+
+        ' Checked where the regional settings put the day first, a box saves the picker's date, not
+        ' the date with day and month swapped.
+        Dim objCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            mPage.Dtpfrom.Value = New Date(2024, 2, 3)
+            mPage.Chkdatefrom.Checked = True
+            mPage.Chkdate2.Checked = False
+            mPage.Dtpdatecmp.Value = New Date(2025, 9, 5)
+            mPage.Chkdate2.Checked = True
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = objCulture
+        End Try
+        Assert.Equal(New Date(2024, 2, 3), CDate(Sql("select Pg1_PeriodForm from Page1")))
+        Assert.Equal(New Date(2025, 9, 5), CDate(Sql("select Pg1_DeteCompleted from Page1")))
     End Sub
 
     <Fact>
