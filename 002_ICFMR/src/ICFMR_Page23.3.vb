@@ -201,7 +201,7 @@ Partial Public Class ICFMR_Page23
             strSQLFieldNames = ctrl.Tag
             If TypeOf ctrl Is TextBox AndAlso strSQLFieldNames <> "" AndAlso Not CType(ctrl, TextBox).ReadOnly Then
                 drRows = dsPage23.Tables(0).Select("Pg23_refGroupNo = " & (Val(ctrl.Name.Substring(ctrl.Name.Length - 1)) + 1) & " AND Pg23_RefLineNo = " & Val(strSQLFieldNames.Substring(strSQLFieldNames.IndexOf("#") + 1, 1)))
-                ctrl.Text = If(drRows.Length > 0, Val(drRows(0)(strSQLFieldNames.Substring(0, strSQLFieldNames.IndexOf("#"))) & "").ToString("#,###.##"), "")
+                ctrl.Text = If(drRows.Length > 0, Val(drRows(0)(strSQLFieldNames.Substring(0, strSQLFieldNames.IndexOf("#"))) & "").ToString("#,###.##", Globalization.CultureInfo.InvariantCulture), "")
             End If
         Next
         mBlnPageLoad = blnPageLoad
@@ -264,10 +264,11 @@ Partial Public Class ICFMR_Page23
                             If ds.Tables(0).Rows(0).Item("CountRow") < 1 Then
                                 ' Commas are stripped so thousands separators do not stop Val. Val
                                 ' reads up to the first non-numeric character and gives 0 for
-                                ' empty text, so a blank cell is stored as 0, not NULL.
-                                cmd.CommandText = " INSERT INTO Page23  ( Pg23_refGroupNo ,Pg23_RefLineNo , " & strDBFieldName & ") VALUES (" & lngGroup & "," & lngLine & "," & Val(txtCtrl.Text.Replace(",", "")) & ")"
+                                ' empty text, so a blank cell is stored as 0, not NULL. Str writes the
+                                ' decimals after a period, as the SQL reads them, whatever the regional settings.
+                                cmd.CommandText = " INSERT INTO Page23  ( Pg23_refGroupNo ,Pg23_RefLineNo , " & strDBFieldName & ") VALUES (" & lngGroup & "," & lngLine & "," & Str(Val(txtCtrl.Text.Replace(",", ""))) & ")"
                             Else
-                                cmd.CommandText = " UPDATE Page23 SET " & strDBFieldName & " =  " & Val(txtCtrl.Text.Replace(",", "")) & " WHERE Pg23_refGroupNo = " & lngGroup & " AND Pg23_RefLineNo = " & lngLine
+                                cmd.CommandText = " UPDATE Page23 SET " & strDBFieldName & " =  " & Str(Val(txtCtrl.Text.Replace(",", ""))) & " WHERE Pg23_refGroupNo = " & lngGroup & " AND Pg23_RefLineNo = " & lngLine
                             End If
                             cmd.ExecuteNonQuery()
                         End If

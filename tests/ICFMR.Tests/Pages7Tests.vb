@@ -182,16 +182,23 @@ Public Class Pages7Tests
         Assert.Equal("10", objPage.txtPervInt.Text)
         Assert.Equal("77.79", objPage.txtDirectRateInt.Text)
 
-        ' Left twice where the regional settings part thousands with an apostrophe, 1234 stays 1234.
+        ' Where the regional settings part thousands with a period and decimals with a comma, 1234 left,
+        ' then shown again and left, stays 1234, and a product keeps its cents.
         Dim objCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-CH")
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
         Try
-            TypeAndLeave(objPage.txtPervInt, "1234")
-            Raise(objPage.txtPervInt, "OnLostFocus", EventArgs.Empty)
+            Assert.Empty(Answer(
+                Sub()
+                    TypeAndLeave(objPage.txtPervInt, "1234")
+                    TypeAndLeave(objPage.txtMedInt, "10")
+                    objPage = Show(New ICFMR_Page23(800, 600))
+                    Raise(objPage.txtPervInt, "OnLostFocus", EventArgs.Empty)
+                End Sub))
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = objCulture
         End Try
         Assert.Equal(1234.0, Sql("select Pg23_Intermittent from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 1"))
+        Assert.Equal(777.9, Sql("select Pg23_Intermittent from Page23 where Pg23_refGroupNo = 1 and Pg23_RefLineNo = 4"))
     End Sub
 
     <Fact>
