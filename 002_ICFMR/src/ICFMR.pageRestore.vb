@@ -11,8 +11,7 @@ Public Class ICFMR_pageRestore
     Dim strPath As String
     Dim strCurrentDataFolderName As String
     ''' <summary>
-    ''' Starts at 0 once per form instance, and GetLatestFolder only ever raises it, so a later
-    ''' click keeps the highest number found on any earlier scan.
+    ''' The highest BACKUPn number on the selected drive, found anew by GetLatestFolder on each click.
     ''' </summary>
     Dim intmax As Integer = 0
     Dim strSelectedDrive As String
@@ -33,7 +32,7 @@ Public Class ICFMR_pageRestore
         ' A base directory such as "C:\App\bin\" becomes "C:\App\data\". Otherwise "data\" is
         ' appended to the base directory.
         If System.AppDomain.CurrentDomain.BaseDirectory.IndexOf("bin") > 0 Then
-            strPath = System.AppDomain.CurrentDomain.BaseDirectory.Replace("\bin", "\data")
+            strPath = System.AppDomain.CurrentDomain.BaseDirectory.Replace("\bin\", "\data\")
         Else
             strPath = System.AppDomain.CurrentDomain.BaseDirectory & "data\"
         End If
@@ -61,7 +60,8 @@ Public Class ICFMR_pageRestore
         Dim intDirectoryCount As Integer
 
         intDirectoryCount = 1
-        strSelectedDrive = Cmb_Drive.SelectedItem.ToString()
+        intmax = 0
+        strSelectedDrive = Cmb_Drive.Text
         Try
             strDirectories = System.IO.Directory.GetDirectories(strSelectedDrive)
         Catch Exp As Exception
@@ -127,6 +127,7 @@ Public Class ICFMR_pageRestore
         Dim intReadSize As Integer
         Dim fileoutstream As System.IO.FileStream
         Dim buffer() As Byte
+        Dim blnRestored As Boolean = False
 
         GetLatestFolder()
         ' The flag is cleared so the next click starts without a stale error.
@@ -221,7 +222,10 @@ Public Class ICFMR_pageRestore
                     fileoutstream.Close()
                     File.Copy(strFileName & strUnZippedDataFileName, strFileName & strNameLength, True)
                     File.Delete(strFileName & strUnZippedDataFileName)
+                    blnRestored = True
                 End If
+            Else
+                Throw New Exception("The backup file holds no data to restore.")
             End If
 
             ' A restore can make a provider folder anew: the Cost Reports menu is built again, as
@@ -237,8 +241,11 @@ Public Class ICFMR_pageRestore
             If Not zipin Is Nothing Then
                 zipin.Close()
             End If
+            If Not fileoutstream Is Nothing Then
+                fileoutstream.Close()
+            End If
 
-            If clsCommonFunction.con.State = ConnectionState.Closed And clsCommonFunction.DataFileOpen Then
+            If clsCommonFunction.con.State = ConnectionState.Closed And clsCommonFunction.DataFileOpen And blnRestored Then
                 ' For "P1.zip" this opens data\P1\P1.mdb and makes P1 the current provider.
                 strDataSourcef = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strPath & strRestoreProviderFileName.Replace(".zip", "") & "\" & strRestoreProviderFileName.Replace(".zip", ".mdb")
                 clsCommonFunction.con.ConnectionString = strDataSourcef
@@ -249,6 +256,9 @@ Public Class ICFMR_pageRestore
                 clsCommonFunction.setFacilityDetails()
                 clsCommonFunction.ObjMainForm.Sub_SetTopLabel()
                 clsCommonFunction.Page_ShowGridData()
+            ElseIf clsCommonFunction.con.State = ConnectionState.Closed And clsCommonFunction.DataFileOpen Then
+                ' Cancelled or failed after the close: the report that was open is opened again.
+                clsCommonFunction.con.Open()
             End If
 
         End Try

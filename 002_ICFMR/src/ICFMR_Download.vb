@@ -64,6 +64,8 @@ Public Class ICFMR_Download
                 nSizeRead += nChunkSize
             Loop
         Catch Excpt As Exception
+            objInStream.Close()
+            objOutStream.Close()
             Throw Excpt
         End Try
         objZipOutStream.Finish()
@@ -78,13 +80,14 @@ Public Class ICFMR_Download
         Dim i, j As Integer
         Dim crc As ICSharpCode.SharpZipLib.Checksum.Crc32 = New ICSharpCode.SharpZipLib.Checksum.Crc32()
         Dim s As String()
-        Dim strDriveName As String = Cmb_Drive.SelectedItem.ToString()
+        Dim strDriveName As String = Cmb_Drive.Text
         Dim zStream As ZipOutputStream
         MessageBox.Show("Please insert and ready diskette for this provider in drive" & strDriveName)
 
         Try
             Dim NewDir As String
             j = 1
+            intMax = 0
             s = Directory.GetDirectories(strDriveName)
             For i = 0 To s.Length - 1
                 ' A length over the root's plus 6 keeps both Substring calls in range and leaves at
@@ -99,9 +102,7 @@ Public Class ICFMR_Download
                                 intMax = CInt(s(i).Substring(strDriveName.Length + 6))
                             End If
                         End If
-                        ' intMax is a form field and is never reset, so j never drops below a
-                        ' number already seen while this form is open. j stays 1 when no BACKUP
-                        ' folder is found.
+                        ' j stays 1 when no BACKUP folder is found.
                         j = intMax + 1
                     End If
                 End If
@@ -158,6 +159,11 @@ Public Class ICFMR_Download
 
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString())
+            ' Closing finishes the archive, which fails again on a full diskette.
+            Try
+                If Not zStream Is Nothing Then zStream.Close()
+            Catch
+            End Try
         End Try
 
     End Sub

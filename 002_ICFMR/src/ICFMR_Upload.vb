@@ -60,7 +60,8 @@ Public Class ICFMR_Upload
 
         Dim intDrvCnt As Integer
         Dim intCounter As Integer = 1
-        strSelectedDrive = Cmb_Drive.SelectedItem.ToString
+        intmax = 0
+        strSelectedDrive = Cmb_Drive.Text
 
         Try
             strDirectories = GetDirectories(strSelectedDrive)
@@ -102,6 +103,7 @@ Public Class ICFMR_Upload
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         Dim s As ZipInputStream
+        Dim fs As FileStream
 
 
         GetLatestFolder()
@@ -177,9 +179,7 @@ Public Class ICFMR_Upload
 
                 If fileName <> String.Empty Then
 
-                    Dim fs As FileStream = File.Create(directoryName & fileName)
-
-                    MessageBox.Show("Update completed Successfully.!")
+                    fs = File.Create(directoryName & fileName)
 
 
                     Dim size As Integer = 2049
@@ -193,6 +193,7 @@ Public Class ICFMR_Upload
                         Else
                             fs.Close()
                             s.Close()
+                            MessageBox.Show("Update completed Successfully.!")
                             Exit Sub
                         End If
 
@@ -209,6 +210,9 @@ Public Class ICFMR_Upload
 
             MessageBox.Show(ex.Message.ToString)
 
+        Finally
+            If Not fs Is Nothing Then fs.Close()
+            If Not s Is Nothing Then s.Close()
         End Try
 
     End Sub

@@ -121,26 +121,45 @@ Public Class UtilitiesTests
     End Sub
 
     ''' <summary>
-    ''' Runs the form's button on the given drive root, answering its message boxes with OK.
+    ''' Runs the form's button on the given drive root, added to the drive list and selected or else
+    ''' typed into the box, answering its message boxes with result; the form stays open for another run.
     ''' </summary>
-    Private Shared Function RunOnDrive(ByVal frm As Form, ByVal strRoot As String) As List(Of String)
-        frm.Show()
+    Private Function RunOnDrive(ByVal frm As Form, ByVal strRoot As String, Optional ByVal result As DialogResult = DialogResult.OK, Optional ByVal blnTyped As Boolean = False) As List(Of String)
+        Show(frm)
         Dim cmb As ComboBox = frm.Controls.Find("Cmb_Drive", True)(0)
-        cmb.SelectedIndex = cmb.Items.Add(strRoot)
-        RunOnDrive = Answer(AddressOf CType(frm.Controls.Find("Button1", True)(0), Button).PerformClick)
-        frm.Close()
+        If blnTyped Then
+            ' Typing into the box leaves no item selected.
+            cmb.SelectedIndex = -1
+            cmb.Text = strRoot
+        Else
+            cmb.SelectedIndex = cmb.Items.Add(strRoot)
+        End If
+        Return Answer(AddressOf CType(frm.Controls.Find("Button1", True)(0), Button).PerformClick, result)
     End Function
 
+    ''' <summary>
+    ''' Run again from the same form on a drive typed into the box, after a run cancelled on a drive with
+    ''' a higher BACKUP number, the backup and the restore go by the typed drive's own numbers.
+    ''' </summary>
     <Fact>
     Public Sub BackupThenRestoreBringsTheEarlierValuesBack()
         Dim strFolder As String = OpenNewProvider()
         Dim strRoot As String = NewRoot()
+        Dim strOther As String = NewRoot()
+        Directory.CreateDirectory(strRoot & "BACKUP2")
+        Directory.CreateDirectory(strOther & "BACKUP10")
         clsCommonFunction.ObjMainForm = New ICFMR_Mainpage
         clsCommonFunction.objfrmName = ""
         SetAmount(16, "37", 310)
-        Assert.Equal(" Download completed successfully!", RunOnDrive(New ICFMR_Download, strRoot).Last())
+        Dim frm As Form = New ICFMR_Download
+        RunOnDrive(frm, strOther, DialogResult.Cancel)
+        Dim lstTexts As List(Of String) = RunOnDrive(frm, strRoot, blnTyped:=True)
+        Assert.StartsWith("Creating directory BACKUP3 ", lstTexts(1))
+        Assert.Equal(" Download completed successfully!", lstTexts.Last())
         SetAmount(16, "37", 999)
-        Assert.Equal("Upload Completed Successfully!", RunOnDrive(New ICFMR_pageRestore, strRoot).Last())
+        frm = New ICFMR_pageRestore
+        RunOnDrive(frm, strOther, DialogResult.Cancel)
+        Assert.Equal("Upload Completed Successfully!", RunOnDrive(frm, strRoot, blnTyped:=True).Last())
         Assert.Equal(310.0, Amount(16, "37"))
         Assert.Equal(strFolder, clsCommonFunction.CurrentDataFolderName)
     End Sub
@@ -163,16 +182,20 @@ Public Class UtilitiesTests
     End Sub
 
     ''' <summary>
-    ''' A BACKUPn folder without ICFMR.ID is refused and the report is left as it is.
+    ''' A BACKUPn folder without ICFMR.ID is refused, and one whose backup of another provider can't be
+    ''' read is reported; either way the open report is left as it is, and stays the open one.
     ''' </summary>
     <Fact>
     Public Sub RestoreRefusesAFolderWithoutItsMarker()
         Dim strFolder As String = OpenNewProvider()
         Dim strRoot As String = NewRoot()
         Directory.CreateDirectory(strRoot & "BACKUP1")
-        File.Copy(strTemplate, strRoot & "BACKUP1/" & strFolder & ".zip")
+        File.Copy(strTemplate, strRoot & "BACKUP1/Other_06-30-2006.zip")
         SetAmount(16, "37", 5)
         Assert.StartsWith("This media can not be used for uploading data.", RunOnDrive(New ICFMR_pageRestore, strRoot).Last())
+        File.WriteAllText(strRoot & "BACKUP1/ICFMR.ID", "")
+        Assert.Equal("EOF in header", RunOnDrive(New ICFMR_pageRestore, strRoot).Last())
+        Assert.Equal(strFolder, clsCommonFunction.CurrentDataFolderName)
         Assert.Equal(5.0, Amount(16, "37"))
     End Sub
 
