@@ -28,10 +28,10 @@ Public Class DataGridComboBoxColumn_1
     Private _valueChanging As ComboValueChanged
 
     ' Will be used to prevent the addition of new rows.
-    Public Shared _RowCount As Integer
+    Public _RowCount As Integer
 
     ''' <summary>
-    ''' _RowCount is Shared, so creating any instance resets the baseline for every combo column.
+    ''' Each combo column keeps its own baseline, which creating it resets.
     ''' </summary>
     Public Sub New(ByVal valueChanging As ComboValueChanged)
         _RowCount = -1
@@ -60,12 +60,12 @@ Public Class DataGridComboBoxColumn_1
         ' The first edit after construction records the current row count as the baseline.
         If _RowCount = -1 Then _RowCount = source.Count
 
-        ' If the source has grown since the last edit, its last row is removed and a fresh one is
-        ' added. The count stays the same and becomes the new baseline.
+        ' If the source has grown since the last edit, its last row, the one added, is removed
+        ' again; an edit of that row then ends here. The count left becomes the new baseline.
         If _RowCount < source.Count Then
             ' Bug fix.
             source.RemoveAt(source.Count - 1)
-            source.AddNew()
+            If rowNum >= source.Count Then Exit Sub
         End If
 
         _RowCount = source.Count
@@ -218,6 +218,8 @@ Public Class DataGridEnableTextBoxColumn
     Private mBlnSpaceBefore As Boolean
     Private mIntWidth As Integer
     Dim formatChar As String
+    ' One grey background serves every disabled cell.
+    Private Shared ReadOnly mDisabledBackBrush As New SolidBrush(Color.FromArgb(212, 207, 201))
 
     Public Sub New(ByVal column As Integer)
         _col = column
@@ -257,7 +259,7 @@ Public Class DataGridEnableTextBoxColumn
 
         End If
 
-        Dim formatStr As New StringFormat
+        Dim formatStr As StringFormat
         ' Handlers decide EnableValue and may supply forebrush and textfont, which are used below.
         Dim args As New DataGridEnableEventArgs(rowNum, _col, boolEnable)
         RaiseEvent CheckCellEnabled(Me, args)
@@ -266,7 +268,7 @@ Public Class DataGridEnableTextBoxColumn
         If Not (args.EnableValue) Then
             ' A disabled cell gets an RGB(212,207,201) grey background, and its text uses the
             ' handler's brush or black.
-            backBrush = New SolidBrush(Color.FromArgb(212, 207, 201))
+            backBrush = mDisabledBackBrush
             If Not (args.forebrush Is Nothing) Then
                 foreBrush = args.forebrush
             Else
@@ -304,6 +306,7 @@ Public Class DataGridEnableTextBoxColumn
             formatStr.Alignment = StringAlignment.Far
             'Draw the string maximum length with new bound
             g.DrawString(cellValue.Substring(0, intStrFormatLength), args.textfont, foreBrush, bounds.X, bounds.Y + 2, formatStr)
+            formatStr.Dispose()
 
         Else
             ' Draw the string maximum length with new bound
