@@ -102,10 +102,11 @@ Public Class ICFMR_Page3
     End Sub
 
     ''' <summary>
-    ''' The fields are overwritten on every call, so after Sub_BindData they hold the objects built
-    ''' for Dgleased, the last grid formatted.
+    ''' The fonts and brushes are made once, from the first grid formatted; the three grids share
+    ''' the page's font.
     ''' </summary>
     Private Sub Sub_FormatGrid(ByVal DataGrid1 As System.Windows.Forms.DataGrid)
+        If Not TxtFont Is Nothing Then Exit Sub
         disabledBackBrush = New SolidBrush(Color.FromKnownColor(KnownColor.ActiveBorder))
         disabledTextBrush = New SolidBrush(SystemColors.ActiveBorder)
 
@@ -657,36 +658,37 @@ Public Class ICFMR_Page3
                 updrow.BeginEdit()
                 ' The column being edited takes its text from the editing text box, because the
                 ' grid cell holds the old value until the edit is committed. The other columns are
-                ' read from the grid. A box cleared to "" compares equal to Nothing here, so then
-                ' every column comes from the grid.
-                If StrValueChanged <> Nothing Then
+                ' read from the grid. A box cleared to "" empties its field.
+                Dim objValueChanged As Object = StrValueChanged
+                If StrValueChanged = "" Then objValueChanged = DBNull.Value
+                If Not StrValueChanged Is Nothing Then
                     If DgGrid.Name = Dgown5.Name Or DgGrid.Name = DgChOwn.Name Or DgGrid.Name = Dgleased.Name Then
                         If IntcolNumber = 0 Then
-                            updrow(1) = StrValueChanged
+                            updrow(1) = objValueChanged
                         Else
                             updrow(1) = DgGrid.Item(IntrowNumber, 0)
                         End If
                         If IntcolNumber = 1 Then
-                            updrow(2) = StrValueChanged
+                            updrow(2) = objValueChanged
                         Else
                             updrow(2) = DgGrid.Item(IntrowNumber, 1)
                         End If
                         If IntcolNumber = 2 Then
-                            updrow(3) = StrValueChanged
+                            updrow(3) = objValueChanged
                         Else
                             updrow(3) = DgGrid.Item(IntrowNumber, 2)
                         End If
                     End If
                     If DgGrid.Name = Dgown5.Name Or DgGrid.Name = DgChOwn.Name Then
                         If IntcolNumber = 3 Then
-                            updrow(4) = StrValueChanged
+                            updrow(4) = objValueChanged
                         Else
                             updrow(4) = DgGrid.Item(IntrowNumber, 3)
                         End If
                     End If
                     If DgGrid.Name = Dgown5.Name Then
                         If IntcolNumber = 4 Then
-                            updrow(5) = StrValueChanged
+                            updrow(5) = objValueChanged
                         Else
                             updrow(5) = DgGrid.Item(IntrowNumber, 4)
                         End If
@@ -891,14 +893,14 @@ Public Class ICFMR_Page3
     End Function
 
     ''' <summary>
-    ''' The function returns False by default, so Enter is only recorded and the form still
-    ''' processes the key as usual.
+    ''' Enter is only recorded, and the key then goes on to the base processing as usual.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
         ' trapping enter key pressing 
         If keyData = Keys.Enter Then
             BlnEnterPressed = True
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
     ' Function that gets the required parameters for the sub update function
@@ -1137,9 +1139,8 @@ Public Class ICFMR_Page3
     End Sub
 
     ''' <summary>
-    ''' Leaving from column 0 while on the add row puts a blank row into the bound table. When rows
-    ''' exist, it goes before the last one: with 4 rows it is inserted at index 3, ahead of the
-    ''' existing last row.
+    ''' Leaving from column 0 while on the add row puts a blank row at the end of the bound table,
+    ''' where the add row is.
     ''' </summary>
     Private Sub DgChOwn_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles DgChOwn.Leave
         If DgChOwn.CurrentCell.ColumnNumber = 0 Then
@@ -1151,7 +1152,7 @@ Public Class ICFMR_Page3
                 If DsChOwn_Temp.Tables(0).Rows.Count = 0 Then
                     DsChOwn_Temp.Tables(0).Rows.InsertAt(dr, DsChOwn_Temp.Tables(0).Rows.Count)
                 Else
-                    currowcount = DsChOwn_Temp.Tables(0).Rows.Count - 1
+                    currowcount = DsChOwn_Temp.Tables(0).Rows.Count
                     DsChOwn_Temp.Tables(0).Rows.InsertAt(dr, currowcount)
                 End If
                 DgChOwn.Refresh()

@@ -26,6 +26,25 @@ Public Class Pages7Tests
 
         objPage = Show(New ICFMR_Page3(800, 600))
         Assert.Equal("John Smith", objPage.Dgown5(0, 0))
+        ' A cell cleared, the page then left, is saved empty.
+        TypeIn(objPage.Dgown5, 0, 1, "")
+        objPage.Deactive()
+        Assert.Equal(DBNull.Value, Sql("select Pg3a_Function from Page3a"))
+    End Sub
+
+    ''' <summary>
+    ''' Leaving the change-of-ownership grid from the type column of its new-row line keeps the rows
+    ''' in their places, the places the saves write them to.
+    ''' </summary>
+    <Fact>
+    Public Sub Page3_ChangesStayInPlaceWhenTheGridIsLeftFromItsNewRow()
+        Sql("insert into Page3b values (1, 'Ownership', 'A Corp', 'B Corp', '2006-01-15'), (2, 'Licensure', 'Old', 'New', '2006-03-01')")
+        Dim objPage As ICFMR_Page3 = Show(New ICFMR_Page3(800, 600))
+        objPage.Tbmain.SelectedTab = objPage.Tbchangeinown
+        Application.DoEvents()
+        objPage.DgChOwn.CurrentCell = New DataGridCell(2, 0)
+        Raise(objPage.DgChOwn, "OnLeave", EventArgs.Empty)
+        Assert.Equal("Licensure", objPage.DgChOwn(1, 0).ToString)
     End Sub
 
     <Fact>
