@@ -17,8 +17,8 @@ Public Class ICFMR_Page8
     Private inttotal3 As Double
     Private enterpressed As Integer = 0
     ''' <summary>
-    ''' Row 5's amount as of the last ValuesChanged pass, used to tell a new entry from one already
-    ''' negated.
+    ''' The current row's amount as the cursor came to it or as the last ValuesChanged pass left it,
+    ''' used to tell a new entry from one already negated.
     ''' </summary>
     Private OldCellVal As Integer
     Private blnFirstTime As Boolean = False
@@ -431,6 +431,18 @@ Public Class ICFMR_Page8
 
     End Sub
 
+    ''' <summary>
+    ''' A click that leaves the amount cell runs the pass that Enter runs, before the grid moves
+    ''' (the mouse-down event comes first): the amount is negated on a deduction row and the
+    ''' subtotals are stored, and the save of the cell move then sends the row.
+    ''' </summary>
+    Private Sub DgScheduleC_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DgScheduleC.MouseDown
+        If DgScheduleC.CurrentCell.ColumnNumber = 2 Then
+            DgScheduleC.Select(DgScheduleC.CurrentRowIndex)
+            enterpressed = 1
+            ValuesChanged()
+        End If
+    End Sub
 
     ''' <summary>
     ''' A right-click on row 10 or 31, in the Accounts or amount column, renames that "Other
@@ -704,6 +716,7 @@ Public Class ICFMR_Page8
         If keyData = Keys.Enter Then
             enterpressed = 1
         End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
     Private Sub DgScheduleC_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DgScheduleC.CurrentCellChanged
 
@@ -720,6 +733,7 @@ Public Class ICFMR_Page8
         ' secondTimeFlag is set only while ValuesChanged runs, so a cell change raised during that
         ' pass does not start a save.
         If Not secondTimeFlag Then
+            OldCellVal = If(IsDBNull(DgScheduleC(DgScheduleC.CurrentRowIndex, 2)), 0, CInt(DgScheduleC(DgScheduleC.CurrentRowIndex, 2)))
             cellupdate()
             ' DoEvents runs pending paint and input messages before returning, so other handlers
             ' can fire from inside this call.
@@ -877,9 +891,13 @@ Public Class ICFMR_Page8
                     drrow("Pg8_SrNo") = Me.DgScheduleC.Item(Me.DgScheduleC.CurrentRowIndex, 0)
                     drrow("Pg8_Description") = Me.DgScheduleC.Item(Me.DgScheduleC.CurrentRowIndex, 1)
 
-                    If Me.DgScheduleC.CurrentRowIndex = 5 Or Me.DgScheduleC.CurrentRowIndex = 15 Or Me.DgScheduleC.CurrentRowIndex = 17 Or Me.DgScheduleC.CurrentRowIndex = 19 Then
-                        If drrow("Pg8_BalanceSheetAmt").ToString <> "" Then
-                            String.Format("-" & Me.DgScheduleC.Item(Me.DgScheduleC.CurrentRowIndex, 2))
+                    ' ValuesChanged, which follows when the page is left, negates a changed deduction in
+                    ' the grid; the row stores it as it will be left.
+                    If Me.DgScheduleC.CurrentRowIndex = 5 Or Me.DgScheduleC.CurrentRowIndex = 15 Or Me.DgScheduleC.CurrentRowIndex = 17 Or Me.DgScheduleC.CurrentRowIndex = 19 Or Me.DgScheduleC.CurrentRowIndex = 21 Or Me.DgScheduleC.CurrentRowIndex = 23 Then
+                        If Not IsDBNull(Me.DgScheduleC.Item(Me.DgScheduleC.CurrentRowIndex, 2)) AndAlso (CInt(Me.DgScheduleC.Item(Me.DgScheduleC.CurrentRowIndex, 2)) <> OldCellVal Or CellValChange = True) Then
+                            drrow("Pg8_BalanceSheetAmt") = -1 * CInt(Me.DgScheduleC.Item(Me.DgScheduleC.CurrentRowIndex, 2))
+                        Else
+                            drrow("Pg8_BalanceSheetAmt") = Me.DgScheduleC.Item(Me.DgScheduleC.CurrentRowIndex, 2)
                         End If
                     Else
                         drrow("Pg8_BalanceSheetAmt") = Me.DgScheduleC.Item(Me.DgScheduleC.CurrentRowIndex, 2)
@@ -1099,31 +1117,31 @@ Public Class ICFMR_Page8
         ' Deduction rows are stored already negated, so the subtotals below simply add every row.
         ' A flip happens only when the amount differs from OldCellVal or a digit key was typed
         ' since the last pass.
-        If DgScheduleC.CurrentRowIndex = 5 And (CInt(DgScheduleC(5, 2)) <> OldCellVal Or CellValChange = True) Then
+        If DgScheduleC.CurrentRowIndex = 5 AndAlso (CInt(DgScheduleC(5, 2)) <> OldCellVal Or CellValChange = True) Then
             DgScheduleC(5, 2) = -1 * CInt(DgScheduleC(5, 2))
             CellValChange = False
-        ElseIf DgScheduleC.CurrentRowIndex = 15 And (CInt(DgScheduleC(5, 2)) <> OldCellVal Or CellValChange = True) Then
+        ElseIf DgScheduleC.CurrentRowIndex = 15 AndAlso Not IsDBNull(DgScheduleC(15, 2)) AndAlso (CInt(DgScheduleC(15, 2)) <> OldCellVal Or CellValChange = True) Then
             DgScheduleC(15, 2) = -1 * CInt(DgScheduleC(15, 2))
             CellValChange = False
-        ElseIf DgScheduleC.CurrentRowIndex = 17 And (CInt(DgScheduleC(5, 2)) <> OldCellVal Or CellValChange = True) Then
+        ElseIf DgScheduleC.CurrentRowIndex = 17 AndAlso Not IsDBNull(DgScheduleC(17, 2)) AndAlso (CInt(DgScheduleC(17, 2)) <> OldCellVal Or CellValChange = True) Then
             DgScheduleC(17, 2) = -1 * CInt(DgScheduleC(17, 2))
             CellValChange = False
-        ElseIf DgScheduleC.CurrentRowIndex = 19 And (CInt(DgScheduleC(5, 2)) <> OldCellVal Or CellValChange = True) Then
+        ElseIf DgScheduleC.CurrentRowIndex = 19 AndAlso Not IsDBNull(DgScheduleC(19, 2)) AndAlso (CInt(DgScheduleC(19, 2)) <> OldCellVal Or CellValChange = True) Then
             DgScheduleC(19, 2) = -1 * CInt(DgScheduleC(19, 2))
             CellValChange = False
-        ElseIf DgScheduleC.CurrentRowIndex = 21 And (CInt(DgScheduleC(5, 2)) <> OldCellVal Or CellValChange = True) Then
+        ElseIf DgScheduleC.CurrentRowIndex = 21 AndAlso Not IsDBNull(DgScheduleC(21, 2)) AndAlso (CInt(DgScheduleC(21, 2)) <> OldCellVal Or CellValChange = True) Then
             DgScheduleC(21, 2) = -1 * CInt(DgScheduleC(21, 2))
             CellValChange = False
-        ElseIf DgScheduleC.CurrentRowIndex = 23 And (CInt(DgScheduleC(5, 2)) <> OldCellVal Or CellValChange = True) Then
+        ElseIf DgScheduleC.CurrentRowIndex = 23 AndAlso Not IsDBNull(DgScheduleC(23, 2)) AndAlso (CInt(DgScheduleC(23, 2)) <> OldCellVal Or CellValChange = True) Then
             DgScheduleC(23, 2) = -1 * CInt(DgScheduleC(23, 2))
             CellValChange = False
         Else
             CellValChange = False
         End If
-        ' OldCellVal keeps row 5's amount after any sign flip, so the next pass does not flip it
-        ' back. Example: typing 200 on row 5 stores -200 and OldCellVal becomes -200; pressing
-        ' Enter on row 5 again without typing a digit leaves -200.
-        OldCellVal = IIf(IsDBNull(DgScheduleC(5, 2)), 0, CInt(DgScheduleC(5, 2)))
+        ' OldCellVal keeps the current row's amount after any sign flip, so the next pass does not
+        ' flip it back. Example: typing 200 on row 5 stores -200 and OldCellVal becomes -200;
+        ' pressing Enter on row 5 again without typing a digit leaves -200.
+        OldCellVal = If(IsDBNull(DgScheduleC(DgScheduleC.CurrentRowIndex, 2)), 0, CInt(DgScheduleC(DgScheduleC.CurrentRowIndex, 2)))
         blnSecondTime = True
         secondTimeFlag = True 'prevents from recursively calling the subroutine.
         intCurrentRowIndex = DgScheduleC.CurrentRowIndex

@@ -80,6 +80,40 @@ Public Class Pages7Tests
         objPage.DgScheduleC(5, 2) = DBNull.Value
         Sub_Key(objPage, Keys.Enter)
         Assert.Equal(1000.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 12"))
+        ' Row 15 is a deduction too: an amount put in without a digit key (pasted) is stored negative,
+        ' and Enter on it again keeps it, after Enter on the line below and a change of row 5.
+        objPage.DgScheduleC.CurrentCell = New DataGridCell(15, 2)
+        objPage.DgScheduleC(15, 2) = 700
+        Sub_Key(objPage, Keys.Enter)
+        Assert.Equal(-700.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 16"))
+        Sub_Key(objPage, Keys.Enter)
+        objPage.DgScheduleC(5, 2) = -300
+        objPage.DgScheduleC.CurrentCell = New DataGridCell(15, 2)
+        Sub_Key(objPage, Keys.Enter)
+        Assert.Equal(-700.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 16"))
+        ' A digit typed on row 17 and cleared again leaves it empty.
+        objPage.DgScheduleC.CurrentCell = New DataGridCell(17, 2)
+        Sub_Key(objPage, Keys.D5)
+        objPage.DgScheduleC(17, 2) = DBNull.Value
+        Sub_Key(objPage, Keys.Enter)
+        Assert.Equal(DBNull.Value, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 18"))
+    End Sub
+
+    ''' <summary>
+    ''' A deduction left by a click on another line (row 5) or by leaving the page (row 15) is stored
+    ''' negative, as after Enter.
+    ''' </summary>
+    <Fact>
+    Public Sub Page8_DeductionLeftByAClickOrWithThePageIsStoredNegative()
+        Dim objPage As ICFMR_Page8 = Show(New ICFMR_Page8(800, 600))
+        TypeIn(objPage.DgScheduleC, 5, 2, "200")
+        Dim rcCell As System.Drawing.Rectangle = objPage.DgScheduleC.GetCellBounds(2, 2)
+        Raise(objPage.DgScheduleC, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, rcCell.X + 5, rcCell.Y + 5, 0))
+        TypeIn(objPage.DgScheduleC, 15, 2, "300")
+        objPage.Deactive()
+        Assert.Equal(-200.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 6"))
+        Assert.Equal(-300.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 16"))
+        Assert.Equal(-500.0, Sql("select Pg8_BalanceSheetAmt from Page8 where Pg8_Page8_PK = 34"))
     End Sub
 
     <Fact>
