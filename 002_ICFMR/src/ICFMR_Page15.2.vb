@@ -368,10 +368,7 @@ Partial Public Class ICFMR_Page15
                     If valueChangedmisc.Length = 0 Then
                         dr(3) = 0
                     Else
-                        ' CInt rounds to whole numbers with ties going to the even number, so
-                        ' "12.5" saves as 12 and "13.5" as 14, and text that is not a number
-                        ' throws and is dropped by the Catch.
-                        dr(3) = CInt(valueChangedmisc)
+                        dr(3) = valueChangedmisc
                     End If
                     valueChangedmisc = Nothing
                 End If
@@ -401,6 +398,7 @@ Partial Public Class ICFMR_Page15
             End If
 
         Catch Exp As Exception
+            MsgBox(Exp.Message)
         End Try
     End Sub
     Private Sub getUpdateParamMisc(ByVal grd As DataGrid)

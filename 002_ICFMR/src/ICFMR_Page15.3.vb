@@ -10,11 +10,7 @@ Partial Public Class ICFMR_Page15
     Inherits System.Windows.Forms.Form
     Dim colnumber As Integer
     Dim rownumber As Integer
-    ''' <summary>
-    ''' Each running total is an Integer, so every sum is rounded to a whole number as it is stored;
-    ''' for example, 10 + 2.6 stores 13.
-    ''' </summary>
-    Dim TotExpenses, totAdjustments, totAllowExpenses As Integer
+    Dim TotExpenses, totAdjustments, totAllowExpenses As Double
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
@@ -70,7 +66,7 @@ Partial Public Class ICFMR_Page15
                 ' GetChanges returns Nothing when no row was modified.
                 If ds1 Is Nothing Then Exit Sub
                 If ds1.Tables(0).Rows.Count = 0 Then Exit Sub
-                daData.ContinueUpdateOnError = True
+                daData.ContinueUpdateOnError = False
                 temp = daData.Update(ds1)
                 ds.AcceptChanges()
 
@@ -93,21 +89,23 @@ Partial Public Class ICFMR_Page15
             Dim ds As New DataSet
             Dim dr As DataRow
 
-            ' There is no filter here, so DgMiscPage15 row indexes are matched against every
-            ' Page15 row.
-            daData = New System.Data.OleDb.OleDbDataAdapter("Select Pg15_Page15_PK,Pg15_SrNo,Pg15_Description,Pg15_ExpensePerBooks,Pg15_Adjustments,Pg15_AllowableExpenses from Page15", con)
+            ' The lines above key 18, as in DgMiscPage15, so that its row indexes match.
+            daData = New System.Data.OleDb.OleDbDataAdapter("Select Pg15_Page15_PK,Pg15_SrNo,Pg15_Description,Pg15_ExpensePerBooks,Pg15_Adjustments,Pg15_AllowableExpenses from Page15 where pg15_Page15_pk >18", con)
             daData.Fill(ds)
 
             Dim oleDbCommandBuilder As New System.Data.OleDb.OleDbCommandBuilder(daData)
 
 
-            dr = ds.Tables(0).Rows(DgMiscPage15.CurrentRowIndex - 1)
+            ' The first row has no row above it to copy.
+            If DgMiscPage15.CurrentRowIndex > 0 Then
+                dr = ds.Tables(0).Rows(DgMiscPage15.CurrentRowIndex - 1)
 
-            dr.BeginEdit()
-            dr("Pg15_ExpensePerBooks") = DgMiscPage15.Item(DgMiscPage15.CurrentRowIndex - 1, 2)
-            dr("Pg15_Adjustments") = DgMiscPage15.Item(DgMiscPage15.CurrentRowIndex - 1, 3)
-            dr("Pg15_AllowableExpenses") = DgMiscPage15.Item(DgMiscPage15.CurrentRowIndex - 1, 4)
-            dr.EndEdit()
+                dr.BeginEdit()
+                dr("Pg15_ExpensePerBooks") = DgMiscPage15.Item(DgMiscPage15.CurrentRowIndex - 1, 2)
+                dr("Pg15_Adjustments") = DgMiscPage15.Item(DgMiscPage15.CurrentRowIndex - 1, 3)
+                dr("Pg15_AllowableExpenses") = DgMiscPage15.Item(DgMiscPage15.CurrentRowIndex - 1, 4)
+                dr.EndEdit()
+            End If
 
             dr = ds.Tables(0).Rows(DgMiscPage15.CurrentRowIndex)
 
@@ -155,6 +153,8 @@ Partial Public Class ICFMR_Page15
                     rownumber = DgMiscPage15.CurrentRowIndex
                     colnumber = DgMiscPage15.CurrentCell.ColumnNumber
                 Else
+                    IntrowNumber = rownumber
+                    IntcolNumber = colnumber
                     updateDataBaseMisc(DgMiscPage15, 5, "Select * from Page15 where pg15_Page15_pk >18")
                     rownumber = DgMiscPage15.CurrentRowIndex
                     colnumber = DgMiscPage15.CurrentCell.ColumnNumber

@@ -173,6 +173,26 @@ Public Class Pages7Tests
     End Sub
 
     <Fact>
+    Public Sub Page15_MiscellaneousLinesAreSavedAsTyped()
+        ' Expenses with cents, as Import General Ledger writes them: 31.2 in all.
+        Sql("update Page15 set Pg15_ExpensePerBooks = 10.4 where Pg15_Page15_PK in (19, 20, 21)")
+        Dim objPage As ICFMR_Page15 = Show(New ICFMR_Page15(800, 600))
+        Assert.Equal("31", objPage.TextBox2.Text)
+        ' Line 36a edited to 10.45 is saved so.
+        TypeIn(objPage.DgMiscPage15, 0, 2, "10.45")
+        Assert.Equal(10.45, Sql("select Pg15_ExpensePerBooks from Page15 where Pg15_Page15_PK = 19"))
+        ' After an expense typed on line 31, clicks on misc line 36b's description add no line.
+        TypeIn(objPage.DgPage15, 13, 2, "6")
+        objPage.DgMiscPage15.CurrentCell = New DataGridCell(1, 1)
+        For intI As Integer = 1 To 2
+            Raise(objPage, "DgMiscPage15_MouseUp", objPage.DgMiscPage15, New MouseEventArgs(MouseButtons.Left, 1, 100, 35, 0))
+        Next
+        Assert.Equal(23L, Sql("select count(*) from Page15"))
+        ' A pasted amount that is no number is reported.
+        Assert.NotEmpty(Answer(Sub() TypeIn(objPage.DgMiscPage15, 1, 2, "$10.40")))
+    End Sub
+
+    <Fact>
     Public Sub Page23_FigureIsSavedAndShownAgain()
         Dim objPage As ICFMR_Page23 = Show(New ICFMR_Page23(800, 600))
         objPage.txtPervInt.Text = "10"
