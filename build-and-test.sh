@@ -14,6 +14,6 @@ for run in 1 2 3; do
         tests-out/ICFMR.Tests.dll -parallel none > tests-out/tests.log 2>&1 || status=$?
     cat tests-out/tests.log
     grep -q "Native Crash Reporting" tests-out/tests.log || exit $status
-    echo "Mono aborted the test run in native code (run $run); it is run again."
+    echo "Mono aborted the test run in native code (run $run of 3)."
 done
 exit 1
