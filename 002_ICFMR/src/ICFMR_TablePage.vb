@@ -78,7 +78,7 @@ Public Class ICFMR_TablePage
         Me.Width = objwidth
         Me.Height = objheight
         ' The help file is expected in the application's startup folder.
-        HelpProvider1.HelpNamespace = Application.StartupPath.ToString & "\ICFMRv12.chm"
+        HelpProvider1.HelpNamespace = Application.StartupPath & "\ICFMRv12.chm"
         Me.HelpButton = True
         HelpProvider1.SetHelpNavigator(Me, HelpNavigator.Topic)
 
@@ -132,7 +132,7 @@ Public Class ICFMR_TablePage
             pnlTotals.Visible = mIntSchedulePage > 0
             Sub_ShowTotals()
         Catch ex As Exception
-            MessageBox.Show("Error Occurred in 'Show_GridData' method" & ex.Message.ToString)
+            MessageBox.Show("Error Occurred in 'Show_GridData' method" & ex.Message)
         Finally
             mBlnBusy = False
         End Try
@@ -516,7 +516,7 @@ Public Class ICFMR_TablePage
                 Sub_ShowTotals()
             End If
         Catch ex As Exception
-            MessageBox.Show("Error occurred while saving the page " & ex.Message.ToString)
+            MessageBox.Show("Error occurred while saving the page " & ex.Message)
         Finally
             mBlnBusy = False
         End Try

@@ -77,7 +77,7 @@ Public Class Page23ReportRunner
             adapter.Fill(reportDataset)
             blnSuccess = True
         Catch ex As Exception
-            MsgBox("ERROR Page23ReportRunner::FillReport Could not fill report - " & ex.Message.ToString)
+            MsgBox("ERROR Page23ReportRunner::FillReport Could not fill report - " & ex.Message)
         End Try
 
         Return blnSuccess
