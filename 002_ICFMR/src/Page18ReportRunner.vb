@@ -79,10 +79,10 @@ Public Class Page18ReportRunner
 
     ' This procedure is used for loading crystal reports fields.
     Private Sub MainReportLoadFields(ByVal report As ReportDocument)
-        Dim textObject1 As TextObject
-        textObject1 = CType(report.ReportDefinition.ReportObjects("txtFooter"), TextObject)
+        Dim txtFooter As TextObject
+        txtFooter = CType(report.ReportDefinition.ReportObjects("txtFooter"), TextObject)
         ' The footer is product name, create date, "Page 18" and the print time from Now.
-        textObject1.Text = clsCommonFunction.ProductName & " " & clsCommonFunction.StrCreateDate & _
+        txtFooter.Text = clsCommonFunction.ProductName & " " & clsCommonFunction.StrCreateDate & _
                    "                                                                     Page 18                                                                    Printed: " & Now
     End Sub
 
@@ -93,7 +93,7 @@ Public Class Page18ReportRunner
         ' Create a new report.
         Dim report As ReportDocument = New ICFMRReports.ICFMR_Rpt_Page18All()
         Dim subreport As SubreportObject
-        Dim textObject1 As TextObject
+        Dim txtFooter As TextObject
         Dim dataset As DataSet
         Dim command As OleDbCommand = New OleDbCommand
         Dim dataAdapter As OleDbDataAdapter = New OleDbDataAdapter
@@ -118,10 +118,10 @@ Public Class Page18ReportRunner
             subreport = CType(report.ReportDefinition.ReportObjects("ICFMR_Rpt_Page18"), SubreportObject)
             Dim subreportDocument As ReportDocument = report.OpenSubreport(subreport.SubreportName)
             LoadFields(subreportDocument)
-            textObject1 = CType(subreportDocument.ReportDefinition.ReportObjects("txtFooter"), TextObject)
+            txtFooter = CType(subreportDocument.ReportDefinition.ReportObjects("txtFooter"), TextObject)
             ' This blanks whatever LoadFields put in the subreport footer, leaving only the main
             ' footer.
-            textObject1.Text = ""
+            txtFooter.Text = ""
             ' Fill the report with the values of dataset.
             subreportDocument.SetDataSource(dataset)
         End If
