@@ -14,12 +14,9 @@ Partial Public Class ICFMR_Mainpage
         Dim objFrmMsgBox As New Form1
 
         Dim VbResult As System.Windows.Forms.DialogResult
-        Dim istrlen As Integer
 
         Dim strdbname As String
-        Dim rspath As String
-        Dim strdirectoryname As String
-        Dim ipathlen, k As Integer
+        Dim k As Integer
 
         strdbpath = ""
         VbResult = New System.Windows.Forms.DialogResult
@@ -96,7 +93,6 @@ Partial Public Class ICFMR_Mainpage
                 Dim objDataSet1 As DataSet
                 Dim objCmd As OleDb.OleDbCommand
                 Dim ObjAdp As OleDb.OleDbDataAdapter
-                Dim strselect As String
 
                 objDataSet1 = New DataSet()
                 ObjAdp = New OleDb.OleDbDataAdapter()
@@ -137,7 +133,6 @@ Partial Public Class ICFMR_Mainpage
                 If InStr(strfoldername, "Data", CompareMethod.Text) > 0 Then
                     Dim farrsplit1() As String
                     Dim strdirectoryname1 As String
-                    Dim strno As String
                     farrsplit1 = strfoldername.Split(System.IO.Path.DirectorySeparatorChar)
                     strdirectoryname1 = farrsplit1(3)
                     If farrsplit1(2) = "Data" And farrsplit1(3) = strdirectoryname1 And farrsplit1(4) = "AccessDB.mdb" Then

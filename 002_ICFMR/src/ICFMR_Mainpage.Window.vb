@@ -568,7 +568,6 @@ Partial Public Class ICFMR_Mainpage
     End Sub
 
     Private Sub MenuItem15_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem15.Click
-        Dim about As New AboutDialog
         ' ShowDialog blocks the main window until the about box is closed.
         AboutDialog.ShowDialog()
     End Sub
