@@ -1,8 +1,6 @@
 Imports CrystalDecisions.CrystalReports.Engine
 Imports System
 Imports System.Windows.Forms
-Imports ICFMR.clsExistingProject
-Imports ICFMRReports.clsSIREPRReports
 Partial Public Class ICFMR_Mainpage
     Inherits System.Windows.Forms.Form
     ''' <summary>
