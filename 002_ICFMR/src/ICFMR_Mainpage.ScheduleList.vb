@@ -351,10 +351,10 @@ Partial Public Class ICFMR_Mainpage
             Dim pt As New System.Drawing.Point
             pt = setlocation()
             objPage.Location = pt
-            obj1 = objPage
+            objShownPage = objPage
             clsCommonFunction.objPage25 = objPage
-            ' obj1 is declared As Object, so this show call is late-bound.
-            obj1.show()
+            ' objShownPage is declared As Object, so this show call is late-bound.
+            objShownPage.show()
             clsCommonFunction.ObjMainForm.focus()
         End If
     End Sub
@@ -394,7 +394,7 @@ Partial Public Class ICFMR_Mainpage
             Dim pt1 As New System.Drawing.Point
             pt1 = setlocation()
             objPage.Location = pt1
-            obj1 = objPage
+            objShownPage = objPage
             objPage.Show()
             Lblmain.Text = "   Reports"
         Catch ex As Exception

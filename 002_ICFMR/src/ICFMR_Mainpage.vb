@@ -10,7 +10,7 @@ Partial Public Class ICFMR_Mainpage
 	''' are resolved only at run time, and a wrong name fails when the line executes, not at compile
 	''' time.
 	''' </summary>
-	Private obj1 As Object
+	Private objShownPage As Object
 	Private strdbpath As String
 	Private iPanelControlsHeight As Integer
 	''' <summary>
