@@ -19,7 +19,6 @@ Partial Public Class ICFMR_Mainpage
         Dim k As Integer
 
         strdbpath = ""
-        VbResult = New System.Windows.Forms.DialogResult
 
         ' Example: a base directory "C:\App\bin\" becomes "C:\App\Data". Without "bin" past the
         ' first character, "C:\App\" becomes "C:\App\Data". Either way there is no trailing
@@ -182,8 +181,7 @@ Partial Public Class ICFMR_Mainpage
     End Sub
 
     Private Sub Mnuimp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnuimp.Click
-        Dim objPage As ICFMR_ImpotGLPage = Nothing
-        objPage = New ICFMR_ImpotGLPage()
+        Dim objPage As New ICFMR_ImpotGLPage()
         ' ShowDialog blocks the main form until the import page closes.
         objPage.ShowDialog()
         objPage.Dispose()
@@ -510,8 +508,7 @@ Partial Public Class ICFMR_Mainpage
         If Not clsCommonFunction.objfrm Is Nothing Then
             clsCommonFunction.objfrm.close()
         End If
-        Dim obj As ICFMR_BringForward = Nothing
-        obj = New ICFMR_BringForward
+        Dim obj As New ICFMR_BringForward
         clsCommonFunction.objfrm = obj
         obj.Show()
     End Sub
@@ -521,8 +518,7 @@ Partial Public Class ICFMR_Mainpage
         If Not clsCommonFunction.objfrm Is Nothing Then
             clsCommonFunction.objfrm.close()
         End If
-        Dim obj As ICFMR_EmptyEntries = Nothing
-        obj = New ICFMR_EmptyEntries
+        Dim obj As New ICFMR_EmptyEntries
         clsCommonFunction.objfrm = obj
         obj.Show()
     End Sub

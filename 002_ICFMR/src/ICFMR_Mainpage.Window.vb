@@ -26,7 +26,6 @@ Partial Public Class ICFMR_Mainpage
             ' setheight, setwidth and setlocation return at that moment.
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             ' Location is set before the size. A page that is Nothing is skipped, so closed pages
             ' never cause a failure here.
@@ -38,7 +37,6 @@ Partial Public Class ICFMR_Mainpage
         If Not clsCommonFunction.objPage2 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             clsCommonFunction.objPage2.Location = NewLocation
             clsCommonFunction.objPage2.Height = newheight
@@ -50,7 +48,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage3 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage3.Location = NewLocation
             objPage3.Height = newheight
@@ -63,7 +60,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage4 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage4.Location = NewLocation
             objPage4.Height = newheight
@@ -75,7 +71,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage5 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage5.Location = NewLocation
             objPage5.Height = newheight
@@ -87,7 +82,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage6 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage6.Location = NewLocation
             objPage6.Height = newheight
@@ -99,7 +93,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage7 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage7.Location = NewLocation
             objPage7.Height = newheight
@@ -111,7 +104,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage8 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage8.Location = NewLocation
             objPage8.Height = newheight
@@ -123,7 +115,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage9 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage9.Location = NewLocation
             objPage9.Height = newheight
@@ -135,7 +126,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage10 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage10.Location = NewLocation
             objPage10.Height = newheight
@@ -147,7 +137,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage11 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage11.Location = NewLocation
             objPage11.Height = newheight
@@ -159,7 +148,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage12 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage12.Location = NewLocation
             objPage12.Height = newheight
@@ -171,7 +159,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage13 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage13.Location = NewLocation
             objPage13.Height = newheight
@@ -183,7 +170,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage14 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage14.Location = NewLocation
             objPage14.Height = newheight
@@ -195,7 +181,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage15 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage15.Location = NewLocation
             objPage15.Height = newheight
@@ -206,7 +191,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage16 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage16.Location = NewLocation
             objPage16.Height = newheight
@@ -218,7 +202,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage17 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage17.Location = NewLocation
             objPage17.Height = newheight
@@ -232,7 +215,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage18a Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage18a.Location = NewLocation
             objPage18a.Height = newheight
@@ -242,7 +224,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage18b Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage18b.Location = NewLocation
             objPage18b.Height = newheight
@@ -252,7 +233,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage19 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage19.Location = NewLocation
             objPage19.Height = newheight
@@ -264,7 +244,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage20 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage20.Location = NewLocation
             objPage20.Height = newheight
@@ -277,7 +256,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage21 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage21.Location = NewLocation
             objPage21.Height = newheight
@@ -289,7 +267,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage22 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage22.Location = NewLocation
             objPage22.Height = newheight
@@ -301,7 +278,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage23 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage23.Location = NewLocation
             objPage23.Height = newheight
@@ -311,7 +287,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage24 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage24.Location = NewLocation
             objPage24.Height = newheight
@@ -323,7 +298,6 @@ Partial Public Class ICFMR_Mainpage
         If Not objPage25 Is Nothing Then
             newheight = setheight()
             newwidth = setwidth()
-            NewLocation = New Point
             NewLocation = setlocation()
             objPage25.Location = NewLocation
             objPage25.Height = newheight
