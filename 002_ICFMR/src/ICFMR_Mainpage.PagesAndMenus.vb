@@ -15,7 +15,7 @@ Partial Public Class ICFMR_Mainpage
         clsCommonFunction.DataFileOpen = False
         clsCommonFunction.con.ConnectionString = ConnStringBlank()
         clsCommonFunction.CurrentDataSelected = "Data"
-        HelpProvider1.HelpNamespace = Application.StartupPath.ToString & "\ICFMRv12.chm"
+        HelpProvider1.HelpNamespace = Application.StartupPath & "\ICFMRv12.chm"
         Sub_FormReportsMenu()
         Sub_SetTopLabel()
         iPanelControlsHeight = 0
@@ -140,7 +140,7 @@ Partial Public Class ICFMR_Mainpage
             End If
             clsCommonFunction.ObjMainForm.focus()
         Catch ex As Exception
-            MessageBox.Show("Error Occurred while displaying " & strCaption.Trim() & " " & ex.Message.ToString())
+            MessageBox.Show("Error Occurred while displaying " & strCaption.Trim() & " " & ex.Message)
         End Try
     End Sub
 

@@ -54,19 +54,19 @@ Partial Public Class ICFMR_Mainpage
 
             ' Picking a file directly inside the Data directory makes the second-to-last segment
             ' "Data", which gives "DATA.MDB".
-            If strdbname.ToString.ToUpper = ("DATA.MDB") Then
+            If strdbname.ToUpper = ("DATA.MDB") Then
                 MsgBox("Switching to 'DATA' directory is prohibited." + vbCrLf + "Please try again.", MsgBoxStyle.Critical, "Error")
 
             Else
 
                 'Error Check whether the Selected Folder is proper
-                strdirectoryarr = System.IO.Directory.GetDirectories(diaopenfile.InitialDirectory.ToString())
+                strdirectoryarr = System.IO.Directory.GetDirectories(diaopenfile.InitialDirectory)
                 Dim fDirectoryExists As Boolean = False
                 For k = 0 To strdirectoryarr.Length - 1
                     ' The picked folder must be a direct subfolder of the starting Data directory.
                     ' Both sides are upper-cased, so case does not matter. A folder reached by
                     ' browsing elsewhere fails here.
-                    If strdirectoryarr(k).ToString.ToUpper & (".MDB") = diaopenfile.InitialDirectory.ToString.ToUpper & System.IO.Path.DirectorySeparatorChar & strdbname.ToString.ToUpper Then
+                    If strdirectoryarr(k).ToUpper & (".MDB") = diaopenfile.InitialDirectory.ToUpper & System.IO.Path.DirectorySeparatorChar & strdbname.ToUpper Then
                         fDirectoryExists = True
                     End If
                 Next
@@ -396,7 +396,7 @@ Partial Public Class ICFMR_Mainpage
             objPage.Show()
             Lblmain.Text = "   Reports"
         Catch ex As Exception
-            MessageBox.Show("Error Occurred while displaying Print Page " + ex.Message.ToString())
+            MessageBox.Show("Error Occurred while displaying Print Page " + ex.Message)
         End Try
     End Sub
 
@@ -499,7 +499,7 @@ Partial Public Class ICFMR_Mainpage
     Private Sub lblclick(ByVal ctrl As Control)
         lblchangecolor()
         ctrl.BackColor = Color.WhiteSmoke
-        lblname = ctrl.Name.ToString()
+        lblname = ctrl.Name
     End Sub
 
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
@@ -557,7 +557,7 @@ Partial Public Class ICFMR_Mainpage
         Catch ex As Exception
             ' The second argument of MessageBox.Show is the caption, so the exception text appears
             ' in the title bar.
-            MessageBox.Show("Error Occurred", ex.Message.ToString())
+            MessageBox.Show("Error Occurred", ex.Message)
 
         End Try
     End Sub
@@ -601,7 +601,7 @@ Partial Public Class ICFMR_Mainpage
                 clsCommonFunction.ObjMainForm.focus()
             End If
         Catch ex As Exception
-            MessageBox.Show("Error Occurred while displaying Page 11", ex.Message.ToString())
+            MessageBox.Show("Error Occurred while displaying Page 11", ex.Message)
 
         End Try
     End Sub
@@ -639,7 +639,7 @@ Partial Public Class ICFMR_Mainpage
                 clsCommonFunction.ObjMainForm.focus()
             End If
         Catch ex As Exception
-            MessageBox.Show("Error Occurred while displaying Page-12", ex.Message.ToString())
+            MessageBox.Show("Error Occurred while displaying Page-12", ex.Message)
 
         End Try
     End Sub
@@ -678,7 +678,7 @@ Partial Public Class ICFMR_Mainpage
                 clsCommonFunction.ObjMainForm.focus()
             End If
         Catch ex As Exception
-            MessageBox.Show("Error Occurred while displaying Page 14", ex.Message.ToString())
+            MessageBox.Show("Error Occurred while displaying Page 14", ex.Message)
 
         End Try
     End Sub

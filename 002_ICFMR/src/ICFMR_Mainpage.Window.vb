@@ -467,7 +467,7 @@ Partial Public Class ICFMR_Mainpage
         Catch ex
             ' Any failure, including one from the focus call, is rethrown as a new Exception. Its
             ' message carries the original message text.
-            Throw (New Exception("Error occurred while calling Page_ShowGridData" + ex.Message.ToString))
+            Throw (New Exception("Error occurred while calling Page_ShowGridData" + ex.Message))
         End Try
 
 
