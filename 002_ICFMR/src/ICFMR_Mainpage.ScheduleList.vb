@@ -245,7 +245,6 @@ Partial Public Class ICFMR_Mainpage
         ' The counter must start from zero, or the fit test in adjustpositionFromBottom would stop
         ' too early.
         iPanelControlsHeight = 0
-        IsContainerFull = False
         AdjustPanelControlBottomToTop()
     End Sub
     Private Sub AdjustPanelControlBottomToTop()

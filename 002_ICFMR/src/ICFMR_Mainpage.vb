@@ -3,8 +3,6 @@ Option Explicit On
 Imports CrystalDecisions.CrystalReports.Engine
 Partial Public Class ICFMR_Mainpage
     Inherits System.Windows.Forms.Form
-	Private objPage1 As ICFMR_Page1
-	Private objPage2 As ICFMR_Page2
 	''' <summary>
 	''' Declared As Object with Option Strict Off, so calls through it are late bound: member names
 	''' are resolved only at run time, and a wrong name fails when the line executes, not at compile
@@ -18,14 +16,12 @@ Partial Public Class ICFMR_Mainpage
 	''' instead of sharing it.
 	''' </summary>
 	Private pt As New System.Drawing.Point
-	Private IsContainerFull As Boolean = False
 	Private lblname As String
     ''' <summary>
     ''' Assigning a new object to a WithEvents field detaches its Handles-bound handlers from the
     ''' old object and attaches them to the new one.
     ''' </summary>
     Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
-    Private visitpage1forfirsttime As Integer = 0
 #Region " Windows Form Designer generated code "
 	''' <summary>
 	''' InitializeComponent must run before any control field is touched; until then every
