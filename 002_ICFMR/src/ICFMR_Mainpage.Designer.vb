@@ -275,7 +275,7 @@ Partial Public Class ICFMR_Mainpage
         '
         'ImageList
         '
-        ' Blank placeholder image: the toolbar's art is missing.
+        ' Every toolbar button shows this one blank image.
         Me.ImageList.ImageSize = New System.Drawing.Size(16, 16)
         Me.ImageList.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList.Images.Add(New System.Drawing.Bitmap(16, 16))
