@@ -14,15 +14,11 @@ Partial Public Class ICFMR_Mainpage
         Dim objFrmMsgBox As New Form1
 
         Dim VbResult As System.Windows.Forms.DialogResult
-        Dim istrlen As Integer
 
         Dim strdbname As String
-        Dim rspath As String
-        Dim strdirectoryname As String
-        Dim ipathlen, k As Integer
+        Dim k As Integer
 
         strdbpath = ""
-        VbResult = New System.Windows.Forms.DialogResult
 
         ' Example: a base directory "C:\App\bin\" becomes "C:\App\Data". Without "bin" past the
         ' first character, "C:\App\" becomes "C:\App\Data". Either way there is no trailing
@@ -58,19 +54,19 @@ Partial Public Class ICFMR_Mainpage
 
             ' Picking a file directly inside the Data directory makes the second-to-last segment
             ' "Data", which gives "DATA.MDB".
-            If strdbname.ToString.ToUpper = ("DATA.MDB") Then
+            If strdbname.ToUpper = ("DATA.MDB") Then
                 MsgBox("Switching to 'DATA' directory is prohibited." + vbCrLf + "Please try again.", MsgBoxStyle.Critical, "Error")
 
             Else
 
                 'Error Check whether the Selected Folder is proper
-                strdirectoryarr = System.IO.Directory.GetDirectories(diaopenfile.InitialDirectory.ToString())
+                strdirectoryarr = System.IO.Directory.GetDirectories(diaopenfile.InitialDirectory)
                 Dim fDirectoryExists As Boolean = False
                 For k = 0 To strdirectoryarr.Length - 1
                     ' The picked folder must be a direct subfolder of the starting Data directory.
                     ' Both sides are upper-cased, so case does not matter. A folder reached by
                     ' browsing elsewhere fails here.
-                    If strdirectoryarr(k).ToString.ToUpper & (".MDB") = diaopenfile.InitialDirectory.ToString.ToUpper & System.IO.Path.DirectorySeparatorChar & strdbname.ToString.ToUpper Then
+                    If strdirectoryarr(k).ToUpper & (".MDB") = diaopenfile.InitialDirectory.ToUpper & System.IO.Path.DirectorySeparatorChar & strdbname.ToUpper Then
                         fDirectoryExists = True
                     End If
                 Next
@@ -96,7 +92,6 @@ Partial Public Class ICFMR_Mainpage
                 Dim objDataSet1 As DataSet
                 Dim objCmd As OleDb.OleDbCommand
                 Dim ObjAdp As OleDb.OleDbDataAdapter
-                Dim strselect As String
 
                 objDataSet1 = New DataSet()
                 ObjAdp = New OleDb.OleDbDataAdapter()
@@ -137,7 +132,6 @@ Partial Public Class ICFMR_Mainpage
                 If InStr(strfoldername, "Data", CompareMethod.Text) > 0 Then
                     Dim farrsplit1() As String
                     Dim strdirectoryname1 As String
-                    Dim strno As String
                     farrsplit1 = strfoldername.Split(System.IO.Path.DirectorySeparatorChar)
                     strdirectoryname1 = farrsplit1(3)
                     If farrsplit1(2) = "Data" And farrsplit1(3) = strdirectoryname1 And farrsplit1(4) = "AccessDB.mdb" Then
@@ -187,8 +181,7 @@ Partial Public Class ICFMR_Mainpage
     End Sub
 
     Private Sub Mnuimp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnuimp.Click
-        Dim objPage As ICFMR_ImpotGLPage = Nothing
-        objPage = New ICFMR_ImpotGLPage()
+        Dim objPage As New ICFMR_ImpotGLPage()
         ' ShowDialog blocks the main form until the import page closes.
         objPage.ShowDialog()
         objPage.Dispose()
@@ -252,7 +245,6 @@ Partial Public Class ICFMR_Mainpage
         ' The counter must start from zero, or the fit test in adjustpositionFromBottom would stop
         ' too early.
         iPanelControlsHeight = 0
-        IsContainerFull = False
         AdjustPanelControlBottomToTop()
     End Sub
     Private Sub AdjustPanelControlBottomToTop()
@@ -356,10 +348,10 @@ Partial Public Class ICFMR_Mainpage
             Dim pt As New System.Drawing.Point
             pt = setlocation()
             objPage.Location = pt
-            obj1 = objPage
+            objShownPage = objPage
             clsCommonFunction.objPage25 = objPage
-            ' obj1 is declared As Object, so this show call is late-bound.
-            obj1.show()
+            ' objShownPage is declared As Object, so this show call is late-bound.
+            objShownPage.show()
             clsCommonFunction.ObjMainForm.focus()
         End If
     End Sub
@@ -399,11 +391,11 @@ Partial Public Class ICFMR_Mainpage
             Dim pt1 As New System.Drawing.Point
             pt1 = setlocation()
             objPage.Location = pt1
-            obj1 = objPage
+            objShownPage = objPage
             objPage.Show()
             Lblmain.Text = "   Reports"
         Catch ex As Exception
-            MessageBox.Show("Error Occurred while displaying Print Page " + ex.Message.ToString())
+            MessageBox.Show("Error Occurred while displaying Print Page " + ex.Message)
         End Try
     End Sub
 
@@ -506,7 +498,7 @@ Partial Public Class ICFMR_Mainpage
     Private Sub lblclick(ByVal ctrl As Control)
         lblchangecolor()
         ctrl.BackColor = Color.WhiteSmoke
-        lblname = ctrl.Name.ToString()
+        lblname = ctrl.Name
     End Sub
 
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
@@ -515,8 +507,7 @@ Partial Public Class ICFMR_Mainpage
         If Not clsCommonFunction.objfrm Is Nothing Then
             clsCommonFunction.objfrm.close()
         End If
-        Dim obj As ICFMR_BringForward = Nothing
-        obj = New ICFMR_BringForward
+        Dim obj As New ICFMR_BringForward
         clsCommonFunction.objfrm = obj
         obj.Show()
     End Sub
@@ -526,8 +517,7 @@ Partial Public Class ICFMR_Mainpage
         If Not clsCommonFunction.objfrm Is Nothing Then
             clsCommonFunction.objfrm.close()
         End If
-        Dim obj As ICFMR_EmptyEntries = Nothing
-        obj = New ICFMR_EmptyEntries
+        Dim obj As New ICFMR_EmptyEntries
         clsCommonFunction.objfrm = obj
         obj.Show()
     End Sub
@@ -566,7 +556,7 @@ Partial Public Class ICFMR_Mainpage
         Catch ex As Exception
             ' The second argument of MessageBox.Show is the caption, so the exception text appears
             ' in the title bar.
-            MessageBox.Show("Error Occurred", ex.Message.ToString())
+            MessageBox.Show("Error Occurred", ex.Message)
 
         End Try
     End Sub
@@ -610,7 +600,7 @@ Partial Public Class ICFMR_Mainpage
                 clsCommonFunction.ObjMainForm.focus()
             End If
         Catch ex As Exception
-            MessageBox.Show("Error Occurred while displaying Page 11", ex.Message.ToString())
+            MessageBox.Show("Error Occurred while displaying Page 11", ex.Message)
 
         End Try
     End Sub
@@ -648,7 +638,7 @@ Partial Public Class ICFMR_Mainpage
                 clsCommonFunction.ObjMainForm.focus()
             End If
         Catch ex As Exception
-            MessageBox.Show("Error Occurred while displaying Page-12", ex.Message.ToString())
+            MessageBox.Show("Error Occurred while displaying Page-12", ex.Message)
 
         End Try
     End Sub
@@ -687,7 +677,7 @@ Partial Public Class ICFMR_Mainpage
                 clsCommonFunction.ObjMainForm.focus()
             End If
         Catch ex As Exception
-            MessageBox.Show("Error Occurred while displaying Page 14", ex.Message.ToString())
+            MessageBox.Show("Error Occurred while displaying Page 14", ex.Message)
 
         End Try
     End Sub
