@@ -65,7 +65,7 @@ Public Class ICFMR_Page6
     ''' they stay disabled as the designer left them. Errors are shown in a message box, not
     ''' rethrown.
     ''' </summary>
-    Public Function Show_FormData()
+    Public Sub Show_FormData()
         Try
             If clsCommonFunction.DataFileOpen = True Then
                 Call Sub_DataEnabled()
@@ -75,7 +75,7 @@ Public Class ICFMR_Page6
         Catch ex As Exception
             MessageBox.Show("Error Occurred in 'Show_FormData' method" & ex.Message.ToString)
         End Try
-    End Function
+    End Sub
     Private Sub Sub_FillData()
         Dim i As Integer
         ' ds is a field reused by every load. Clearing its tables makes Tables(0) hold only this
