@@ -82,7 +82,7 @@ Partial Public Class ICFMR_Page1
         Try
             ExecutePage1Update("update Page1 set " & strColumn & " = ?", objValue)
         Catch ex As Exception
-            MsgBox("error in update" + ex.Message.ToString)
+            MsgBox("error in update" + ex.Message)
         End Try
     End Sub
 
@@ -141,7 +141,7 @@ Partial Public Class ICFMR_Page1
                 txtToDate.Visible = IsDBNull(dr("Pg1_PeriodTo"))
             End If
         Catch ex As Exception
-            MessageBox.Show("Error Occurred in 'dataselected' method" & ex.Message.ToString)
+            MessageBox.Show("Error Occurred in 'dataselected' method" & ex.Message)
         End Try
         mBlnLoadData = False
     End Sub
@@ -160,7 +160,7 @@ Partial Public Class ICFMR_Page1
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -175,7 +175,7 @@ Partial Public Class ICFMR_Page1
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
 
         End Try
     End Sub
@@ -200,7 +200,7 @@ Partial Public Class ICFMR_Page1
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
 
         End Try
     End Sub
@@ -342,7 +342,7 @@ Partial Public Class ICFMR_Page1
                 ExecutePage1Update("update Page1 set Pg1_FacilityName = ?", Trim(Txtfacilityname.Text))
             End If
         Catch ex As Exception
-            MsgBox("error in update" + ex.Message.ToString)
+            MsgBox("error in update" + ex.Message)
         End Try
     End Sub
 
@@ -353,7 +353,7 @@ Partial Public Class ICFMR_Page1
                 ExecutePage1Update("update Page1 set " & sender.Tag & " = ?", Trim(sender.Text))
             End If
         Catch ex As Exception
-            MsgBox("error in update" + ex.Message.ToString)
+            MsgBox("error in update" + ex.Message)
         End Try
     End Sub
 
@@ -373,7 +373,7 @@ Partial Public Class ICFMR_Page1
                 ExecutePage1Update("update Page1 set " & sender.Tag & " = ?", Trim(sender.Text))
             End If
         Catch ex As Exception
-            MsgBox("error in update" + ex.Message.ToString)
+            MsgBox("error in update" + ex.Message)
         End Try
     End Sub
 

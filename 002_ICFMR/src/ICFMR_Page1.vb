@@ -41,7 +41,7 @@ Partial Public Class ICFMR_Page1
     Private Sub ICFMR_Page1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Width = objwidth
         Me.Height = objheight
-        HelpProvider1.HelpNamespace = Application.StartupPath.ToString + "\ICFMRv12.chm"
+        HelpProvider1.HelpNamespace = Application.StartupPath + "\ICFMRv12.chm"
         Me.HelpButton = True
         HelpProvider1.SetHelpNavigator(Me, HelpNavigator.Topic)
     End Sub

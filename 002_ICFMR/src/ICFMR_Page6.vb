@@ -54,7 +54,7 @@ Public Class ICFMR_Page6
         Me.Height = objheight
         txtNoVehiclesOwnedLeased.Select()
         ' The help file is looked up beside the executable.
-        HelpProvider1.HelpNamespace = Application.StartupPath.ToString + "\ICFMRv12.chm"
+        HelpProvider1.HelpNamespace = Application.StartupPath + "\ICFMRv12.chm"
         Me.HelpButton = True
         HelpProvider1.SetHelpNavigator(Me, HelpNavigator.Topic)
 
@@ -73,7 +73,7 @@ Public Class ICFMR_Page6
                 txtNoVehiclesOwnedLeased.Select()
             End If
         Catch ex As Exception
-            MessageBox.Show("Error Occurred in 'Show_FormData' method" & ex.Message.ToString)
+            MessageBox.Show("Error Occurred in 'Show_FormData' method" & ex.Message)
         End Try
     End Sub
     Private Sub Sub_FillData()
@@ -547,7 +547,7 @@ Public Class ICFMR_Page6
     Private Function Func_GetVal(ByVal StrValue As String, ByVal StrFormat As String) As String
         Dim StrText As String
         Dim doubleVal As Double
-        doubleVal = Val(StrValue.ToString)
+        doubleVal = Val(StrValue)
         StrText = doubleVal.ToString(StrFormat)
         Return (StrText)
 
@@ -769,21 +769,21 @@ Public Class ICFMR_Page6
         Try
             txtAmtFirstMort.Focus()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub txtSecDt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSecDt.LostFocus
         Try
             txtAmtSecMort.Focus()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub txtThirdDt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtThirdDt.LostFocus
         Try
             txtAmtThirdMort.Focus()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
