@@ -17,7 +17,7 @@ Partial Public Class ICFMR_Page1
     ''' focus stays in the box.
     ''' </summary>
     Private Sub Txtzip_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txtzip.KeyPress
-        If Char.IsDigit(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> Microsoft.VisualBasic.ChrW(8) Then
+        If Char.IsDigit(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.Handled = True Then
@@ -206,7 +206,7 @@ Partial Public Class ICFMR_Page1
     End Sub
 
     Private Sub txtext_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtext.KeyPress
-        If Char.IsDigit(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> Microsoft.VisualBasic.ChrW(8) Then
+        If Char.IsDigit(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.Handled = True Then
@@ -215,7 +215,7 @@ Partial Public Class ICFMR_Page1
     End Sub
 
     Private Sub Txtfaxext_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txtfaxext.KeyPress
-        If Char.IsDigit(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> Microsoft.VisualBasic.ChrW(8) Then
+        If Char.IsDigit(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.Handled = True Then
