@@ -4,7 +4,6 @@ Partial Public Class ICFMR_Page1
     Private objwidth As Integer
     Public LastDataSelected As String
     Private mBlnLoadData As Boolean = True
-    Private blnfromDateFlag As Boolean
     Private blnShowMsgflag As Boolean = False
     ''' <summary>
     ''' dr, ds, da and cmd are created with the form but are not added to components, so the Dispose

@@ -231,7 +231,7 @@ Public Class ICFMR_Page6
     End Sub
     Private Sub Sub_UpdateData(Optional ByVal StrTextBoxName As String = "")
 
-        Dim Dsadap As New OleDbDataAdapter
+        Dim Dsadap As OleDbDataAdapter
         Dim dsNew As New DataSet
         Dim dr As DataRow
         Dim cb As OleDbCommandBuilder
@@ -340,10 +340,6 @@ Public Class ICFMR_Page6
                 dr = dsNew.Tables(0).Rows(0)
 
                 dr.BeginEdit()
-
-                If StrTextBoxName = "" Then
-
-                End If
 
                 ' StrTextBoxName is the Name of the control that lost focus. Each branch therefore
                 ' depends on that Name matching its literal, and a renamed control would no longer
@@ -461,8 +457,7 @@ Public Class ICFMR_Page6
                 com = cb.GetUpdateCommand()
             End If
 
-            Dim Dschanged As New DataSet
-            Dim rowsaffected As Integer
+            Dim Dschanged As DataSet
             ' GetChanges returns Nothing when no column was assigned, for instance when the field
             ' was empty. In that case nothing is written.
             Dschanged = dsNew.GetChanges
@@ -480,7 +475,7 @@ Public Class ICFMR_Page6
 
             ' Update sends an INSERT for an added row or an UPDATE for a modified one, using the
             ' commands cb generates for Dsadap.
-            rowsaffected = Dsadap.Update(Dschanged)
+            Dsadap.Update(Dschanged)
             Dsadap.AcceptChangesDuringFill = True
 
         Catch sqlclient_exception As Exception
@@ -545,11 +540,9 @@ Public Class ICFMR_Page6
     ''' other character. Group separators must go first: Val("1,234") is 1. Empty text gives 0.
     ''' </summary>
     Private Function Func_GetVal(ByVal StrValue As String, ByVal StrFormat As String) As String
-        Dim StrText As String
         Dim doubleVal As Double
         doubleVal = Val(StrValue)
-        StrText = doubleVal.ToString(StrFormat)
-        Return (StrText)
+        Return doubleVal.ToString(StrFormat)
 
     End Function
 
