@@ -49,8 +49,8 @@ Partial Public Class ICFMR_Page1
     ''' Five digits with an optional "-" and four more, e.g. "70802" or "70802-1234". Because the
     ''' match is not anchored, "70802-____" from a partly filled mask also passes.
     ''' </summary>
-    Public Function IsValidZip(ByVal phone As String) As Boolean
-        Return Regex.IsMatch(phone, "\d{5}(-\d{4})?")
+    Public Function IsValidZip(ByVal zip As String) As Boolean
+        Return Regex.IsMatch(zip, "\d{5}(-\d{4})?")
     End Function
 
     ''' <summary>
@@ -228,7 +228,7 @@ Partial Public Class ICFMR_Page1
     End Sub
 
     ' Mono's DateTimePicker raises ValueChanged, not TextChanged, when its date changes.
-    Private Sub Dtpfrom_TextChanged1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpfrom.TextChanged, Dtpfrom.ValueChanged
+    Private Sub Dtpfrom_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpfrom.TextChanged, Dtpfrom.ValueChanged
         DateChagedfrom()
     End Sub
 

@@ -478,10 +478,10 @@ Public Class ICFMR_Page6
             Dsadap.Update(Dschanged)
             Dsadap.AcceptChangesDuringFill = True
 
-        Catch sqlclient_exception As Exception
+        Catch ex As Exception
             ' The original exception's type is lost and only its text travels in the new one. None
             ' of the LostFocus handlers here catch it.
-            Throw New Exception(sqlclient_exception.ToString)
+            Throw New Exception(ex.ToString)
         Finally
             ' Runs both after Exit Sub and after an exception. A failure in Fill above happens
             ' before the Try and skips this block.
