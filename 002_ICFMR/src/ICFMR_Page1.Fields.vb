@@ -77,7 +77,7 @@ Partial Public Class ICFMR_Page1
     ''' Saves one Page1 column as the user types or checks a box. Nothing is written while
     ''' dataselected fills the controls (mBlnLoadData).
     ''' </summary>
-    Private Sub lfocus(ByVal strColumn As String, ByVal objValue As Object)
+    Private Sub SaveColumn(ByVal strColumn As String, ByVal objValue As Object)
         If mBlnLoadData = True Then Exit Sub
         Try
             ExecutePage1Update("update Page1 set " & strColumn & " = ?", objValue)
@@ -91,7 +91,7 @@ Partial Public Class ICFMR_Page1
     ''' </summary>
     Private Sub DateChagedfrom()
         If Chkdatefrom.Checked = True Then
-            lfocus("Pg1_PeriodForm", Dtpfrom.Value.Date)
+            SaveColumn("Pg1_PeriodForm", Dtpfrom.Value.Date)
         End If
     End Sub
 
@@ -182,12 +182,12 @@ Partial Public Class ICFMR_Page1
 
     Private Sub txtext_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtext.TextChanged
         ' Runs on every keystroke, passing the column name with the current text.
-        lfocus("Pg1_Phone_Ext", txtext.Text)
+        SaveColumn("Pg1_Phone_Ext", txtext.Text)
 
     End Sub
 
     Private Sub Txtfaxext_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txtfaxext.TextChanged
-        lfocus("Pg1_Fax_Ext", Txtfaxext.Text)
+        SaveColumn("Pg1_Fax_Ext", Txtfaxext.Text)
     End Sub
 
     Private Sub mskZip_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles mskZip.LostFocus
@@ -224,7 +224,7 @@ Partial Public Class ICFMR_Page1
     End Sub
 
     Private Sub Txtfacilityname_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txtfacilityname.TextChanged
-        lfocus("Pg1_FacilityName", Txtfacilityname.Text)
+        SaveColumn("Pg1_FacilityName", Txtfacilityname.Text)
     End Sub
 
     ' Mono's DateTimePicker raises ValueChanged, not TextChanged, when its date changes.
@@ -234,7 +234,7 @@ Partial Public Class ICFMR_Page1
 
     Private Sub Dtpdatecmp_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpdatecmp.TextChanged, Dtpdatecmp.ValueChanged
         If Chkdate2.Checked = True Then
-            lfocus("Pg1_DeteCompleted", Dtpdatecmp.Value.Date)
+            SaveColumn("Pg1_DeteCompleted", Dtpdatecmp.Value.Date)
         End If
     End Sub
 
@@ -242,7 +242,7 @@ Partial Public Class ICFMR_Page1
     ''' The text boxes whose Tag names their Page1 column are saved on every keystroke.
     ''' </summary>
     Private Sub Txt_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtContactPerson.TextChanged, TxtICFVN.TextChanged, TxtOtherID.TextChanged, TxtVN.TextChanged, Txtcity.TextChanged, Txtcpname.TextChanged, Txtother.TextChanged, Txtstaddress.TextChanged, Txtzip.TextChanged, txtfax.TextChanged, txtgovother.TextChanged, txtnonprofitother.TextChanged, Txtstate2.TextChanged
-        lfocus(sender.Tag, sender.Text)
+        SaveColumn(sender.Tag, sender.Text)
     End Sub
 
     Private Sub Dtpfrom_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpfrom.ValueChanged
@@ -277,9 +277,9 @@ Partial Public Class ICFMR_Page1
                     If TypeOf ctl Is CheckBox And Not ctl Is sender Then CType(ctl, CheckBox).Checked = False
                 Next
             Next
-            lfocus("Pg1_TypeOfControl", sender.Tag)
+            SaveColumn("Pg1_TypeOfControl", sender.Tag)
         Else
-            lfocus("Pg1_TypeOfControl", DBNull.Value)
+            SaveColumn("Pg1_TypeOfControl", DBNull.Value)
         End If
     End Sub
 
