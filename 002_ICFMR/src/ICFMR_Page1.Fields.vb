@@ -17,7 +17,7 @@ Partial Public Class ICFMR_Page1
     ''' focus stays in the box.
     ''' </summary>
     Private Sub Txtzip_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txtzip.KeyPress
-        If Char.IsDigit(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> Microsoft.VisualBasic.ChrW(8) Then
+        If Char.IsDigit(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.Handled = True Then
@@ -49,8 +49,8 @@ Partial Public Class ICFMR_Page1
     ''' Five digits with an optional "-" and four more, e.g. "70802" or "70802-1234". Because the
     ''' match is not anchored, "70802-____" from a partly filled mask also passes.
     ''' </summary>
-    Public Function IsValidZip(ByVal phone As String) As Boolean
-        Return Regex.IsMatch(phone, "\d{5}(-\d{4})?")
+    Public Function IsValidZip(ByVal zip As String) As Boolean
+        Return Regex.IsMatch(zip, "\d{5}(-\d{4})?")
     End Function
 
     ''' <summary>
@@ -77,12 +77,12 @@ Partial Public Class ICFMR_Page1
     ''' Saves one Page1 column as the user types or checks a box. Nothing is written while
     ''' dataselected fills the controls (mBlnLoadData).
     ''' </summary>
-    Private Sub lfocus(ByVal strColumn As String, ByVal objValue As Object)
+    Private Sub SaveColumn(ByVal strColumn As String, ByVal objValue As Object)
         If mBlnLoadData = True Then Exit Sub
         Try
             ExecutePage1Update("update Page1 set " & strColumn & " = ?", objValue)
         Catch ex As Exception
-            MsgBox("error in update" + ex.Message.ToString)
+            MsgBox("error in update" + ex.Message)
         End Try
     End Sub
 
@@ -91,7 +91,7 @@ Partial Public Class ICFMR_Page1
     ''' </summary>
     Private Sub DateChagedfrom()
         If Chkdatefrom.Checked = True Then
-            lfocus("Pg1_PeriodForm", Dtpfrom.Value.Date)
+            SaveColumn("Pg1_PeriodForm", Dtpfrom.Value.Date)
         End If
     End Sub
 
@@ -141,7 +141,7 @@ Partial Public Class ICFMR_Page1
                 txtToDate.Visible = IsDBNull(dr("Pg1_PeriodTo"))
             End If
         Catch ex As Exception
-            MessageBox.Show("Error Occurred in 'dataselected' method" & ex.Message.ToString)
+            MessageBox.Show("Error Occurred in 'dataselected' method" & ex.Message)
         End Try
         mBlnLoadData = False
     End Sub
@@ -160,7 +160,7 @@ Partial Public Class ICFMR_Page1
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -175,19 +175,19 @@ Partial Public Class ICFMR_Page1
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
 
         End Try
     End Sub
 
     Private Sub txtext_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtext.TextChanged
         ' Runs on every keystroke, passing the column name with the current text.
-        lfocus("Pg1_Phone_Ext", txtext.Text)
+        SaveColumn("Pg1_Phone_Ext", txtext.Text)
 
     End Sub
 
     Private Sub Txtfaxext_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txtfaxext.TextChanged
-        lfocus("Pg1_Fax_Ext", Txtfaxext.Text)
+        SaveColumn("Pg1_Fax_Ext", Txtfaxext.Text)
     End Sub
 
     Private Sub mskZip_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles mskZip.LostFocus
@@ -200,13 +200,13 @@ Partial Public Class ICFMR_Page1
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
 
         End Try
     End Sub
 
     Private Sub txtext_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtext.KeyPress
-        If Char.IsDigit(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> Microsoft.VisualBasic.ChrW(8) Then
+        If Char.IsDigit(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.Handled = True Then
@@ -215,7 +215,7 @@ Partial Public Class ICFMR_Page1
     End Sub
 
     Private Sub Txtfaxext_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txtfaxext.KeyPress
-        If Char.IsDigit(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> Microsoft.VisualBasic.ChrW(8) Then
+        If Char.IsDigit(e.KeyChar) = False And Char.IsControl(e.KeyChar) = False And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.Handled = True Then
@@ -224,17 +224,17 @@ Partial Public Class ICFMR_Page1
     End Sub
 
     Private Sub Txtfacilityname_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txtfacilityname.TextChanged
-        lfocus("Pg1_FacilityName", Txtfacilityname.Text)
+        SaveColumn("Pg1_FacilityName", Txtfacilityname.Text)
     End Sub
 
     ' Mono's DateTimePicker raises ValueChanged, not TextChanged, when its date changes.
-    Private Sub Dtpfrom_TextChanged1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpfrom.TextChanged, Dtpfrom.ValueChanged
+    Private Sub Dtpfrom_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpfrom.TextChanged, Dtpfrom.ValueChanged
         DateChagedfrom()
     End Sub
 
     Private Sub Dtpdatecmp_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpdatecmp.TextChanged, Dtpdatecmp.ValueChanged
         If Chkdate2.Checked = True Then
-            lfocus("Pg1_DeteCompleted", Dtpdatecmp.Value.Date)
+            SaveColumn("Pg1_DeteCompleted", Dtpdatecmp.Value.Date)
         End If
     End Sub
 
@@ -242,7 +242,7 @@ Partial Public Class ICFMR_Page1
     ''' The text boxes whose Tag names their Page1 column are saved on every keystroke.
     ''' </summary>
     Private Sub Txt_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtContactPerson.TextChanged, TxtICFVN.TextChanged, TxtOtherID.TextChanged, TxtVN.TextChanged, Txtcity.TextChanged, Txtcpname.TextChanged, Txtother.TextChanged, Txtstaddress.TextChanged, Txtzip.TextChanged, txtfax.TextChanged, txtgovother.TextChanged, txtnonprofitother.TextChanged, Txtstate2.TextChanged
-        lfocus(sender.Tag, sender.Text)
+        SaveColumn(sender.Tag, sender.Text)
     End Sub
 
     Private Sub Dtpfrom_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Dtpfrom.ValueChanged
@@ -277,9 +277,9 @@ Partial Public Class ICFMR_Page1
                     If TypeOf ctl Is CheckBox And Not ctl Is sender Then CType(ctl, CheckBox).Checked = False
                 Next
             Next
-            lfocus("Pg1_TypeOfControl", sender.Tag)
+            SaveColumn("Pg1_TypeOfControl", sender.Tag)
         Else
-            lfocus("Pg1_TypeOfControl", DBNull.Value)
+            SaveColumn("Pg1_TypeOfControl", DBNull.Value)
         End If
     End Sub
 
@@ -342,7 +342,7 @@ Partial Public Class ICFMR_Page1
                 ExecutePage1Update("update Page1 set Pg1_FacilityName = ?", Trim(Txtfacilityname.Text))
             End If
         Catch ex As Exception
-            MsgBox("error in update" + ex.Message.ToString)
+            MsgBox("error in update" + ex.Message)
         End Try
     End Sub
 
@@ -353,7 +353,7 @@ Partial Public Class ICFMR_Page1
                 ExecutePage1Update("update Page1 set " & sender.Tag & " = ?", Trim(sender.Text))
             End If
         Catch ex As Exception
-            MsgBox("error in update" + ex.Message.ToString)
+            MsgBox("error in update" + ex.Message)
         End Try
     End Sub
 
@@ -373,7 +373,7 @@ Partial Public Class ICFMR_Page1
                 ExecutePage1Update("update Page1 set " & sender.Tag & " = ?", Trim(sender.Text))
             End If
         Catch ex As Exception
-            MsgBox("error in update" + ex.Message.ToString)
+            MsgBox("error in update" + ex.Message)
         End Try
     End Sub
 

@@ -54,7 +54,7 @@ Public Class ICFMR_Page6
         Me.Height = objheight
         txtNoVehiclesOwnedLeased.Select()
         ' The help file is looked up beside the executable.
-        HelpProvider1.HelpNamespace = Application.StartupPath.ToString + "\ICFMRv12.chm"
+        HelpProvider1.HelpNamespace = Application.StartupPath + "\ICFMRv12.chm"
         Me.HelpButton = True
         HelpProvider1.SetHelpNavigator(Me, HelpNavigator.Topic)
 
@@ -65,7 +65,7 @@ Public Class ICFMR_Page6
     ''' they stay disabled as the designer left them. Errors are shown in a message box, not
     ''' rethrown.
     ''' </summary>
-    Public Function Show_FormData()
+    Public Sub Show_FormData()
         Try
             If clsCommonFunction.DataFileOpen = True Then
                 Call Sub_DataEnabled()
@@ -73,9 +73,9 @@ Public Class ICFMR_Page6
                 txtNoVehiclesOwnedLeased.Select()
             End If
         Catch ex As Exception
-            MessageBox.Show("Error Occurred in 'Show_FormData' method" & ex.Message.ToString)
+            MessageBox.Show("Error Occurred in 'Show_FormData' method" & ex.Message)
         End Try
-    End Function
+    End Sub
     Private Sub Sub_FillData()
         Dim i As Integer
         ' ds is a field reused by every load. Clearing its tables makes Tables(0) hold only this
@@ -231,7 +231,7 @@ Public Class ICFMR_Page6
     End Sub
     Private Sub Sub_UpdateData(Optional ByVal StrTextBoxName As String = "")
 
-        Dim Dsadap As New OleDbDataAdapter
+        Dim Dsadap As OleDbDataAdapter
         Dim dsNew As New DataSet
         Dim dr As DataRow
         Dim cb As OleDbCommandBuilder
@@ -340,10 +340,6 @@ Public Class ICFMR_Page6
                 dr = dsNew.Tables(0).Rows(0)
 
                 dr.BeginEdit()
-
-                If StrTextBoxName = "" Then
-
-                End If
 
                 ' StrTextBoxName is the Name of the control that lost focus. Each branch therefore
                 ' depends on that Name matching its literal, and a renamed control would no longer
@@ -461,8 +457,7 @@ Public Class ICFMR_Page6
                 com = cb.GetUpdateCommand()
             End If
 
-            Dim Dschanged As New DataSet
-            Dim rowsaffected As Integer
+            Dim Dschanged As DataSet
             ' GetChanges returns Nothing when no column was assigned, for instance when the field
             ' was empty. In that case nothing is written.
             Dschanged = dsNew.GetChanges
@@ -480,13 +475,13 @@ Public Class ICFMR_Page6
 
             ' Update sends an INSERT for an added row or an UPDATE for a modified one, using the
             ' commands cb generates for Dsadap.
-            rowsaffected = Dsadap.Update(Dschanged)
+            Dsadap.Update(Dschanged)
             Dsadap.AcceptChangesDuringFill = True
 
-        Catch sqlclient_exception As Exception
+        Catch ex As Exception
             ' The original exception's type is lost and only its text travels in the new one. None
             ' of the LostFocus handlers here catch it.
-            Throw New Exception(sqlclient_exception.ToString)
+            Throw New Exception(ex.ToString)
         Finally
             ' Runs both after Exit Sub and after an exception. A failure in Fill above happens
             ' before the Try and skips this block.
@@ -545,11 +540,9 @@ Public Class ICFMR_Page6
     ''' other character. Group separators must go first: Val("1,234") is 1. Empty text gives 0.
     ''' </summary>
     Private Function Func_GetVal(ByVal StrValue As String, ByVal StrFormat As String) As String
-        Dim StrText As String
         Dim doubleVal As Double
-        doubleVal = Val(StrValue.ToString)
-        StrText = doubleVal.ToString(StrFormat)
-        Return (StrText)
+        doubleVal = Val(StrValue)
+        Return doubleVal.ToString(StrFormat)
 
     End Function
 
@@ -769,21 +762,21 @@ Public Class ICFMR_Page6
         Try
             txtAmtFirstMort.Focus()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub txtSecDt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSecDt.LostFocus
         Try
             txtAmtSecMort.Focus()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub txtThirdDt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtThirdDt.LostFocus
         Try
             txtAmtThirdMort.Focus()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
