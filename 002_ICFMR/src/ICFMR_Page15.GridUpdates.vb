@@ -179,7 +179,7 @@ Partial Public Class ICFMR_Page15
                 dsTemplateNew.Tables(0).Rows.Add(dr)
 
                 'Let the data adapter make the database match the DataSet_again
-                Dim iRowsAffected As Integer = da.Update(dsTemplateNew)
+                da.Update(dsTemplateNew)
             Else
                 Dim da As New OleDbDataAdapter(strQuery, clsCommonFunction.con)
                 Dim dsTemplateNew As New DataSet
@@ -224,8 +224,7 @@ Partial Public Class ICFMR_Page15
                     Exit Sub
                 End If
 
-                Dim iRowsAffected As Integer
-                iRowsAffected = da.Update(dsChanges, "Page15")
+                da.Update(dsChanges, "Page15")
                 ' Only dsChanges was sent to the database, so the source rows still need their
                 ' changes accepted.
                 dsTemplateNew.AcceptChanges()
@@ -336,7 +335,7 @@ Partial Public Class ICFMR_Page15
                 dsTemplateNew.Tables(0).Rows.Add(dr)
 
                 'Let the data adapter make the database match the DataSet_again
-                Dim iRowsAffected As Integer = da.Update(dsTemplateNew, "Page15")
+                da.Update(dsTemplateNew, "Page15")
 
             Else
                 Dim da As New OleDbDataAdapter(strQuery, clsCommonFunction.con)
@@ -392,7 +391,7 @@ Partial Public Class ICFMR_Page15
                     Exit Sub
                 End If
 
-                Dim iRowsAffected As Integer = da.Update(dsChanges, "Page15")
+                da.Update(dsChanges, "Page15")
                 dsTemplateNew.AcceptChanges()
                 valueChangedmisc = Nothing
             End If

@@ -18,14 +18,11 @@ Partial Public Class ICFMR_Page15
     Private Sub dbupdate()
         Try
             If dsData.HasChanges Then
-                Dim ds1 As New DataSet
-                Dim temp As Integer
-                ds1 = dsData.GetChanges()
                 ' The builder must exist before Update so it can generate the UPDATE command from
                 ' the adapter's select.
                 Dim oleDbCommandBuilder As New System.Data.OleDb.OleDbCommandBuilder(daData)
                 daData.ContinueUpdateOnError = True
-                temp = daData.Update(dsData, dsData.Tables(0).TableName)
+                daData.Update(dsData, dsData.Tables(0).TableName)
                 ' Rows that failed are also marked unchanged here, because ContinueUpdateOnError
                 ' stops them from throwing, so they are not sent again.
                 dsData.AcceptChanges()
@@ -37,7 +34,6 @@ Partial Public Class ICFMR_Page15
                 Dim ds As New DataSet
                 Dim ds1 As DataSet
                 Dim dr As DataRow
-                Dim temp As Integer
                 daData = New System.Data.OleDb.OleDbDataAdapter("Select Pg15_Page15_PK,Pg15_SrNo,Pg15_Description,Pg15_ExpensePerBooks,Pg15_Adjustments,Pg15_AllowableExpenses from Page15 where Pg15_Page15_PK not in (19,20,21,22)", con)
                 daData.Fill(ds)
                 Dim oleDbCommandBuilder As New System.Data.OleDb.OleDbCommandBuilder(daData)
@@ -67,7 +63,7 @@ Partial Public Class ICFMR_Page15
                 If ds1 Is Nothing Then Exit Sub
                 If ds1.Tables(0).Rows.Count = 0 Then Exit Sub
                 daData.ContinueUpdateOnError = False
-                temp = daData.Update(ds1)
+                daData.Update(ds1)
                 ds.AcceptChanges()
 
 
@@ -123,9 +119,7 @@ Partial Public Class ICFMR_Page15
             If ds1 Is Nothing Then Exit Sub
             If ds1.Tables(0).Rows.Count = 0 Then Exit Sub
 
-            Dim temp As Integer
-
-            temp = daData.Update(ds1)
+            daData.Update(ds1)
 
             ds.AcceptChanges()
 
@@ -189,7 +183,6 @@ Partial Public Class ICFMR_Page15
                     totAllowExpenses = totAllowExpenses + CDbl(ds.Tables(0).Rows(i).Item("Pg15_AllowableExpenses"))
                 End If
             Next
-            Dim nfi As System.Globalization.NumberFormatInfo = New System.Globalization.CultureInfo("en-US", False).NumberFormat
             Dim d1 As Double = System.Convert.ToDouble(TotExpenses)
             RoundToDollars(TextBox2, d1)
             ' Adjustments come from page18b amounts for page 15, not from the Pg15_Adjustments

@@ -175,8 +175,7 @@ Partial Public Class ICFMR_Page15
                 ' GetChanges returns Nothing when no row changed, so there is nothing to send.
                 If DB1 Is Nothing Then Exit Sub
                 If DB1.Tables(0).Rows.Count = 0 Then Exit Sub
-                Dim x As Integer
-                x = da.Update(DB1)
+                da.Update(DB1)
             Else
                 da = New OleDbDataAdapter("Select * from Page15 where pg15_Page15_pk <=18", con)
                 da.Fill(db)
@@ -226,8 +225,7 @@ Partial Public Class ICFMR_Page15
                 DB1 = db.GetChanges
                 If DB1 Is Nothing Then Exit Sub
                 If DB1.Tables(0).Rows.Count = 0 Then Exit Sub
-                Dim x As Integer
-                x = da.Update(DB1)
+                da.Update(DB1)
                 db.AcceptChanges()
             End If
 
@@ -293,7 +291,6 @@ Partial Public Class ICFMR_Page15
             If DataFileOpen = True Then
                 IntrowNumber = DgPage15.CurrentRowIndex
                 IntcolNumber = DgPage15.CurrentCell.ColumnNumber
-                Dim sqlstr As String = "Select * from Page15 where pg15_Page15_pk <=18"
                 intDeactivate = 1
                 updatepageMiscRow()
             End If
@@ -333,8 +330,7 @@ Partial Public Class ICFMR_Page15
                 db.Tables(0).Rows.Add(drow)
                 cb.GetInsertCommand()
                 Dim cb1 As New OleDbCommandBuilder(da)
-                Dim x As Integer
-                x = da.Update(db)
+                da.Update(db)
 
             Else
                 da = New OleDbDataAdapter("Select * from Page15 where pg15_Page15_pk >18", con)
@@ -371,8 +367,7 @@ Partial Public Class ICFMR_Page15
                 DB1 = db.GetChanges
                 If DB1 Is Nothing Then Exit Sub
                 If DB1.Tables(0).Rows.Count = 0 Then Exit Sub
-                Dim x As Integer
-                x = da.Update(DB1)
+                da.Update(DB1)
                 db.AcceptChanges()
             End If
 
