@@ -212,7 +212,6 @@ Partial Public Class ICFMR_Page15
                 'update changed records
                 ' Return a DataSet of changed records.
                 Dim dsChanges As DataSet
-                dsChanges = New DataSet
 
                 dsChanges = dsTemplateNew.GetChanges
 
@@ -380,7 +379,6 @@ Partial Public Class ICFMR_Page15
                 'update changed records
                 ' Return a DataSet of changed records.
                 Dim dsChanges As DataSet
-                dsChanges = New DataSet
 
                 dsChanges = dsTemplateNew.GetChanges
 

@@ -57,7 +57,6 @@ Partial Public Class ICFMR_Page15
 
 
                 oleDbCommandBuilder.GetUpdateCommand()
-                ds1 = New DataSet
                 ds1 = ds.GetChanges
                 ' GetChanges returns Nothing when no row was modified.
                 If ds1 Is Nothing Then Exit Sub
@@ -113,7 +112,6 @@ Partial Public Class ICFMR_Page15
 
             oleDbCommandBuilder.GetUpdateCommand()
 
-            ds1 = New DataSet
             ds1 = ds.GetChanges
 
             If ds1 Is Nothing Then Exit Sub

@@ -170,8 +170,7 @@ Partial Public Class ICFMR_Page15
                 db.Tables(0).Rows.Add(drow)
                 ' Asking for the insert command makes the builder generate it before Update runs.
                 cb.GetInsertCommand()
-                Dim DB1 As New DataSet
-                DB1 = db.GetChanges
+                Dim DB1 As DataSet = db.GetChanges
                 ' GetChanges returns Nothing when no row changed, so there is nothing to send.
                 If DB1 Is Nothing Then Exit Sub
                 If DB1.Tables(0).Rows.Count = 0 Then Exit Sub
@@ -221,8 +220,7 @@ Partial Public Class ICFMR_Page15
                 drow.EndEdit()
                 cb.GetUpdateCommand()
 
-                Dim DB1 As New DataSet
-                DB1 = db.GetChanges
+                Dim DB1 As DataSet = db.GetChanges
                 If DB1 Is Nothing Then Exit Sub
                 If DB1.Tables(0).Rows.Count = 0 Then Exit Sub
                 da.Update(DB1)
@@ -363,8 +361,7 @@ Partial Public Class ICFMR_Page15
                 drow.EndEdit()
                 cb.GetUpdateCommand()
 
-                Dim DB1 As New DataSet
-                DB1 = db.GetChanges
+                Dim DB1 As DataSet = db.GetChanges
                 If DB1 Is Nothing Then Exit Sub
                 If DB1.Tables(0).Rows.Count = 0 Then Exit Sub
                 da.Update(DB1)
