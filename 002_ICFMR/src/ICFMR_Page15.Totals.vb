@@ -181,7 +181,7 @@ Partial Public Class ICFMR_Page15
                     totAllowExpenses = totAllowExpenses + CDbl(ds.Tables(0).Rows(i).Item("Pg15_AllowableExpenses"))
                 End If
             Next
-            Dim d1 As Double = System.Convert.ToDouble(TotExpenses)
+            Dim d1 As Double = TotExpenses
             RoundToDollars(TextBox2, d1)
             ' Adjustments come from page18b amounts for page 15, not from the Pg15_Adjustments
             ' column.

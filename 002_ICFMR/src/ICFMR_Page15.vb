@@ -97,7 +97,7 @@ Partial Public Class ICFMR_Page15
             DgMiscPage15.Enabled = DataFileOpen
             If DataFileOpen Then updatepageMiscRow()
         Catch ex As Exception
-            MessageBox.Show("Error Occurred in 'Show_GridData' method" & ex.Message.ToString)
+            MessageBox.Show("Error Occurred in 'Show_GridData' method" & ex.Message)
         End Try
     End Sub
 
@@ -299,7 +299,7 @@ Partial Public Class ICFMR_Page15
         Catch ex As Exception
             ' Unlike the update routines, other errors here are shown to the user and not
             ' rethrown.
-            MsgBox("Error has occurred during deactivate" + ex.Message.ToString)
+            MsgBox("Error has occurred during deactivate" + ex.Message)
         End Try
     End Sub
 

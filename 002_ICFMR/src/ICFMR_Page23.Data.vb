@@ -15,7 +15,7 @@ Partial Public Class ICFMR_Page23
             Me.Height = objheight
             ' The help file is looked up in the application's startup folder, and the form's help
             ' button opens it at a topic.
-            Me.HelpProvider1.HelpNamespace = Application.StartupPath.ToString & "\ICFMRv12.chm"
+            Me.HelpProvider1.HelpNamespace = Application.StartupPath & "\ICFMRv12.chm"
 
             Me.HelpButton = True
             HelpProvider1.SetHelpNavigator(Me, HelpNavigator.Topic)
@@ -48,7 +48,7 @@ Partial Public Class ICFMR_Page23
                 Call Sub_Disabled()
             End If
         Catch ex As Exception
-            MessageBox.Show("Error Occurred in 'Show_FormData' method" & ex.Message.ToString)
+            MessageBox.Show("Error Occurred in 'Show_FormData' method" & ex.Message)
         End Try
     End Function
 

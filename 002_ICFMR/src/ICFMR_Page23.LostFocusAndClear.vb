@@ -240,7 +240,7 @@ Partial Public Class ICFMR_Page23
         Catch ex As Exception
             ' Only the message text is shown. The exception is not rethrown, so the caller carries
             ' on as though clearing had finished.
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
 
     End Function

@@ -26,7 +26,7 @@ Partial Public Class ICFMR_Page23
         Catch Excep As Exception
             ' Text that cannot be read as a number in any of the four boxes ends up here, and the
             ' total keeps its previous value.
-            MessageBox.Show("Error Occurred while calculating Total", Excep.Message.ToString)
+            MessageBox.Show("Error Occurred while calculating Total", Excep.Message)
         End Try
 
     End Function
