@@ -246,7 +246,7 @@ Partial Public Class ICFMR_Page23
                             lngLine = CType(Val(strSQLFieldNames.Substring(strSQLFieldNames.IndexOf("#") + 1, 1)), Integer)
                             ' Everything before "#" becomes the column name and is joined straight
                             ' into the SQL, so the tag must hold the exact Page23 column name.
-                            strDBFieldName = strSQLFieldNames.Substring(0, strSQLFieldNames.IndexOf("#") + 1 - 1)
+                            strDBFieldName = strSQLFieldNames.Substring(0, strSQLFieldNames.IndexOf("#"))
                             ds = New DataSet
                             ' There is one row per group and line, shared by every field with the
                             ' same pair. The count decides whether this field creates that row or
