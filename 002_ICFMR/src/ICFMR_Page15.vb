@@ -263,13 +263,13 @@ Partial Public Class ICFMR_Page15
 
         ' Marks the standard grid as the one in use.
         isGrdMisc = False
-        Dim GrddgC As DataGridCell
+        Dim nextCell As DataGridCell
         ' Leaving column 3 jumps to column 2 of the next row. The target is column 2, so if the
         ' handler runs again it skips this branch.
         If DgPage15.CurrentCell.ColumnNumber = 3 Then
-            GrddgC.ColumnNumber = 2
-            GrddgC.RowNumber = DgPage15.CurrentRowIndex + 1
-            DgPage15.CurrentCell = GrddgC
+            nextCell.ColumnNumber = 2
+            nextCell.RowNumber = DgPage15.CurrentRowIndex + 1
+            DgPage15.CurrentCell = nextCell
             getUpdateParam(DgPage15)
 
         End If
@@ -378,14 +378,14 @@ Partial Public Class ICFMR_Page15
 
     Private Sub DgMiscPage15_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DgMiscPage15.CurrentCellChanged
         isGrdMisc = True
-        Dim GrddgC As DataGridCell
-        GrddgC = DgMiscPage15.CurrentCell
+        Dim currentCell As DataGridCell
+        currentCell = DgMiscPage15.CurrentCell
         ' Reaching column 3 or 4 wraps to column 0 of the next row.
-        If GrddgC.ColumnNumber = 3 Or DgMiscPage15.CurrentCell.ColumnNumber = 4 Then
-            Dim gddgr As DataGridCell
-            gddgr.ColumnNumber = 0
-            gddgr.RowNumber = DgMiscPage15.CurrentRowIndex + 1
-            DgMiscPage15.CurrentCell = gddgr
+        If currentCell.ColumnNumber = 3 Or DgMiscPage15.CurrentCell.ColumnNumber = 4 Then
+            Dim nextCell As DataGridCell
+            nextCell.ColumnNumber = 0
+            nextCell.RowNumber = DgMiscPage15.CurrentRowIndex + 1
+            DgMiscPage15.CurrentCell = nextCell
         End If
         If DataFileOpen Then updatepageMiscRow()
 
