@@ -580,44 +580,44 @@ Partial Public Class ICFMR_Page23
     ''' thousand separators. Each handler touches only its own box.
     ''' </summary>
     Private Sub txtPervInt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPervInt.LostFocus
-        ' strVal holds a Double, so large amounts parse without overflow before formatting.
-        Dim strVal As Double
+        ' CurValue holds a Double, so large amounts parse without overflow before formatting.
+        Dim CurValue As Double
         ' Commas must be removed before Val, because Val stops reading at the first character that
         ' cannot be part of a number. Val("1,234") is 1, but after Replace it is 1234. Val also
         ' stops at other stray text: "12abc" gives 12.
-        strVal = Val(Replace(txtPervInt.Text, ",", ""))
+        CurValue = Val(Replace(txtPervInt.Text, ",", ""))
         ' "#,###" has no fraction digits and prints nothing for zero. 1234 becomes "1,234", 1234.6
         ' becomes "1,235", and blank, zero or non-numeric text leaves the box empty. The thousands
         ' are parted by commas whatever the regional settings, so reformatting an already
         ' formatted value gives the same text, and repeated focus changes do not alter it.
-        txtPervInt.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
+        txtPervInt.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
     ''' Same parse and format rules as txtPervInt.
     ''' </summary>
     Private Sub txtPervLimited_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPervLimited.LostFocus
-        Dim strVal As Double
-        strVal = Val(Replace(txtPervLimited.Text, ",", ""))
-        txtPervLimited.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
+        Dim CurValue As Double
+        CurValue = Val(Replace(txtPervLimited.Text, ",", ""))
+        txtPervLimited.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
     ''' Same parse and format rules as txtPervInt.
     ''' </summary>
     Private Sub txtPervExt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPervExt.LostFocus
-        Dim strVal As Double
-        strVal = Val(Replace(txtPervExt.Text, ",", ""))
-        txtPervExt.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
+        Dim CurValue As Double
+        CurValue = Val(Replace(txtPervExt.Text, ",", ""))
+        txtPervExt.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
     ''' Same parse and format rules as txtPervInt.
     ''' </summary>
     Private Sub txtPervPerv_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPervPerv.LostFocus
-        Dim strVal As Double
-        strVal = Val(Replace(txtPervPerv.Text, ",", ""))
-        txtPervPerv.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
+        Dim CurValue As Double
+        CurValue = Val(Replace(txtPervPerv.Text, ",", ""))
+        txtPervPerv.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
@@ -625,27 +625,27 @@ Partial Public Class ICFMR_Page23
     ''' before Val and the result has no fraction digits.
     ''' </summary>
     Private Sub txtMedInt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMedInt.LostFocus
-        Dim strVal As Double
-        strVal = Val(Replace(txtMedInt.Text, ",", ""))
-        txtMedInt.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
+        Dim CurValue As Double
+        CurValue = Val(Replace(txtMedInt.Text, ",", ""))
+        txtMedInt.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
     ''' Same parse and format rules as txtMedInt.
     ''' </summary>
     Private Sub txtMedLimited_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMedLimited.LostFocus
-        Dim strVal As Double
-        strVal = Val(Replace(txtMedLimited.Text, ",", ""))
-        txtMedLimited.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
+        Dim CurValue As Double
+        CurValue = Val(Replace(txtMedLimited.Text, ",", ""))
+        txtMedLimited.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
     ''' Same parse and format rules as txtMedInt.
     ''' </summary>
     Private Sub txtMedExt_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMedExt.LostFocus
-        Dim strVal As Double
-        strVal = Val(Replace(txtMedExt.Text, ",", ""))
-        txtMedExt.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
+        Dim CurValue As Double
+        CurValue = Val(Replace(txtMedExt.Text, ",", ""))
+        txtMedExt.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
 
@@ -653,9 +653,9 @@ Partial Public Class ICFMR_Page23
     ''' Same parse and format rules as txtMedInt.
     ''' </summary>
     Private Sub txtMedPerv_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMedPerv.LostFocus
-        Dim strVal As Double
-        strVal = Val(Replace(txtMedPerv.Text, ",", ""))
-        txtMedPerv.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
+        Dim CurValue As Double
+        CurValue = Val(Replace(txtMedPerv.Text, ",", ""))
+        txtMedPerv.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
@@ -663,9 +663,9 @@ Partial Public Class ICFMR_Page23
     ''' through are kept: 1234.56 becomes "1,234.56".
     ''' </summary>
     Private Sub txtPervPlusrevenue_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervPlusrevenue.LostFocus
-        Dim strVal As Double
-        strVal = Val(Replace(txtPervPlusrevenue.Text, ",", ""))
-        txtPervPlusrevenue.Text = strVal.ToString("#,###.##", CultureInfo.InvariantCulture)
+        Dim CurValue As Double
+        CurValue = Val(Replace(txtPervPlusrevenue.Text, ",", ""))
+        txtPervPlusrevenue.Text = CurValue.ToString("#,###.##", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
@@ -673,35 +673,35 @@ Partial Public Class ICFMR_Page23
     ''' and amounts are shown as whole numbers with separators.
     ''' </summary>
     Private Sub txtPervInt1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPervInt1.LostFocus
-        Dim strVal As Double
-        strVal = Val(Replace(txtPervInt1.Text, ",", ""))
-        txtPervInt1.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
+        Dim CurValue As Double
+        CurValue = Val(Replace(txtPervInt1.Text, ",", ""))
+        txtPervInt1.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
     ''' Same parse and format rules as txtPervInt1.
     ''' </summary>
     Private Sub txtPervLimited1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPervLimited1.LostFocus
-        Dim strVal As Double
-        strVal = Val(Replace(txtPervLimited1.Text, ",", ""))
-        txtPervLimited1.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
+        Dim CurValue As Double
+        CurValue = Val(Replace(txtPervLimited1.Text, ",", ""))
+        txtPervLimited1.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
     ''' Same parse and format rules as txtPervInt1.
     ''' </summary>
     Private Sub txtPervExt1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPervExt1.LostFocus
-        Dim strVal As Double
-        strVal = Val(Replace(txtPervExt1.Text, ",", ""))
-        txtPervExt1.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
+        Dim CurValue As Double
+        CurValue = Val(Replace(txtPervExt1.Text, ",", ""))
+        txtPervExt1.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 
     ''' <summary>
     ''' Same parse and format rules as txtPervInt1.
     ''' </summary>
     Private Sub txtPervPerv1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPervPerv1.LostFocus
-        Dim strVal As Double
-        strVal = Val(Replace(txtPervPerv1.Text, ",", ""))
-        txtPervPerv1.Text = strVal.ToString("#,###", CultureInfo.InvariantCulture)
+        Dim CurValue As Double
+        CurValue = Val(Replace(txtPervPerv1.Text, ",", ""))
+        txtPervPerv1.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
 End Class
