@@ -56,9 +56,9 @@ Partial Public Class ICFMR_Page23
     End Sub
 
     ''' <summary>
-    ''' The handlers for periods 2 and 3 follow the same pattern as period 1. In the code shown,
-    ''' none of them belongs to an unsuffixed box or a TotDirectRate box, so those boxes keep
-    ''' whatever text was typed.
+    ''' The handlers for the 16-32 and 33+ beds boxes (suffixes 2 and 3) follow the same pattern as
+    ''' the 9-15 beds ones (suffix 1). None of the LostFocus handlers belongs to a TotDirectRate
+    ''' box, so those boxes keep whatever text was typed.
     ''' </summary>
     Private Sub txtPervInt2_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervInt2.LostFocus
         Dim CurValue As Double
@@ -168,7 +168,7 @@ Partial Public Class ICFMR_Page23
         txtPervPlusrevenue3.Text = CurValue.ToString("#,###", CultureInfo.InvariantCulture)
     End Sub
     ''' <summary>
-    ''' Blanks all 52 boxes, period by period in declaration order. It is declared without a return
+    ''' Blanks all 52 boxes, one bed-size group after another in declaration order. It is declared without a return
     ''' type and never assigns one, so under Option Strict Off it returns Nothing as Object. Setting
     ''' Text raises TextChanged, not LostFocus, so the boxes stay empty instead of being
     ''' reformatted.
@@ -191,7 +191,7 @@ Partial Public Class ICFMR_Page23
             txtTotDirectRatePerv.Text = ""
             txtPervPlusrevenue.Text = ""
 
-            ' Period 1 boxes, in the same order as the unsuffixed group above.
+            ' 9-15 beds boxes (suffix 1), in the same order as the unsuffixed 1-8 beds group above.
             txtPervInt1.Text = ""
             txtPervLimited1.Text = ""
             txtPervExt1.Text = ""
@@ -206,7 +206,7 @@ Partial Public Class ICFMR_Page23
             txtTotDirectRatePerv1.Text = ""
             txtPervPlusrevenue1.Text = ""
 
-            ' Period 2 boxes, in the same order.
+            ' 16-32 beds boxes (suffix 2), in the same order.
             txtPervInt2.Text = ""
             txtPervLimited2.Text = ""
             txtPervExt2.Text = ""
@@ -221,7 +221,7 @@ Partial Public Class ICFMR_Page23
             txtTotDirectRatePerv2.Text = ""
             txtPervPlusrevenue2.Text = ""
 
-            ' Period 3 boxes, in the same order.
+            ' 33+ beds boxes (suffix 3), in the same order.
             txtPervInt3.Text = ""
             txtPervLimited3.Text = ""
             txtPervExt3.Text = ""

@@ -105,13 +105,13 @@ Partial Public Class ICFMR_Page23
 
     ''' <summary>
     ''' The product row for a column depends on the count in that column and the rate in the same
-    ''' column, with matching suffixes for period and column. The Limited column's rate box is named
+    ''' column, with matching suffixes for bed-size group and column. The Limited column's rate box is named
     ''' txtDirectRateLim rather than txtDirectRateLimited.
     ''' </summary>
     Private Sub txtMedInt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedInt.TextChanged
         ' While the shared restore flag is set, this handler returns before recalculating or
-        ' saving. In this file only the period 0 Int count handler and the Ext
-        ' count handlers of all four periods test the flag. The other handlers run their chain
+        ' saving. In this file only the 1-8 beds Int count handler and the Ext
+        ' count handlers of all four bed-size groups test the flag. The other handlers run their chain
         ' regardless.
         If clsCommonFunction.strRestoreFlag = True Then
             Exit Sub
@@ -260,8 +260,9 @@ Partial Public Class ICFMR_Page23
     End Sub
 
     ''' <summary>
-    ''' Periods 1 to 3 repeat the period 0 handlers with suffixed box names. Any change to the chain
-    ''' of calls has to be repeated for each period, or the periods will total differently.
+    ''' The 9-15, 16-32 and 33+ beds groups (suffixes 1 to 3) repeat the 1-8 beds handlers with
+    ''' suffixed box names. Any change to the chain of calls has to be repeated for each group, or
+    ''' the groups will total differently.
     ''' </summary>
     Private Sub txtPervInt1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervInt1.TextChanged
         mBlnClearData = True
@@ -300,7 +301,7 @@ Partial Public Class ICFMR_Page23
     End Sub
 
     ''' <summary>
-    ''' The same order as period 0 applies here: count row sum first, then this column's product,
+    ''' The same order as for 1-8 beds applies here: count row sum first, then this column's product,
     ''' then the product row sum last, so the summed products remain in the total.
     ''' </summary>
     Private Sub txtMedInt1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedInt1.TextChanged
@@ -397,8 +398,8 @@ Partial Public Class ICFMR_Page23
     End Sub
 
     ''' <summary>
-    ''' This feeds txtTotalMedicaid1 from the period 1 product total and revenue. The suffixes must
-    ''' match, or one period's figure would be added into another's result.
+    ''' This feeds txtTotalMedicaid1 from the 9-15 beds product total and revenue. The suffixes
+    ''' must match, or one group's figure would be added into another's result.
     ''' </summary>
     Private Sub txtTotDirectRateTotal1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTotDirectRateTotal1.TextChanged
         mBlnClearData = True
