@@ -4,7 +4,7 @@ Partial Class ICFMR_Page23
 #Region " Windows Form Designer generated code "
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
-        Me.LblCstReport = New System.Windows.Forms.Label
+        Me.LblBeds1To8 = New System.Windows.Forms.Label
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
         Me.Label3 = New System.Windows.Forms.Label
@@ -144,15 +144,15 @@ Partial Class ICFMR_Page23
         Me.HelpProvider1 = New System.Windows.Forms.HelpProvider
         Me.SuspendLayout()
         '
-        'LblCstReport
+        'LblBeds1To8
         '
-        Me.LblCstReport.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Underline), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LblCstReport.ForeColor = System.Drawing.Color.Black
-        Me.LblCstReport.Location = New System.Drawing.Point(8, 8)
-        Me.LblCstReport.Name = "LblCstReport"
-        Me.LblCstReport.Size = New System.Drawing.Size(104, 16)
-        Me.LblCstReport.TabIndex = 89
-        Me.LblCstReport.Text = "1-8 Beds"
+        Me.LblBeds1To8.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Underline), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LblBeds1To8.ForeColor = System.Drawing.Color.Black
+        Me.LblBeds1To8.Location = New System.Drawing.Point(8, 8)
+        Me.LblBeds1To8.Name = "LblBeds1To8"
+        Me.LblBeds1To8.Size = New System.Drawing.Size(104, 16)
+        Me.LblBeds1To8.TabIndex = 89
+        Me.LblBeds1To8.Text = "1-8 Beds"
         '
         'Label1
         '
@@ -1925,7 +1925,7 @@ Partial Class ICFMR_Page23
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label1)
-        Me.Controls.Add(Me.LblCstReport)
+        Me.Controls.Add(Me.LblBeds1To8)
         Me.ForeColor = System.Drawing.Color.Black
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Location = New System.Drawing.Point(8, 8)

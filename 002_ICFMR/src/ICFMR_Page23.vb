@@ -83,7 +83,7 @@ Partial Public Class ICFMR_Page23
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents LblCstReport As System.Windows.Forms.Label
+    Friend WithEvents LblBeds1To8 As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
