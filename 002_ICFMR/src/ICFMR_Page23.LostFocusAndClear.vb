@@ -46,7 +46,7 @@ Partial Public Class ICFMR_Page23
     End Sub
 
     ''' <summary>
-    ''' Revenue boxes get the same whole-number formatting as the rate boxes, so any cents typed
+    ''' Revenue boxes get the same whole-number formatting as the days boxes above, so any cents typed
     ''' here are rounded away on display.
     ''' </summary>
     Private Sub txtPervPlusrevenue1_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPervPlusrevenue1.LostFocus
