@@ -97,7 +97,7 @@ Partial Public Class ICFMR_Page15
             DgMiscPage15.Enabled = DataFileOpen
             If DataFileOpen Then updatepageMiscRow()
         Catch ex As Exception
-            MessageBox.Show("Error Occurred in 'Show_GridData' method" & ex.Message.ToString)
+            MessageBox.Show("Error Occurred in 'Show_GridData' method" & ex.Message)
         End Try
     End Sub
 
@@ -170,13 +170,11 @@ Partial Public Class ICFMR_Page15
                 db.Tables(0).Rows.Add(drow)
                 ' Asking for the insert command makes the builder generate it before Update runs.
                 cb.GetInsertCommand()
-                Dim DB1 As New DataSet
-                DB1 = db.GetChanges
+                Dim DB1 As DataSet = db.GetChanges
                 ' GetChanges returns Nothing when no row changed, so there is nothing to send.
                 If DB1 Is Nothing Then Exit Sub
                 If DB1.Tables(0).Rows.Count = 0 Then Exit Sub
-                Dim x As Integer
-                x = da.Update(DB1)
+                da.Update(DB1)
             Else
                 da = New OleDbDataAdapter("Select * from Page15 where pg15_Page15_pk <=18", con)
                 da.Fill(db)
@@ -222,12 +220,10 @@ Partial Public Class ICFMR_Page15
                 drow.EndEdit()
                 cb.GetUpdateCommand()
 
-                Dim DB1 As New DataSet
-                DB1 = db.GetChanges
+                Dim DB1 As DataSet = db.GetChanges
                 If DB1 Is Nothing Then Exit Sub
                 If DB1.Tables(0).Rows.Count = 0 Then Exit Sub
-                Dim x As Integer
-                x = da.Update(DB1)
+                da.Update(DB1)
                 db.AcceptChanges()
             End If
 
@@ -267,13 +263,13 @@ Partial Public Class ICFMR_Page15
 
         ' Marks the standard grid as the one in use.
         isGrdMisc = False
-        Dim GrddgC As DataGridCell
+        Dim nextCell As DataGridCell
         ' Leaving column 3 jumps to column 2 of the next row. The target is column 2, so if the
         ' handler runs again it skips this branch.
         If DgPage15.CurrentCell.ColumnNumber = 3 Then
-            GrddgC.ColumnNumber = 2
-            GrddgC.RowNumber = DgPage15.CurrentRowIndex + 1
-            DgPage15.CurrentCell = GrddgC
+            nextCell.ColumnNumber = 2
+            nextCell.RowNumber = DgPage15.CurrentRowIndex + 1
+            DgPage15.CurrentCell = nextCell
             getUpdateParam(DgPage15)
 
         End If
@@ -293,7 +289,6 @@ Partial Public Class ICFMR_Page15
             If DataFileOpen = True Then
                 IntrowNumber = DgPage15.CurrentRowIndex
                 IntcolNumber = DgPage15.CurrentCell.ColumnNumber
-                Dim sqlstr As String = "Select * from Page15 where pg15_Page15_pk <=18"
                 intDeactivate = 1
                 updatepageMiscRow()
             End If
@@ -304,7 +299,7 @@ Partial Public Class ICFMR_Page15
         Catch ex As Exception
             ' Unlike the update routines, other errors here are shown to the user and not
             ' rethrown.
-            MsgBox("Error has occurred during deactivate" + ex.Message.ToString)
+            MsgBox("Error has occurred during deactivate" + ex.Message)
         End Try
     End Sub
 
@@ -333,8 +328,7 @@ Partial Public Class ICFMR_Page15
                 db.Tables(0).Rows.Add(drow)
                 cb.GetInsertCommand()
                 Dim cb1 As New OleDbCommandBuilder(da)
-                Dim x As Integer
-                x = da.Update(db)
+                da.Update(db)
 
             Else
                 da = New OleDbDataAdapter("Select * from Page15 where pg15_Page15_pk >18", con)
@@ -367,12 +361,10 @@ Partial Public Class ICFMR_Page15
                 drow.EndEdit()
                 cb.GetUpdateCommand()
 
-                Dim DB1 As New DataSet
-                DB1 = db.GetChanges
+                Dim DB1 As DataSet = db.GetChanges
                 If DB1 Is Nothing Then Exit Sub
                 If DB1.Tables(0).Rows.Count = 0 Then Exit Sub
-                Dim x As Integer
-                x = da.Update(DB1)
+                da.Update(DB1)
                 db.AcceptChanges()
             End If
 
@@ -386,14 +378,14 @@ Partial Public Class ICFMR_Page15
 
     Private Sub DgMiscPage15_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DgMiscPage15.CurrentCellChanged
         isGrdMisc = True
-        Dim GrddgC As DataGridCell
-        GrddgC = DgMiscPage15.CurrentCell
+        Dim currentCell As DataGridCell
+        currentCell = DgMiscPage15.CurrentCell
         ' Reaching column 3 or 4 wraps to column 0 of the next row.
-        If GrddgC.ColumnNumber = 3 Or DgMiscPage15.CurrentCell.ColumnNumber = 4 Then
-            Dim gddgr As DataGridCell
-            gddgr.ColumnNumber = 0
-            gddgr.RowNumber = DgMiscPage15.CurrentRowIndex + 1
-            DgMiscPage15.CurrentCell = gddgr
+        If currentCell.ColumnNumber = 3 Or DgMiscPage15.CurrentCell.ColumnNumber = 4 Then
+            Dim nextCell As DataGridCell
+            nextCell.ColumnNumber = 0
+            nextCell.RowNumber = DgMiscPage15.CurrentRowIndex + 1
+            DgMiscPage15.CurrentCell = nextCell
         End If
         If DataFileOpen Then updatepageMiscRow()
 
