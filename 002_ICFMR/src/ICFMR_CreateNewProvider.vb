@@ -69,7 +69,7 @@ Public Class ICFMR_CreateNewProvider
                         If ex.InnerException IsNot Nothing Then
                             MessageBox.Show("Inner Exc: " + ex.InnerException.ToString())
                         End If
-                        MessageBox.Show("Error Occurred while creating New Provider", ex.Message.ToString)
+                        MessageBox.Show("Error Occurred while creating New Provider", ex.Message)
                     End Try
                 End If
             End If

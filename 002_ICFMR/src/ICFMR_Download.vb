@@ -158,7 +158,7 @@ Public Class ICFMR_Download
             MessageBox.Show(" Download completed successfully!")
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
             ' Closing finishes the archive, which fails again on a full diskette.
             Try
                 If Not zStream Is Nothing Then zStream.Close()

@@ -41,7 +41,7 @@ Public Class ICFMR_PrintPage
         Me.Width = objwidth
         Me.Height = objheight
         ' The help file is expected in the application's startup folder.
-        HelpProvider1.HelpNamespace = Application.StartupPath.ToString & "\ICFMRv12.chm"
+        HelpProvider1.HelpNamespace = Application.StartupPath & "\ICFMRv12.chm"
         Me.HelpButton = True
         HelpProvider1.SetHelpNavigator(Me, HelpNavigator.Topic)
         ProgressBar.Visible = False

@@ -67,7 +67,7 @@ Public Class ICFMR_Upload
             strDirectories = GetDirectories(strSelectedDrive)
 
         Catch ex As System.Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             blnError = True
             Exit Sub
         End Try
@@ -208,7 +208,7 @@ Public Class ICFMR_Upload
 
         Catch ex As Exception
 
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
 
         Finally
             If Not fs Is Nothing Then fs.Close()

@@ -65,7 +65,7 @@ Public Class ICFMR_pageRestore
         Try
             strDirectories = System.IO.Directory.GetDirectories(strSelectedDrive)
         Catch Exp As Exception
-            MessageBox.Show(Exp.Message.ToString)
+            MessageBox.Show(Exp.Message)
             blnError = True
             Exit Sub
         End Try
@@ -236,7 +236,7 @@ Public Class ICFMR_pageRestore
 
 
         Catch Exp As Exception
-            MessageBox.Show(Exp.Message.ToString)
+            MessageBox.Show(Exp.Message)
         Finally
             If Not zipin Is Nothing Then
                 zipin.Close()
