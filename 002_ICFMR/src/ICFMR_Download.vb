@@ -22,7 +22,6 @@ Public Class ICFMR_Download
         Dim intRow As Integer
         Dim strDrives() As String
         strDrives = System.IO.Directory.GetLogicalDrives
-        intRow = 0
         intRow = System.IO.Directory.GetLogicalDrives.Length - 1
         Do While intRow >= 0
             ' Walking from the last drive to the first while inserting at 0 keeps the order
@@ -115,7 +114,6 @@ Public Class ICFMR_Download
             ' Drive names from GetLogicalDrives end in a backslash, so this gives a path like
             ' "A:\BACKUP3".
             NewDir = strDriveName + "BACKUP" & j
-            NewDir = NewDir
             Directory.CreateDirectory(NewDir)
             'RESOLVED BUG#2895-Download to diskette creates different zip file name 
 

@@ -36,8 +36,6 @@ Public Class ICFMR_PrintPage
     End Sub
 
     Private Sub ICFMR_PrintPage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim p As New Point
-        p.X = 8
         Me.Width = objwidth
         Me.Height = objheight
         ' The help file is expected in the application's startup folder.
@@ -55,7 +53,6 @@ Public Class ICFMR_PrintPage
         dResult = objSavefile.ShowDialog
         Dim pdfe As New PdfMerge
         Dim sFilename As String
-        Dim sList As String
         Dim oFso As Object
         Dim intSelectOption As Integer
         ' On Cancel the method returns without touching the progress bar or the report path.
@@ -86,8 +83,7 @@ Public Class ICFMR_PrintPage
                     Exit Sub
                 End Try
             End If
-            sList = clsCommonFunction.mStrReportPath
-            oFso = sList.Split(",")
+            oFso = clsCommonFunction.mStrReportPath.Split(",")
             pdfe.MergeFiles(sFilename, oFso)
             ProgressBar.Value = ListBox1.SelectedIndices.Count + 1
             ProgressBar.Update()

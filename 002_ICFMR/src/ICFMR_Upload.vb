@@ -43,7 +43,6 @@ Public Class ICFMR_Upload
         'populate diskette combo
 
         varDirectoriesNew = GetLogicalDrives()
-        intDrvCnt = 0
 
 
         intDrvCnt = GetLogicalDrives.Length() - 1
@@ -59,7 +58,6 @@ Public Class ICFMR_Upload
     Sub GetLatestFolder()
 
         Dim intDrvCnt As Integer
-        Dim intCounter As Integer = 1
         intmax = 0
         strSelectedDrive = Cmb_Drive.Text
 
@@ -87,7 +85,6 @@ Public Class ICFMR_Upload
                         intmax = CInt(strDirectories(intDrvCnt).Substring(9, strDirectories(intDrvCnt).Length - 9))
                     End If
 
-                    intCounter = intCounter + 1
                 End If
             Next
 
@@ -229,9 +226,8 @@ Public Class ICFMR_Upload
     Function Getfile1(ByVal strPath As String) As Object
         Dim strFilename As String = ""
         Dim I1
-        Dim path As String = strPath
         Dim arr1 As Object
-        arr1 = Split(path, "\")
+        arr1 = Split(strPath, "\")
         For I1 = 0 To UBound(arr1)
             If I1 = UBound(arr1) Then
                 strFilename = arr1(I1)

@@ -11,7 +11,6 @@ Public Class ICFMR_pageDeleteProvider
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_delete.Click
         Dim strProNo As String
-        Dim strProName As String
         Dim dataSource As String
         Dim dtDueDate As String
         Dim SubDirectory As String
@@ -23,7 +22,6 @@ Public Class ICFMR_pageDeleteProvider
             dataSource = System.AppDomain.CurrentDomain.BaseDirectory + "data\"
         End If
 
-        strProName = Me.txt_providername.Text
         strProNo = Me.txt_prono.Text
         dtDueDate = GetDateFormat(CDate(DateTimePicker1.Text))
         If strProNo.Length > 15 Or strProNo.Length = 0 Then
@@ -37,9 +35,7 @@ Public Class ICFMR_pageDeleteProvider
         ' Slashes cannot appear in a folder name, so they become dashes.
         SubDirectory = Replace(dtDueDate, "/", "-")
         dataSource = dataSource + strProNo + "_" + SubDirectory
-        Dim ArrSubDirectory As Array
         Dim strDirectory As New DirectoryInfo(dataSource)
-        ArrSubDirectory = dataSource.Split("\")
         If strDirectory.Exists Then
             ' A name of eight spaces counts as no provider selected, and nothing is deleted.
             If CurrentDataFolderName = "        " Then

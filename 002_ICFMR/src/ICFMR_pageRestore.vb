@@ -43,7 +43,6 @@ Public Class ICFMR_pageRestore
         Dim strDriveNames() As String
         Dim intDrivenamecnt As Integer
         strDriveNames = System.IO.Directory.GetLogicalDrives
-        intDrivenamecnt = 0
         intDrivenamecnt = System.IO.Directory.GetLogicalDrives.Length - 1
         While intDrivenamecnt >= 0
             ' Inserting at index 0 while walking backwards keeps the order returned by
@@ -57,9 +56,7 @@ Public Class ICFMR_pageRestore
     Public Sub GetLatestFolder()
         Dim strtempFileName As String
         Dim intFilesCount As Integer
-        Dim intDirectoryCount As Integer
 
-        intDirectoryCount = 1
         intmax = 0
         strSelectedDrive = Cmb_Drive.Text
         Try
@@ -85,7 +82,6 @@ Public Class ICFMR_pageRestore
                             End If
 
                         End If
-                        intDirectoryCount += 1
                     End If
                 End If
             Next
@@ -121,7 +117,6 @@ Public Class ICFMR_pageRestore
         Dim strZipEntry As ZipEntry
         Dim strNameLength As String
         Dim blnRetVals As Object
-        Dim strDataSourcef As String
         Dim strUnZippedDataFileName As String
         Dim zipin As ZipInputStream
         Dim intReadSize As Integer
@@ -150,7 +145,6 @@ Public Class ICFMR_pageRestore
 
         Try
             Try
-                strDataSourcef = clsCommonFunction.con.ConnectionString
                 strFileName = clsCommonFunction.CurrentDataFolderName & ".zip"
                 Dim FilesList() As String = Directory.GetFiles(strFullZipDataPath)
                 Dim FilesList_Count As Integer
@@ -247,8 +241,7 @@ Public Class ICFMR_pageRestore
 
             If clsCommonFunction.con.State = ConnectionState.Closed And clsCommonFunction.DataFileOpen And blnRestored Then
                 ' For "P1.zip" this opens data\P1\P1.mdb and makes P1 the current provider.
-                strDataSourcef = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strPath & strRestoreProviderFileName.Replace(".zip", "") & "\" & strRestoreProviderFileName.Replace(".zip", ".mdb")
-                clsCommonFunction.con.ConnectionString = strDataSourcef
+                clsCommonFunction.con.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strPath & strRestoreProviderFileName.Replace(".zip", "") & "\" & strRestoreProviderFileName.Replace(".zip", ".mdb")
                 clsCommonFunction.con.Open()
                 clsCommonFunction.CurrentDataFolderName = strRestoreProviderFileName.Replace(".zip", "")
                 clsCommonFunction.CurrentDataSelected = clsCommonFunction.CurrentDataFolderName
