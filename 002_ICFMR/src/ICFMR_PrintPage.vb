@@ -11,9 +11,6 @@ Public Class ICFMR_PrintPage
 
     Dim objheight, objwidth As Integer
     Private myDocumentToPrint As New Printing.PrintDocument
-    Private printDialog1 As System.Windows.Forms.PrintDialog
-    Private printPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
-    Private myPageAlreadySetUp As Boolean = False
     Dim Crp_Page1 As ICFMR_Rpt_Page1 = New ICFMR_Rpt_Page1
     Dim Crp_Page2 As ICFMR_Rpt_Page2 = New ICFMR_Rpt_Page2
     Dim Crp_Page3 As ICFMR_Rpt_Page3 = New ICFMR_Rpt_Page3

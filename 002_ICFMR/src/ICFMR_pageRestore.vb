@@ -9,7 +9,6 @@ Public Class ICFMR_pageRestore
     Dim strRestoreProviderFileName As String
     Dim strDirectories() As String
     Dim strPath As String
-    Dim strCurrentDataFolderName As String
     ''' <summary>
     ''' The highest BACKUPn number on the selected drive, found anew by GetLatestFolder on each click.
     ''' </summary>
@@ -36,7 +35,6 @@ Public Class ICFMR_pageRestore
         Else
             strPath = System.AppDomain.CurrentDomain.BaseDirectory & "data\"
         End If
-        strCurrentDataFolderName = strPath & clsCommonFunction.CurrentDataFolderName
     End Sub
 
     Public Sub Sub_FillCombo()
