@@ -115,8 +115,9 @@ Public Class ICFMR_Download
             ' "A:\BACKUP3".
             NewDir = strDriveName + "BACKUP" & j
             Directory.CreateDirectory(NewDir)
-            'RESOLVED BUG#2895-Download to diskette creates different zip file name 
 
+            ' The archive takes the provider folder's name, which the upload compares with the open
+            ' provider's.
             Dim zipfilename As String = clsCommonFunction.CurrentDataFolderName
             zStream = New ZipOutputStream(System.IO.File.Create(NewDir & "\" & zipfilename & ".zip"))
             zStream.SetLevel(6)
