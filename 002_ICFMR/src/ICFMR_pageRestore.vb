@@ -112,9 +112,9 @@ Public Class ICFMR_pageRestore
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim strFileName As String
-        Dim strZipEntry As ZipEntry
-        Dim strNameLength As String
-        Dim blnRetVals As Object
+        Dim objZipEntry As ZipEntry
+        Dim strDataFileName As String
+        Dim objAnswer As Object
         Dim strUnZippedDataFileName As String
         Dim zipin As ZipInputStream
         Dim intReadSize As Integer
@@ -128,9 +128,9 @@ Public Class ICFMR_pageRestore
             blnError = False
             Exit Sub
         End If
-        blnRetVals = MessageBox.Show("Ready to begin upload (restore). If using diskette media," & vbCrLf & "please insert and ready diskette before proceeding. Based on" & vbCrLf & "drive selection, 'BACKUPx' folder will be used from drive " & strSelectedDrive.TrimEnd("\"c) & ".", "Information", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
+        objAnswer = MessageBox.Show("Ready to begin upload (restore). If using diskette media," & vbCrLf & "please insert and ready diskette before proceeding. Based on" & vbCrLf & "drive selection, 'BACKUPx' folder will be used from drive " & strSelectedDrive.TrimEnd("\"c) & ".", "Information", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
 
-        If blnRetVals = MsgBoxResult.Cancel Then
+        If objAnswer = MsgBoxResult.Cancel Then
             Exit Sub
         End If
 
@@ -146,7 +146,7 @@ Public Class ICFMR_pageRestore
                 strFileName = clsCommonFunction.CurrentDataFolderName & ".zip"
                 Dim FilesList() As String = Directory.GetFiles(strFullZipDataPath)
                 Dim FilesList_Count As Integer
-                Dim count As Integer
+                Dim intAnswer As Integer
                 For FilesList_Count = 0 To FilesList.Length - 1
                     ' If no name ends in ".zip", the index ends equal to the length, the next line
                     ' throws, and the outer Catch shows the message.
@@ -154,17 +154,17 @@ Public Class ICFMR_pageRestore
                         Exit For
                     End If
                 Next
-                Dim ZipFile As String = System.IO.Path.GetFileName(FilesList(FilesList_Count))
+                Dim strZipFileName As String = System.IO.Path.GetFileName(FilesList(FilesList_Count))
 
                 ' Compares the archive name with the current provider's folder name plus ".zip".
-                If strFileName <> ZipFile Then
-                    count = MessageBox.Show("Provider files originated from a hard disk folder" & vbCrLf & "location other than the currently selected provider." & vbCrLf & vbCrLf & "Do you wish to attempt to restore to the original provider's" & vbCrLf & "folder?", "Confirm", MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
-                    If count = MsgBoxResult.Cancel Then
+                If strFileName <> strZipFileName Then
+                    intAnswer = MessageBox.Show("Provider files originated from a hard disk folder" & vbCrLf & "location other than the currently selected provider." & vbCrLf & vbCrLf & "Do you wish to attempt to restore to the original provider's" & vbCrLf & "folder?", "Confirm", MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
+                    If intAnswer = MsgBoxResult.Cancel Then
                         Exit Sub
                     End If
                 End If
-                blnRetVals = MessageBox.Show("Uploading (restoring) from media folder  " & strFullZipDataPath.Substring(strSelectedDrive.Length) & " for this provider." & vbCrLf & vbCrLf & "Restoring To: " & strPath & strRestoreProviderFileName.Replace(".zip", "") & vbCrLf & "Using: LanraLor Technologies, ICF/MR v12 " & clsCommonFunction.StrCreateDate & ".", "Confirm", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
-                If blnRetVals = MsgBoxResult.Cancel Then
+                objAnswer = MessageBox.Show("Uploading (restoring) from media folder  " & strFullZipDataPath.Substring(strSelectedDrive.Length) & " for this provider." & vbCrLf & vbCrLf & "Restoring To: " & strPath & strRestoreProviderFileName.Replace(".zip", "") & vbCrLf & "Using: LanraLor Technologies, ICF/MR v12 " & clsCommonFunction.StrCreateDate & ".", "Confirm", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
+                If objAnswer = MsgBoxResult.Cancel Then
                     Exit Sub
                 End If
                 ' The database is closed before it is overwritten. The Finally block reopens it
@@ -178,26 +178,26 @@ Public Class ICFMR_pageRestore
             End Try
 
             ' Only the first entry in the archive is extracted.
-            strZipEntry = zipin.GetNextEntry()
-            If Not IsNothing(strZipEntry) Then
+            objZipEntry = zipin.GetNextEntry()
+            If Not IsNothing(objZipEntry) Then
 
                 strFileName = strPath & strRestoreProviderFileName.Replace(".zip", "")
-                strNameLength = System.IO.Path.GetFileName(strFileName)
+                strDataFileName = System.IO.Path.GetFileName(strFileName)
                 ' For "P1.zip" this writes data\P1\P1TEMPXXX.mdb first, then copies it over P1.mdb
                 ' and deletes the temporary file. A failed extraction therefore leaves the
                 ' existing P1.mdb in place.
-                strUnZippedDataFileName = "\" & strNameLength & "TEMPXXX.mdb"
-                strNameLength = "\" & strNameLength & ".mdb"
+                strUnZippedDataFileName = "\" & strDataFileName & "TEMPXXX.mdb"
+                strDataFileName = "\" & strDataFileName & ".mdb"
                 If Not System.IO.Directory.Exists(strFileName) Then
                     System.IO.Directory.CreateDirectory(strFileName)
                 Else
-                    blnRetVals = MessageBox.Show("Folder for this provider already exists on this drive" & vbCrLf & vbCrLf & "Select OK to overwrite the existing files in this folder" & vbCrLf & "or CANCEL to exit now.", "Confirm", MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
-                    If blnRetVals = MsgBoxResult.Cancel Then
+                    objAnswer = MessageBox.Show("Folder for this provider already exists on this drive" & vbCrLf & vbCrLf & "Select OK to overwrite the existing files in this folder" & vbCrLf & "or CANCEL to exit now.", "Confirm", MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
+                    If objAnswer = MsgBoxResult.Cancel Then
                         Exit Sub
                     End If
 
                 End If
-                If strNameLength <> String.Empty Then
+                If strDataFileName <> String.Empty Then
                     fileoutstream = File.Create(strFileName & strUnZippedDataFileName)
                     intReadSize = 2049
                     ' Gives 2049 bytes, because the bound is inclusive. The 2049 assigned above is
@@ -212,7 +212,7 @@ Public Class ICFMR_pageRestore
                         End If
                     End While
                     fileoutstream.Close()
-                    File.Copy(strFileName & strUnZippedDataFileName, strFileName & strNameLength, True)
+                    File.Copy(strFileName & strUnZippedDataFileName, strFileName & strDataFileName, True)
                     File.Delete(strFileName & strUnZippedDataFileName)
                     blnRestored = True
                 End If
