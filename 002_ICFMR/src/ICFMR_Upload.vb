@@ -108,9 +108,9 @@ Public Class ICFMR_Upload
             blnError = False
             Exit Sub
         End If
-        Dim msgbox2
-        msgbox2 = MessageBox.Show("Please insert and ready diskette for this provider in drive" & strSelectedDrive, "Confirm", MessageBoxButtons.OKCancel)
-        If msgbox2 = MsgBoxResult.Cancel Then
+        Dim insertAnswer
+        insertAnswer = MessageBox.Show("Please insert and ready diskette for this provider in drive" & strSelectedDrive, "Confirm", MessageBoxButtons.OKCancel)
+        If insertAnswer = MsgBoxResult.Cancel Then
             Exit Sub
         End If
 
@@ -126,25 +126,25 @@ Public Class ICFMR_Upload
 
                 If strDBFolderName <> Getfile1(strFiles(0)) Then
 
-                    Dim msgbox1 = MessageBox.Show("Diskette provider file originated from a hard disk directory location other than the currently selected provider directory as shown above. Do you wish to continue with the restore into the currently selected provider directory as shown above.", "Confirm", MessageBoxButtons.OKCancel)
-                    If msgbox1 = MsgBoxResult.Cancel Then
+                    Dim otherFolderAnswer = MessageBox.Show("Diskette provider file originated from a hard disk directory location other than the currently selected provider directory as shown above. Do you wish to continue with the restore into the currently selected provider directory as shown above.", "Confirm", MessageBoxButtons.OKCancel)
+                    If otherFolderAnswer = MsgBoxResult.Cancel Then
                         Exit Sub
                     End If
 
                 End If
 
 
-                Dim msgbox
+                Dim restoreAnswer
                 ' Substring(3) drops the "A:\" root from the displayed path.
-                msgbox = MessageBox.Show("Uploading from diskette directory  " & strFullZipDataPath.Substring(3, strFullZipDataPath.Length - 3) & " for this provider. Restoring into  " & strCurrentDataFolderName & " with backup from  " & strPath & Getfile1(strFiles(0)), "Confirm", MessageBoxButtons.OKCancel)
-                If msgbox = MsgBoxResult.Cancel Then
+                restoreAnswer = MessageBox.Show("Uploading from diskette directory  " & strFullZipDataPath.Substring(3, strFullZipDataPath.Length - 3) & " for this provider. Restoring into  " & strCurrentDataFolderName & " with backup from  " & strPath & Getfile1(strFiles(0)), "Confirm", MessageBoxButtons.OKCancel)
+                If restoreAnswer = MsgBoxResult.Cancel Then
                     Exit Sub
                 End If
 
 
-                Dim msgbox3
-                msgbox3 = MessageBox.Show("Directory for this provider already exists on this drive as                                                                                                         " & strCurrentDataFolderName & "                                                                        Select CANCEL to exit now , or  Select OK to overwrite the existing file.", "Confirm", MessageBoxButtons.OKCancel)
-                If msgbox3 = MsgBoxResult.Cancel Then
+                Dim overwriteAnswer
+                overwriteAnswer = MessageBox.Show("Directory for this provider already exists on this drive as                                                                                                         " & strCurrentDataFolderName & "                                                                        Select CANCEL to exit now , or  Select OK to overwrite the existing file.", "Confirm", MessageBoxButtons.OKCancel)
+                If overwriteAnswer = MsgBoxResult.Cancel Then
                     Exit Sub
                 End If
 
