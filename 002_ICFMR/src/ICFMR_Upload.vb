@@ -122,9 +122,9 @@ Public Class ICFMR_Upload
                 ' Only the first file in the backup folder is used. An empty folder makes
                 ' strFiles(0) throw, and the outer Catch shows the message.
                 Dim strFiles() As String = Directory.GetFiles(strFullZipDataPath)
-                MessageBox.Show(Getfile1(strFiles(0)))
+                MessageBox.Show(GetFileName(strFiles(0)))
 
-                If strDBFolderName <> Getfile1(strFiles(0)) Then
+                If strDBFolderName <> GetFileName(strFiles(0)) Then
 
                     Dim otherFolderAnswer = MessageBox.Show("Diskette provider file originated from a hard disk directory location other than the currently selected provider directory as shown above. Do you wish to continue with the restore into the currently selected provider directory as shown above.", "Confirm", MessageBoxButtons.OKCancel)
                     If otherFolderAnswer = MsgBoxResult.Cancel Then
@@ -136,7 +136,7 @@ Public Class ICFMR_Upload
 
                 Dim restoreAnswer
                 ' Substring(3) drops the "A:\" root from the displayed path.
-                restoreAnswer = MessageBox.Show("Uploading from diskette directory  " & strFullZipDataPath.Substring(3, strFullZipDataPath.Length - 3) & " for this provider. Restoring into  " & strCurrentDataFolderName & " with backup from  " & strPath & Getfile1(strFiles(0)), "Confirm", MessageBoxButtons.OKCancel)
+                restoreAnswer = MessageBox.Show("Uploading from diskette directory  " & strFullZipDataPath.Substring(3, strFullZipDataPath.Length - 3) & " for this provider. Restoring into  " & strCurrentDataFolderName & " with backup from  " & strPath & GetFileName(strFiles(0)), "Confirm", MessageBoxButtons.OKCancel)
                 If restoreAnswer = MsgBoxResult.Cancel Then
                     Exit Sub
                 End If
@@ -223,7 +223,7 @@ Public Class ICFMR_Upload
     ''' Returns the text after the last backslash, e.g. "A:\BACKUP3\prov.zip" gives "prov.zip"; with
     ''' no backslash the whole string comes back.
     ''' </summary>
-    Function Getfile1(ByVal strPath As String) As Object
+    Function GetFileName(ByVal strPath As String) As Object
         Dim strFilename As String = ""
         Dim I1
         Dim arr1 As Object

@@ -262,7 +262,7 @@ Public Class ICFMR_pageRestore
     ''' <summary>
     ''' Returns the part after the last backslash, e.g. "E:\BACKUP12\P1.zip" gives "P1.zip".
     ''' </summary>
-    Public Function Getfile1(ByVal strPath As String)
+    Public Function GetFileName(ByVal strPath As String)
         Dim farray As Object = Split(strPath, "\")
         Dim strFileName As String
         Dim count As Object
