@@ -9,11 +9,11 @@ Public Class ICFMR_pageDeleteProvider
         Me.Close()
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_delete.Click
+    Private Sub Btn_delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_delete.Click
         Dim strProNo As String
         Dim dataSource As String
         Dim dtDueDate As String
-        Dim SubDirectory As String
+        Dim strYearEnd As String
         Environment.CurrentDirectory = System.AppDomain.CurrentDomain.BaseDirectory.Replace("\bin\", "\data")
 
         If System.AppDomain.CurrentDomain.BaseDirectory.IndexOf("bin") > 0 Then
@@ -33,10 +33,10 @@ Public Class ICFMR_pageDeleteProvider
 
         End If
         ' Slashes cannot appear in a folder name, so they become dashes.
-        SubDirectory = Replace(dtDueDate, "/", "-")
-        dataSource = dataSource + strProNo + "_" + SubDirectory
-        Dim strDirectory As New DirectoryInfo(dataSource)
-        If strDirectory.Exists Then
+        strYearEnd = Replace(dtDueDate, "/", "-")
+        dataSource = dataSource + strProNo + "_" + strYearEnd
+        Dim dirProvider As New DirectoryInfo(dataSource)
+        If dirProvider.Exists Then
             ' A name of eight spaces counts as no provider selected, and nothing is deleted.
             If CurrentDataFolderName = "        " Then
                 MsgBox("Please select provider")
@@ -64,7 +64,7 @@ Public Class ICFMR_pageDeleteProvider
                     End If
                     ' Runs only after a Yes to every prompt that was shown; True removes the
                     ' folder with all its files and subfolders.
-                    strDirectory.Delete(True)
+                    dirProvider.Delete(True)
                     ObjMainForm.Sub_FormReportsMenu()
                     ' CurrentDataSelected still holds the deleted folder's name here, so the same
                     ' test decides whether the open report must be reset.
