@@ -50,7 +50,7 @@ Public Class ICFMR_PrintPage
         dResult = objSavefile.ShowDialog
         Dim pdfe As New PdfMerge
         Dim sFilename As String
-        Dim oFso As Object
+        Dim arrReportFiles As Object
         Dim intSelectOption As Integer
         ' On Cancel the method returns without touching the progress bar or the report path.
         If dResult = DialogResult.OK Then
@@ -80,8 +80,8 @@ Public Class ICFMR_PrintPage
                     Exit Sub
                 End Try
             End If
-            oFso = clsCommonFunction.mStrReportPath.Split(",")
-            pdfe.MergeFiles(sFilename, oFso)
+            arrReportFiles = clsCommonFunction.mStrReportPath.Split(",")
+            pdfe.MergeFiles(sFilename, arrReportFiles)
             ProgressBar.Value = ListBox1.SelectedIndices.Count + 1
             ProgressBar.Update()
             ProgressBar.Visible = False
