@@ -22,8 +22,6 @@ Partial Class ICFMR_pageRestore
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label
-    Friend WithEvents Drive_box As Microsoft.VisualBasic.Compatibility.VB6.DriveListBox
-    Friend WithEvents DriveListBox1 As Microsoft.VisualBasic.Compatibility.VB6.DriveListBox
     Friend WithEvents Cmb_Drive As System.Windows.Forms.ComboBox
     Friend WithEvents btnCancel As System.Windows.Forms.Button
     Friend WithEvents Button1 As System.Windows.Forms.Button
