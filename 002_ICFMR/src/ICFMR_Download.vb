@@ -22,7 +22,6 @@ Public Class ICFMR_Download
         Dim intRow As Integer
         Dim strDrives() As String
         strDrives = System.IO.Directory.GetLogicalDrives
-        intRow = 0
         intRow = System.IO.Directory.GetLogicalDrives.Length - 1
         Do While intRow >= 0
             ' Walking from the last drive to the first while inserting at 0 keeps the order
@@ -115,10 +114,10 @@ Public Class ICFMR_Download
             ' Drive names from GetLogicalDrives end in a backslash, so this gives a path like
             ' "A:\BACKUP3".
             NewDir = strDriveName + "BACKUP" & j
-            NewDir = NewDir
             Directory.CreateDirectory(NewDir)
-            'RESOLVED BUG#2895-Download to diskette creates different zip file name 
 
+            ' The archive takes the provider folder's name, which the upload compares with the open
+            ' provider's.
             Dim zipfilename As String = clsCommonFunction.CurrentDataFolderName
             zStream = New ZipOutputStream(System.IO.File.Create(NewDir & "\" & zipfilename & ".zip"))
             zStream.SetLevel(6)
@@ -158,7 +157,7 @@ Public Class ICFMR_Download
             MessageBox.Show(" Download completed successfully!")
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
             ' Closing finishes the archive, which fails again on a full diskette.
             Try
                 If Not zStream Is Nothing Then zStream.Close()

@@ -11,9 +11,6 @@ Public Class ICFMR_PrintPage
 
     Dim objheight, objwidth As Integer
     Private myDocumentToPrint As New Printing.PrintDocument
-    Private printDialog1 As System.Windows.Forms.PrintDialog
-    Private printPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
-    Private myPageAlreadySetUp As Boolean = False
     Dim Crp_Page1 As ICFMR_Rpt_Page1 = New ICFMR_Rpt_Page1
     Dim Crp_Page2 As ICFMR_Rpt_Page2 = New ICFMR_Rpt_Page2
     Dim Crp_Page3 As ICFMR_Rpt_Page3 = New ICFMR_Rpt_Page3
@@ -36,12 +33,10 @@ Public Class ICFMR_PrintPage
     End Sub
 
     Private Sub ICFMR_PrintPage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim p As New Point
-        p.X = 8
         Me.Width = objwidth
         Me.Height = objheight
         ' The help file is expected in the application's startup folder.
-        HelpProvider1.HelpNamespace = Application.StartupPath.ToString & "\ICFMRv12.chm"
+        HelpProvider1.HelpNamespace = Application.StartupPath & "\ICFMRv12.chm"
         Me.HelpButton = True
         HelpProvider1.SetHelpNavigator(Me, HelpNavigator.Topic)
         ProgressBar.Visible = False
@@ -55,8 +50,7 @@ Public Class ICFMR_PrintPage
         dResult = objSavefile.ShowDialog
         Dim pdfe As New PdfMerge
         Dim sFilename As String
-        Dim sList As String
-        Dim oFso As Object
+        Dim arrReportFiles As Object
         Dim intSelectOption As Integer
         ' On Cancel the method returns without touching the progress bar or the report path.
         If dResult = DialogResult.OK Then
@@ -86,9 +80,8 @@ Public Class ICFMR_PrintPage
                     Exit Sub
                 End Try
             End If
-            sList = clsCommonFunction.mStrReportPath
-            oFso = sList.Split(",")
-            pdfe.MergeFiles(sFilename, oFso)
+            arrReportFiles = clsCommonFunction.mStrReportPath.Split(",")
+            pdfe.MergeFiles(sFilename, arrReportFiles)
             ProgressBar.Value = ListBox1.SelectedIndices.Count + 1
             ProgressBar.Update()
             ProgressBar.Visible = False

@@ -43,7 +43,6 @@ Public Class ICFMR_Upload
         'populate diskette combo
 
         varDirectoriesNew = GetLogicalDrives()
-        intDrvCnt = 0
 
 
         intDrvCnt = GetLogicalDrives.Length() - 1
@@ -59,7 +58,6 @@ Public Class ICFMR_Upload
     Sub GetLatestFolder()
 
         Dim intDrvCnt As Integer
-        Dim intCounter As Integer = 1
         intmax = 0
         strSelectedDrive = Cmb_Drive.Text
 
@@ -67,7 +65,7 @@ Public Class ICFMR_Upload
             strDirectories = GetDirectories(strSelectedDrive)
 
         Catch ex As System.Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             blnError = True
             Exit Sub
         End Try
@@ -87,7 +85,6 @@ Public Class ICFMR_Upload
                         intmax = CInt(strDirectories(intDrvCnt).Substring(9, strDirectories(intDrvCnt).Length - 9))
                     End If
 
-                    intCounter = intCounter + 1
                 End If
             Next
 
@@ -111,9 +108,9 @@ Public Class ICFMR_Upload
             blnError = False
             Exit Sub
         End If
-        Dim msgbox2
-        msgbox2 = MessageBox.Show("Please insert and ready diskette for this provider in drive" & strSelectedDrive, "Confirm", MessageBoxButtons.OKCancel)
-        If msgbox2 = MsgBoxResult.Cancel Then
+        Dim insertAnswer
+        insertAnswer = MessageBox.Show("Please insert and ready diskette for this provider in drive" & strSelectedDrive, "Confirm", MessageBoxButtons.OKCancel)
+        If insertAnswer = MsgBoxResult.Cancel Then
             Exit Sub
         End If
 
@@ -125,29 +122,29 @@ Public Class ICFMR_Upload
                 ' Only the first file in the backup folder is used. An empty folder makes
                 ' strFiles(0) throw, and the outer Catch shows the message.
                 Dim strFiles() As String = Directory.GetFiles(strFullZipDataPath)
-                MessageBox.Show(Getfile1(strFiles(0)))
+                MessageBox.Show(GetFileName(strFiles(0)))
 
-                If strDBFolderName <> Getfile1(strFiles(0)) Then
+                If strDBFolderName <> GetFileName(strFiles(0)) Then
 
-                    Dim msgbox1 = MessageBox.Show("Diskette provider file originated from a hard disk directory location other than the currently selected provider directory as shown above. Do you wish to continue with the restore into the currently selected provider directory as shown above.", "Confirm", MessageBoxButtons.OKCancel)
-                    If msgbox1 = MsgBoxResult.Cancel Then
+                    Dim otherFolderAnswer = MessageBox.Show("Diskette provider file originated from a hard disk directory location other than the currently selected provider directory as shown above. Do you wish to continue with the restore into the currently selected provider directory as shown above.", "Confirm", MessageBoxButtons.OKCancel)
+                    If otherFolderAnswer = MsgBoxResult.Cancel Then
                         Exit Sub
                     End If
 
                 End If
 
 
-                Dim msgbox
+                Dim restoreAnswer
                 ' Substring(3) drops the "A:\" root from the displayed path.
-                msgbox = MessageBox.Show("Uploading from diskette directory  " & strFullZipDataPath.Substring(3, strFullZipDataPath.Length - 3) & " for this provider. Restoring into  " & strCurrentDataFolderName & " with backup from  " & strPath & Getfile1(strFiles(0)), "Confirm", MessageBoxButtons.OKCancel)
-                If msgbox = MsgBoxResult.Cancel Then
+                restoreAnswer = MessageBox.Show("Uploading from diskette directory  " & strFullZipDataPath.Substring(3, strFullZipDataPath.Length - 3) & " for this provider. Restoring into  " & strCurrentDataFolderName & " with backup from  " & strPath & GetFileName(strFiles(0)), "Confirm", MessageBoxButtons.OKCancel)
+                If restoreAnswer = MsgBoxResult.Cancel Then
                     Exit Sub
                 End If
 
 
-                Dim msgbox3
-                msgbox3 = MessageBox.Show("Directory for this provider already exists on this drive as                                                                                                         " & strCurrentDataFolderName & "                                                                        Select CANCEL to exit now , or  Select OK to overwrite the existing file.", "Confirm", MessageBoxButtons.OKCancel)
-                If msgbox3 = MsgBoxResult.Cancel Then
+                Dim overwriteAnswer
+                overwriteAnswer = MessageBox.Show("Directory for this provider already exists on this drive as                                                                                                         " & strCurrentDataFolderName & "                                                                        Select CANCEL to exit now , or  Select OK to overwrite the existing file.", "Confirm", MessageBoxButtons.OKCancel)
+                If overwriteAnswer = MsgBoxResult.Cancel Then
                     Exit Sub
                 End If
 
@@ -208,7 +205,7 @@ Public Class ICFMR_Upload
 
         Catch ex As Exception
 
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
 
         Finally
             If Not fs Is Nothing Then fs.Close()
@@ -226,12 +223,11 @@ Public Class ICFMR_Upload
     ''' Returns the text after the last backslash, e.g. "A:\BACKUP3\prov.zip" gives "prov.zip"; with
     ''' no backslash the whole string comes back.
     ''' </summary>
-    Function Getfile1(ByVal strPath As String) As Object
+    Function GetFileName(ByVal strPath As String) As Object
         Dim strFilename As String = ""
         Dim I1
-        Dim path As String = strPath
         Dim arr1 As Object
-        arr1 = Split(path, "\")
+        arr1 = Split(strPath, "\")
         For I1 = 0 To UBound(arr1)
             If I1 = UBound(arr1) Then
                 strFilename = arr1(I1)

@@ -9,7 +9,6 @@ Public Class ICFMR_pageRestore
     Dim strRestoreProviderFileName As String
     Dim strDirectories() As String
     Dim strPath As String
-    Dim strCurrentDataFolderName As String
     ''' <summary>
     ''' The highest BACKUPn number on the selected drive, found anew by GetLatestFolder on each click.
     ''' </summary>
@@ -36,14 +35,12 @@ Public Class ICFMR_pageRestore
         Else
             strPath = System.AppDomain.CurrentDomain.BaseDirectory & "data\"
         End If
-        strCurrentDataFolderName = strPath & clsCommonFunction.CurrentDataFolderName
     End Sub
 
     Public Sub Sub_FillCombo()
         Dim strDriveNames() As String
         Dim intDrivenamecnt As Integer
         strDriveNames = System.IO.Directory.GetLogicalDrives
-        intDrivenamecnt = 0
         intDrivenamecnt = System.IO.Directory.GetLogicalDrives.Length - 1
         While intDrivenamecnt >= 0
             ' Inserting at index 0 while walking backwards keeps the order returned by
@@ -57,15 +54,13 @@ Public Class ICFMR_pageRestore
     Public Sub GetLatestFolder()
         Dim strtempFileName As String
         Dim intFilesCount As Integer
-        Dim intDirectoryCount As Integer
 
-        intDirectoryCount = 1
         intmax = 0
         strSelectedDrive = Cmb_Drive.Text
         Try
             strDirectories = System.IO.Directory.GetDirectories(strSelectedDrive)
         Catch Exp As Exception
-            MessageBox.Show(Exp.Message.ToString)
+            MessageBox.Show(Exp.Message)
             blnError = True
             Exit Sub
         End Try
@@ -85,7 +80,6 @@ Public Class ICFMR_pageRestore
                             End If
 
                         End If
-                        intDirectoryCount += 1
                     End If
                 End If
             Next
@@ -118,10 +112,9 @@ Public Class ICFMR_pageRestore
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim strFileName As String
-        Dim strZipEntry As ZipEntry
-        Dim strNameLength As String
-        Dim blnRetVals As Object
-        Dim strDataSourcef As String
+        Dim objZipEntry As ZipEntry
+        Dim strDataFileName As String
+        Dim objAnswer As Object
         Dim strUnZippedDataFileName As String
         Dim zipin As ZipInputStream
         Dim intReadSize As Integer
@@ -135,9 +128,9 @@ Public Class ICFMR_pageRestore
             blnError = False
             Exit Sub
         End If
-        blnRetVals = MessageBox.Show("Ready to begin upload (restore). If using diskette media," & vbCrLf & "please insert and ready diskette before proceeding. Based on" & vbCrLf & "drive selection, 'BACKUPx' folder will be used from drive " & strSelectedDrive.TrimEnd("\"c) & ".", "Information", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
+        objAnswer = MessageBox.Show("Ready to begin upload (restore). If using diskette media," & vbCrLf & "please insert and ready diskette before proceeding. Based on" & vbCrLf & "drive selection, 'BACKUPx' folder will be used from drive " & strSelectedDrive.TrimEnd("\"c) & ".", "Information", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
 
-        If blnRetVals = MsgBoxResult.Cancel Then
+        If objAnswer = MsgBoxResult.Cancel Then
             Exit Sub
         End If
 
@@ -150,11 +143,10 @@ Public Class ICFMR_pageRestore
 
         Try
             Try
-                strDataSourcef = clsCommonFunction.con.ConnectionString
                 strFileName = clsCommonFunction.CurrentDataFolderName & ".zip"
                 Dim FilesList() As String = Directory.GetFiles(strFullZipDataPath)
                 Dim FilesList_Count As Integer
-                Dim count As Integer
+                Dim intAnswer As Integer
                 For FilesList_Count = 0 To FilesList.Length - 1
                     ' If no name ends in ".zip", the index ends equal to the length, the next line
                     ' throws, and the outer Catch shows the message.
@@ -162,17 +154,17 @@ Public Class ICFMR_pageRestore
                         Exit For
                     End If
                 Next
-                Dim ZipFile As String = System.IO.Path.GetFileName(FilesList(FilesList_Count))
+                Dim strZipFileName As String = System.IO.Path.GetFileName(FilesList(FilesList_Count))
 
                 ' Compares the archive name with the current provider's folder name plus ".zip".
-                If strFileName <> ZipFile Then
-                    count = MessageBox.Show("Provider files originated from a hard disk folder" & vbCrLf & "location other than the currently selected provider." & vbCrLf & vbCrLf & "Do you wish to attempt to restore to the original provider's" & vbCrLf & "folder?", "Confirm", MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
-                    If count = MsgBoxResult.Cancel Then
+                If strFileName <> strZipFileName Then
+                    intAnswer = MessageBox.Show("Provider files originated from a hard disk folder" & vbCrLf & "location other than the currently selected provider." & vbCrLf & vbCrLf & "Do you wish to attempt to restore to the original provider's" & vbCrLf & "folder?", "Confirm", MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
+                    If intAnswer = MsgBoxResult.Cancel Then
                         Exit Sub
                     End If
                 End If
-                blnRetVals = MessageBox.Show("Uploading (restoring) from media folder  " & strFullZipDataPath.Substring(strSelectedDrive.Length) & " for this provider." & vbCrLf & vbCrLf & "Restoring To: " & strPath & strRestoreProviderFileName.Replace(".zip", "") & vbCrLf & "Using: LanraLor Technologies, ICF/MR v12 " & clsCommonFunction.StrCreateDate & ".", "Confirm", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
-                If blnRetVals = MsgBoxResult.Cancel Then
+                objAnswer = MessageBox.Show("Uploading (restoring) from media folder  " & strFullZipDataPath.Substring(strSelectedDrive.Length) & " for this provider." & vbCrLf & vbCrLf & "Restoring To: " & strPath & strRestoreProviderFileName.Replace(".zip", "") & vbCrLf & "Using: LanraLor Technologies, ICF/MR v12 " & clsCommonFunction.StrCreateDate & ".", "Confirm", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
+                If objAnswer = MsgBoxResult.Cancel Then
                     Exit Sub
                 End If
                 ' The database is closed before it is overwritten. The Finally block reopens it
@@ -186,26 +178,26 @@ Public Class ICFMR_pageRestore
             End Try
 
             ' Only the first entry in the archive is extracted.
-            strZipEntry = zipin.GetNextEntry()
-            If Not IsNothing(strZipEntry) Then
+            objZipEntry = zipin.GetNextEntry()
+            If Not IsNothing(objZipEntry) Then
 
                 strFileName = strPath & strRestoreProviderFileName.Replace(".zip", "")
-                strNameLength = System.IO.Path.GetFileName(strFileName)
+                strDataFileName = System.IO.Path.GetFileName(strFileName)
                 ' For "P1.zip" this writes data\P1\P1TEMPXXX.mdb first, then copies it over P1.mdb
                 ' and deletes the temporary file. A failed extraction therefore leaves the
                 ' existing P1.mdb in place.
-                strUnZippedDataFileName = "\" & strNameLength & "TEMPXXX.mdb"
-                strNameLength = "\" & strNameLength & ".mdb"
+                strUnZippedDataFileName = "\" & strDataFileName & "TEMPXXX.mdb"
+                strDataFileName = "\" & strDataFileName & ".mdb"
                 If Not System.IO.Directory.Exists(strFileName) Then
                     System.IO.Directory.CreateDirectory(strFileName)
                 Else
-                    blnRetVals = MessageBox.Show("Folder for this provider already exists on this drive" & vbCrLf & vbCrLf & "Select OK to overwrite the existing files in this folder" & vbCrLf & "or CANCEL to exit now.", "Confirm", MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
-                    If blnRetVals = MsgBoxResult.Cancel Then
+                    objAnswer = MessageBox.Show("Folder for this provider already exists on this drive" & vbCrLf & vbCrLf & "Select OK to overwrite the existing files in this folder" & vbCrLf & "or CANCEL to exit now.", "Confirm", MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
+                    If objAnswer = MsgBoxResult.Cancel Then
                         Exit Sub
                     End If
 
                 End If
-                If strNameLength <> String.Empty Then
+                If strDataFileName <> String.Empty Then
                     fileoutstream = File.Create(strFileName & strUnZippedDataFileName)
                     intReadSize = 2049
                     ' Gives 2049 bytes, because the bound is inclusive. The 2049 assigned above is
@@ -220,7 +212,7 @@ Public Class ICFMR_pageRestore
                         End If
                     End While
                     fileoutstream.Close()
-                    File.Copy(strFileName & strUnZippedDataFileName, strFileName & strNameLength, True)
+                    File.Copy(strFileName & strUnZippedDataFileName, strFileName & strDataFileName, True)
                     File.Delete(strFileName & strUnZippedDataFileName)
                     blnRestored = True
                 End If
@@ -236,7 +228,7 @@ Public Class ICFMR_pageRestore
 
 
         Catch Exp As Exception
-            MessageBox.Show(Exp.Message.ToString)
+            MessageBox.Show(Exp.Message)
         Finally
             If Not zipin Is Nothing Then
                 zipin.Close()
@@ -247,8 +239,7 @@ Public Class ICFMR_pageRestore
 
             If clsCommonFunction.con.State = ConnectionState.Closed And clsCommonFunction.DataFileOpen And blnRestored Then
                 ' For "P1.zip" this opens data\P1\P1.mdb and makes P1 the current provider.
-                strDataSourcef = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strPath & strRestoreProviderFileName.Replace(".zip", "") & "\" & strRestoreProviderFileName.Replace(".zip", ".mdb")
-                clsCommonFunction.con.ConnectionString = strDataSourcef
+                clsCommonFunction.con.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strPath & strRestoreProviderFileName.Replace(".zip", "") & "\" & strRestoreProviderFileName.Replace(".zip", ".mdb")
                 clsCommonFunction.con.Open()
                 clsCommonFunction.CurrentDataFolderName = strRestoreProviderFileName.Replace(".zip", "")
                 clsCommonFunction.CurrentDataSelected = clsCommonFunction.CurrentDataFolderName
@@ -271,7 +262,7 @@ Public Class ICFMR_pageRestore
     ''' <summary>
     ''' Returns the part after the last backslash, e.g. "E:\BACKUP12\P1.zip" gives "P1.zip".
     ''' </summary>
-    Public Function Getfile1(ByVal strPath As String)
+    Public Function GetFileName(ByVal strPath As String)
         Dim farray As Object = Split(strPath, "\")
         Dim strFileName As String
         Dim count As Object
