@@ -235,7 +235,6 @@ Public Class clsCommonFunction
     Public Shared Sub setdatabaselogon()
         Dim crtable As CrystalDecisions.CrystalReports.Engine.table
         Dim reportTables As CrystalDecisions.CrystalReports.Engine.tables
-        Dim tableLogonInfos As New CrystalDecisions.Shared.TableLogOnInfos()
         Dim tableLogonInfo As New CrystalDecisions.Shared.TableLogOnInfo
         Dim myConnectionInfo As New CrystalDecisions.Shared.ConnectionInfo
         ' The file path is the text after the last "=" in the connection string. "...;Data
@@ -352,7 +351,6 @@ Public Class clsCommonFunction
 
         Try
             Dim sCmd As OleDb.OleDbCommand
-            Dim sqlQuery As String
             Dim sd As OleDb.OleDbDataAdapter
             Dim strDatabasePath As String
             Dim dsFalse As DataSet
@@ -814,7 +812,6 @@ Public Class clsCommonFunction
         Dim rpt13 As New ICFMRReports.ICFMR_Rpt_Page13
         Dim rpt17 As New ICFMRReports.ICFMR_Rpt_Page17
 
-        Dim rpt24 As New ICFMRReports.ICFMR_Rpt_Page24
         Dim strSubQuery01 As String = "", strSubQuery02 As String = ""
         Dim strLeftRptName01 As String = "", strLeftRptName02 As String = ""
 
@@ -1505,7 +1502,6 @@ Public Class clsCommonFunction
                     Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextPeriodFrom = ObjReport.ReportDefinition.ReportObjects("txtFrom")
                     TextPeriodFrom.Text = GetPeriodFrom()
-                    Dim TextPeriodFromDate1 As CrystalDecisions.CrystalReports.Engine.TextObject
                     Dim DtFromDate1 As Date
                     ' GetPeriodFrom and GetPeriodTo return an empty string when Page1 has no
                     ' value, and the current date is used then. CDate parses the MM-dd-yyyy text
@@ -1522,11 +1518,6 @@ Public Class clsCommonFunction
                     Else
                         DtToDate1 = CDate(GetPeriodTo())
                     End If
-                    Dim year1 As String
-                    year1 = DtFromDate1.Month
-
-                    Dim day1 As Integer = DtFromDate1.Day
-                    Dim year As Integer = DtFromDate1.Year
                     Dim FromtxtDate As String
                     ' Five or more M characters give the full month name in the current culture.
                     ' After the dashes become ", " and the parts are rejoined, month March and day
@@ -1909,7 +1900,6 @@ Public Class clsCommonFunction
                                 Dim dsB1 As New DataSet
                                 Dim dB1 As Double
                                 Dim dsB3 As Double
-                                Dim dsC1 As New DataSet
                                 Dim dC1 As Double
                                 Dim dsC3 As Double
                                 Dim dsD1 As New DataSet
@@ -2285,8 +2275,6 @@ Public Class clsCommonFunction
     Public Shared Function GetTotalPage12()
 
         Dim sCmd As New OleDb.OleDbCommand
-        Dim sd As New OleDb.OleDbDataAdapter
-        Dim ds As New DataSet
         Dim Pg12Total As Object = ""
 
         sCmd.CommandText = "select sum(Pg13_ExpensePerBooks) from Page13"
