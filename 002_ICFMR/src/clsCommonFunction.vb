@@ -803,10 +803,10 @@ Public Class clsCommonFunction
         ' These report instances are created on every call. Pages 4, 5, 6, 7, 11, 13 and 17 write
         ' their header text, footer and section settings on them rather than on ObjReport. One of
         ' them becomes ObjReport only after the page's query has run.
-        Dim Rpt01 As New ICFMRReports.ICFMR_Rpt_Page4
-        Dim Rpt02 As New ICFMRReports.ICFMR_Rpt_Page5
-        Dim Rpt03 As New ICFMRReports.ICFMR_Rpt_Page6
-        Dim Rpt04 As New ICFMRReports.ICFMR_Rpt_Page7
+        Dim rpt4 As New ICFMRReports.ICFMR_Rpt_Page4
+        Dim rpt5 As New ICFMRReports.ICFMR_Rpt_Page5
+        Dim rpt6 As New ICFMRReports.ICFMR_Rpt_Page6
+        Dim rpt7 As New ICFMRReports.ICFMR_Rpt_Page7
 
         Dim rpt11 As New ICFMRReports.ICFMR_Rpt_Page11
         Dim rpt13 As New ICFMRReports.ICFMR_Rpt_Page13
@@ -897,8 +897,8 @@ Public Class clsCommonFunction
                 strLeftRptName02 = "Page3c"
 
             Case 3
-                ' For page 4 the header and footer text goes on Rpt01, not on the ObjReport
-                ' created just above. ObjReport is swapped to Rpt01 further down, inside the Try,
+                ' For page 4 the header and footer text goes on rpt4, not on the ObjReport
+                ' created just above. ObjReport is swapped to rpt4 further down, inside the Try,
                 ' so a failed query leaves the unfilled instance in ObjReport.
                 ObjReport = New ICFMRReports.ICFMR_Rpt_Page4
                 If BlnAccessBlankDB = True Then
@@ -912,21 +912,21 @@ Public Class clsCommonFunction
                     strSubQuery02 = "SELECT * FROM Page4b"
 
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextFacilityName = Rpt01.ReportDefinition.ReportObjects("TXTfACILITYNAME")
+                    TextFacilityName = rpt4.ReportDefinition.ReportObjects("TXTfACILITYNAME")
                     TextFacilityName.Text = GetFacilityName()
                     Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodFrom = Rpt01.ReportDefinition.ReportObjects("txtFrom")
+                    TextPeriodFrom = rpt4.ReportDefinition.ReportObjects("txtFrom")
                     TextPeriodFrom.Text = GetPeriodFrom()
                     Dim TextPeriodTO As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodTO = Rpt01.ReportDefinition.ReportObjects("txtTo")
+                    TextPeriodTO = rpt4.ReportDefinition.ReportObjects("txtTo")
                     TextPeriodTO.Text = GetPeriodTo()
                     Dim TextVendorNo As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextVendorNo = Rpt01.ReportDefinition.ReportObjects("txtVendorNo")
+                    TextVendorNo = rpt4.ReportDefinition.ReportObjects("txtVendorNo")
                     TextVendorNo.Text = GetProviderNumber()
 
                 End If
 
-                txtObj = Rpt01.ReportDefinition.ReportObjects("txtFooter")
+                txtObj = rpt4.ReportDefinition.ReportObjects("txtFooter")
                 txtObj.Text = ProductName & " " & StrCreateDate & "                                                                     Page 4                                                                    Printed: " & Now
 
                 'sub-report name
@@ -942,21 +942,21 @@ Public Class clsCommonFunction
                 Else
 
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextFacilityName = Rpt02.ReportDefinition.ReportObjects("TXTfACILITYNAME")
+                    TextFacilityName = rpt5.ReportDefinition.ReportObjects("TXTfACILITYNAME")
                     TextFacilityName.Text = GetFacilityName()
                     Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodFrom = Rpt02.ReportDefinition.ReportObjects("txtFrom")
+                    TextPeriodFrom = rpt5.ReportDefinition.ReportObjects("txtFrom")
                     TextPeriodFrom.Text = GetPeriodFrom()
                     Dim TextPeriodTO As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodTO = Rpt02.ReportDefinition.ReportObjects("txtTo")
+                    TextPeriodTO = rpt5.ReportDefinition.ReportObjects("txtTo")
                     TextPeriodTO.Text = GetPeriodTo()
                     Dim TextVendorNo As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextVendorNo = Rpt02.ReportDefinition.ReportObjects("txtVendorNo")
+                    TextVendorNo = rpt5.ReportDefinition.ReportObjects("txtVendorNo")
                     TextVendorNo.Text = GetProviderNumber()
 
                 End If
 
-                txtObj = Rpt02.ReportDefinition.ReportObjects("txtFooter")
+                txtObj = rpt5.ReportDefinition.ReportObjects("txtFooter")
                 txtObj.Text = ProductName & " " & StrCreateDate & "                                                                     Page 5                                                                    Printed: " & Now
 
 
@@ -968,20 +968,20 @@ Public Class clsCommonFunction
                 If BlnAccessBlankDB = True Then
                 Else
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextFacilityName = Rpt03.ReportDefinition.ReportObjects("TXTfACILITYNAME")
+                    TextFacilityName = rpt6.ReportDefinition.ReportObjects("TXTfACILITYNAME")
                     TextFacilityName.Text = GetFacilityName()
                     Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodFrom = Rpt03.ReportDefinition.ReportObjects("txtFrom")
+                    TextPeriodFrom = rpt6.ReportDefinition.ReportObjects("txtFrom")
                     TextPeriodFrom.Text = GetPeriodFrom()
                     Dim TextPeriodTO As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodTO = Rpt03.ReportDefinition.ReportObjects("txtTo")
+                    TextPeriodTO = rpt6.ReportDefinition.ReportObjects("txtTo")
                     TextPeriodTO.Text = GetPeriodTo()
                     Dim TextVendorNo As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextVendorNo = Rpt03.ReportDefinition.ReportObjects("txtVendorNo")
+                    TextVendorNo = rpt6.ReportDefinition.ReportObjects("txtVendorNo")
                     TextVendorNo.Text = GetProviderNumber()
                 End If
 
-                txtObj = Rpt03.ReportDefinition.ReportObjects("txtFooter")
+                txtObj = rpt6.ReportDefinition.ReportObjects("txtFooter")
                 txtObj.Text = ProductName & " " & StrCreateDate & "                                                                     Page 6                                                                    Printed: " & Now
 
 
@@ -993,21 +993,21 @@ Public Class clsCommonFunction
                 If BlnAccessBlankDB = True Then
                 Else
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextFacilityName = Rpt04.ReportDefinition.ReportObjects("txtFacilityName")
+                    TextFacilityName = rpt7.ReportDefinition.ReportObjects("txtFacilityName")
                     TextFacilityName.Text = GetFacilityName()
                     Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodFrom = Rpt04.ReportDefinition.ReportObjects("txtFrom")
+                    TextPeriodFrom = rpt7.ReportDefinition.ReportObjects("txtFrom")
                     TextPeriodFrom.Text = GetPeriodFrom()
                     Dim TextPeriodTO As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodTO = Rpt04.ReportDefinition.ReportObjects("txtTo")
+                    TextPeriodTO = rpt7.ReportDefinition.ReportObjects("txtTo")
                     TextPeriodTO.Text = GetPeriodTo()
                     Dim TextVendorNo As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextVendorNo = Rpt04.ReportDefinition.ReportObjects("txtVendorNo")
+                    TextVendorNo = rpt7.ReportDefinition.ReportObjects("txtVendorNo")
                     TextVendorNo.Text = GetProviderNumber()
 
                 End If
 
-                txtObj = Rpt04.ReportDefinition.ReportObjects("txtFooter")
+                txtObj = rpt7.ReportDefinition.ReportObjects("txtFooter")
                 txtObj.Text = ProductName & " " & StrCreateDate & "                                                                     Page 7                                                                    Printed: " & Now
 
 
@@ -1672,32 +1672,32 @@ Public Class clsCommonFunction
                     End If
                 End If
                 ' Pg4_YesNo of the first Page4 row decides which header and detail sections of
-                ' Rpt01 are hidden, and blank mode hides a different set. An empty Page4 table
+                ' rpt4 are hidden, and blank mode hides a different set. An empty Page4 table
                 ' throws at Rows(0); that lands in the Catch below, and nothing is bound.
                 If IntPageIndex = 3 Then
                     If ds.Tables(0).Rows(0).Item("Pg4_YesNo") = True Then
                         If BlnAccessBlankDB = True Then
 
-                            Rpt01.ReportHeaderSection2.SectionFormat.EnableSuppress = True
-                            Rpt01.ReportHeaderSection4.SectionFormat.EnableSuppress = True
+                            rpt4.ReportHeaderSection2.SectionFormat.EnableSuppress = True
+                            rpt4.ReportHeaderSection4.SectionFormat.EnableSuppress = True
 
                         Else
-                            Rpt01.ReportHeaderSection2.SectionFormat.EnableSuppress = True
-                            Rpt01.ReportHeaderSection3.SectionFormat.EnableSuppress = True
+                            rpt4.ReportHeaderSection2.SectionFormat.EnableSuppress = True
+                            rpt4.ReportHeaderSection3.SectionFormat.EnableSuppress = True
 
                         End If
                     Else
-                        Rpt01.ReportHeaderSection4.SectionFormat.EnableSuppress = True
-                        Rpt01.Section2.SectionFormat.EnableSuppress = True
-                        Rpt01.DetailSection2.SectionFormat.EnableSuppress = True
-                        Rpt01.Section4.SectionFormat.EnableSuppress = True
+                        rpt4.ReportHeaderSection4.SectionFormat.EnableSuppress = True
+                        rpt4.Section2.SectionFormat.EnableSuppress = True
+                        rpt4.DetailSection2.SectionFormat.EnableSuppress = True
+                        rpt4.Section4.SectionFormat.EnableSuppress = True
                         If BlnAccessBlankDB = True Then
-                            Rpt01.ReportHeaderSection2.SectionFormat.EnableSuppress = True
-                            Rpt01.ReportHeaderSection4.SectionFormat.EnableSuppress = True
+                            rpt4.ReportHeaderSection2.SectionFormat.EnableSuppress = True
+                            rpt4.ReportHeaderSection4.SectionFormat.EnableSuppress = True
 
                         Else
-                            Rpt01.ReportHeaderSection3.SectionFormat.EnableSuppress = True
-                            Rpt01.ReportHeaderSection4.SectionFormat.EnableSuppress = True
+                            rpt4.ReportHeaderSection3.SectionFormat.EnableSuppress = True
+                            rpt4.ReportHeaderSection4.SectionFormat.EnableSuppress = True
 
                         End If
                     End If
@@ -1759,12 +1759,12 @@ Public Class clsCommonFunction
                                 End If
                             Else
 
-                                ' Page 4's subreports, Page4a and Page4b, belong to Rpt01, so they
+                                ' Page 4's subreports, Page4a and Page4b, belong to rpt4, so they
                                 ' are looked up there. For the other pages they are looked up on
                                 ' ObjReport by the name set in the page's case above.
                                 If IntPageIndex = 3 Then
-                                    objSubReport = CType(Rpt01.ReportDefinition.ReportObjects(strLeftRptName01), CrystalDecisions.CrystalReports.Engine.SubreportObject)
-                                    subRpt = Rpt01.OpenSubreport(objSubReport.SubreportName)
+                                    objSubReport = CType(rpt4.ReportDefinition.ReportObjects(strLeftRptName01), CrystalDecisions.CrystalReports.Engine.SubreportObject)
+                                    subRpt = rpt4.OpenSubreport(objSubReport.SubreportName)
                                 Else
                                     objSubReport = CType(ObjReport.ReportDefinition.ReportObjects(strLeftRptName01), CrystalDecisions.CrystalReports.Engine.SubreportObject)
                                     subRpt = ObjReport.OpenSubreport(objSubReport.SubreportName)
@@ -1787,8 +1787,8 @@ Public Class clsCommonFunction
                     If dsSub02.Tables.Count > 0 Then
                         If dsSub02.Tables(0).Rows.Count > 0 Then
                             If IntPageIndex = 3 Then
-                                objSubReport = CType(Rpt01.ReportDefinition.ReportObjects(strLeftRptName02), CrystalDecisions.CrystalReports.Engine.SubreportObject)
-                                subRpt = Rpt01.OpenSubreport(objSubReport.SubreportName)
+                                objSubReport = CType(rpt4.ReportDefinition.ReportObjects(strLeftRptName02), CrystalDecisions.CrystalReports.Engine.SubreportObject)
+                                subRpt = rpt4.OpenSubreport(objSubReport.SubreportName)
                             Else
                                 objSubReport = CType(ObjReport.ReportDefinition.ReportObjects(strLeftRptName02), CrystalDecisions.CrystalReports.Engine.SubreportObject)
                                 subRpt = ObjReport.OpenSubreport(objSubReport.SubreportName)
@@ -1804,42 +1804,42 @@ Public Class clsCommonFunction
                         ' which computes the per-day figures.
                         If IntPageIndex <> 18 Then
                             If IntPageIndex = 3 Then
-                                ObjReport = Rpt01
+                                ObjReport = rpt4
                                 ObjReport.SetDataSource(ds.Tables(0))
 
                             ElseIf IntPageIndex = 4 Then
 
                                 ' Blank mode and data mode each hide a different section of the
-                                ' same report. Rpt02, Rpt03 and Rpt04 are then bound directly to
+                                ' same report. rpt5, rpt6 and rpt7 are then bound directly to
                                 ' the first table.
                                 If BlnAccessBlankDB = True Then
-                                    Rpt02.Section2.SectionFormat.EnableSuppress = True
+                                    rpt5.Section2.SectionFormat.EnableSuppress = True
                                 Else
-                                    Rpt02.PageHeaderSection1.SectionFormat.EnableSuppress = True
+                                    rpt5.PageHeaderSection1.SectionFormat.EnableSuppress = True
 
                                 End If
-                                ObjReport = Rpt02
+                                ObjReport = rpt5
                                 ObjReport.SetDataSource(ds.Tables(0))
 
                             ElseIf IntPageIndex = 5 Then
 
                                 If BlnAccessBlankDB = True Then
-                                    Rpt03.PageHeaderSection1.SectionFormat.EnableSuppress = True
+                                    rpt6.PageHeaderSection1.SectionFormat.EnableSuppress = True
                                 Else
-                                    Rpt03.PageHeaderSection2.SectionFormat.EnableSuppress = True
+                                    rpt6.PageHeaderSection2.SectionFormat.EnableSuppress = True
 
                                 End If
-                                ObjReport = Rpt03
+                                ObjReport = rpt6
                                 ObjReport.SetDataSource(ds.Tables(0))
                             ElseIf IntPageIndex = 6 Then
 
                                 If BlnAccessBlankDB = True Then
-                                    Rpt04.ReportFooterSection1.SectionFormat.EnableSuppress = True
+                                    rpt7.ReportFooterSection1.SectionFormat.EnableSuppress = True
                                 Else
-                                    Rpt04.ReportFooterSection2.SectionFormat.EnableSuppress = True
+                                    rpt7.ReportFooterSection2.SectionFormat.EnableSuppress = True
 
                                 End If
-                                ObjReport = Rpt04
+                                ObjReport = rpt7
                                 ObjReport.SetDataSource(ds.Tables(0))
 
                             ElseIf IntPageIndex = 10 Then
