@@ -1189,9 +1189,9 @@ Public Class clsCommonFunction
                     TextVendorNo.Text = GetProviderNumber()
                     Dim TextExpenseSum As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextExpenseSum = rpt13.ReportDefinition.ReportObjects("txtexpenseSum")
-                    ' GetTotalPage12 sums Pg13_ExpensePerBooks over Page13 and returns the result
+                    ' GetTotalPage13 sums Pg13_ExpensePerBooks over Page13 and returns the result
                     ' already formatted with thousands separators.
-                    TextExpenseSum.Text = GetTotalPage12()
+                    TextExpenseSum.Text = GetTotalPage13()
                 Else
                     ' In blank mode the Adjust formula and the expense sum are set to a single
                     ' space, so the printed form shows empty fields.
@@ -2272,10 +2272,10 @@ Public Class clsCommonFunction
     ''' to 0, and a zero sum that formats to an empty string also maps to 0. The query runs once per
     ''' check, so up to three times per call.
     ''' </summary>
-    Public Shared Function GetTotalPage12()
+    Public Shared Function GetTotalPage13()
 
         Dim sCmd As New OleDb.OleDbCommand
-        Dim Pg12Total As Object = ""
+        Dim Pg13Total As Object = ""
 
         sCmd.CommandText = "select sum(Pg13_ExpensePerBooks) from Page13"
 
@@ -2283,17 +2283,17 @@ Public Class clsCommonFunction
             sCmd.Connection = con
 
             If sCmd.ExecuteScalar Is Convert.DBNull Then
-                Pg12Total = 0
+                Pg13Total = 0
             ElseIf Val(sCmd.ExecuteScalar).ToString("#,#") = "" Then
-                Pg12Total = 0
+                Pg13Total = 0
             Else
-                Pg12Total = Val(sCmd.ExecuteScalar).ToString("#,#")
+                Pg13Total = Val(sCmd.ExecuteScalar).ToString("#,#")
             End If
 
         Catch ex As Exception
             System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
         End Try
-        Return Pg12Total
+        Return Pg13Total
     End Function
     ''' <summary>
     ''' Start of the period from Pg1_PeriodForm in MM-dd-yyyy form. It returns an empty string when
