@@ -1394,11 +1394,11 @@ Public Class clsCommonFunction
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextFacilityName = ObjReport.ReportDefinition.ReportObjects("TXTfACILITYNAME")
                     TextFacilityName.Text = GetFacilityName()
-                    Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
+                    Dim TextProviderNo As CrystalDecisions.CrystalReports.Engine.TextObject
                     ' On pages 20 and 21 the object named txtProvname receives the vendor number
                     ' from GetProviderNumber.
-                    TextPeriodFrom = ObjReport.ReportDefinition.ReportObjects("txtProvname")
-                    TextPeriodFrom.Text = GetProviderNumber()
+                    TextProviderNo = ObjReport.ReportDefinition.ReportObjects("txtProvname")
+                    TextProviderNo.Text = GetProviderNumber()
                     Dim TextPeriodTO As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextPeriodTO = ObjReport.ReportDefinition.ReportObjects("txtTo")
                     TextPeriodTO.Text = GetPeriodTo()
@@ -1421,9 +1421,9 @@ Public Class clsCommonFunction
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextFacilityName = ObjReport.ReportDefinition.ReportObjects("TXTfACILITYNAME")
                     TextFacilityName.Text = GetFacilityName()
-                    Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodFrom = ObjReport.ReportDefinition.ReportObjects("txtProvname")
-                    TextPeriodFrom.Text = GetProviderNumber()
+                    Dim TextProviderNo As CrystalDecisions.CrystalReports.Engine.TextObject
+                    TextProviderNo = ObjReport.ReportDefinition.ReportObjects("txtProvname")
+                    TextProviderNo.Text = GetProviderNumber()
                     Dim TextPeriodTO As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextPeriodTO = ObjReport.ReportDefinition.ReportObjects("txtTo")
                     TextPeriodTO.Text = GetPeriodTo()
@@ -1443,14 +1443,14 @@ Public Class clsCommonFunction
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextFacilityName = ObjReport.ReportDefinition.ReportObjects("TXTFACILITYNAME")
                     TextFacilityName.Text = GetFacilityName()
-                    Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
+                    Dim TextProviderNo As CrystalDecisions.CrystalReports.Engine.TextObject
                     ' TXTFACILITYNUMBER receives the vendor number and txtFrom receives the start
                     ' of the period.
-                    TextPeriodFrom = ObjReport.ReportDefinition.ReportObjects("TXTFACILITYNUMBER")
-                    TextPeriodFrom.Text = GetProviderNumber()
-                    Dim TextProviderNo As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextProviderNo = ObjReport.ReportDefinition.ReportObjects("txtFrom")
-                    TextProviderNo.Text = GetPeriodFrom()
+                    TextProviderNo = ObjReport.ReportDefinition.ReportObjects("TXTFACILITYNUMBER")
+                    TextProviderNo.Text = GetProviderNumber()
+                    Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
+                    TextPeriodFrom = ObjReport.ReportDefinition.ReportObjects("txtFrom")
+                    TextPeriodFrom.Text = GetPeriodFrom()
                     Dim TextPeriodTO As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextPeriodTO = ObjReport.ReportDefinition.ReportObjects("txtTo")
                     TextPeriodTO.Text = GetPeriodTo()
@@ -2087,18 +2087,18 @@ Public Class clsCommonFunction
                                 txtTotal.Text = "$" & Val(dTotalA1).ToString("#.00")
 
                             Else
-                                Dim txtA1 As CrystalDecisions.CrystalReports.Engine.TextObject
-                                txtA1 = ObjReport.ReportDefinition.ReportObjects("txtA3")
-                                txtA1.Text = "   "
-                                Dim txtB1 As CrystalDecisions.CrystalReports.Engine.TextObject
-                                txtB1 = ObjReport.ReportDefinition.ReportObjects("txtB3")
-                                txtB1.Text = "          "
-                                Dim txtC1 As CrystalDecisions.CrystalReports.Engine.TextObject
-                                txtC1 = ObjReport.ReportDefinition.ReportObjects("txtC3")
-                                txtC1.Text = "  "
-                                Dim txtD1 As CrystalDecisions.CrystalReports.Engine.TextObject
-                                txtD1 = ObjReport.ReportDefinition.ReportObjects("txtD3")
-                                txtD1.Text = "         "
+                                Dim txtA3 As CrystalDecisions.CrystalReports.Engine.TextObject
+                                txtA3 = ObjReport.ReportDefinition.ReportObjects("txtA3")
+                                txtA3.Text = "   "
+                                Dim txtB3 As CrystalDecisions.CrystalReports.Engine.TextObject
+                                txtB3 = ObjReport.ReportDefinition.ReportObjects("txtB3")
+                                txtB3.Text = "          "
+                                Dim txtC3 As CrystalDecisions.CrystalReports.Engine.TextObject
+                                txtC3 = ObjReport.ReportDefinition.ReportObjects("txtC3")
+                                txtC3.Text = "  "
+                                Dim txtD3 As CrystalDecisions.CrystalReports.Engine.TextObject
+                                txtD3 = ObjReport.ReportDefinition.ReportObjects("txtD3")
+                                txtD3.Text = "         "
 
 
                             End If
