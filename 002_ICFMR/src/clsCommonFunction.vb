@@ -489,11 +489,11 @@ Public Class clsCommonFunction
                     If Not objPage1 Is Nothing Then
                         objPage1 = Nothing
                     End If
-                    Dim intpage10height As Integer
-                    Dim intpage10width As Integer
-                    intpage10height = ObjMainForm.setheight() 'added formTop on 6/30/08
-                    intpage10width = ObjMainForm.setwidth() 'added formleft on 6/30/08
-                    Dim obj As New ICFMR_Page1(intpage10width, intpage10height)
+                    Dim intPageHeight As Integer
+                    Dim intPageWidth As Integer
+                    intPageHeight = ObjMainForm.setheight() 'added formTop on 6/30/08
+                    intPageWidth = ObjMainForm.setwidth() 'added formleft on 6/30/08
+                    Dim obj As New ICFMR_Page1(intPageWidth, intPageHeight)
                     obj.Owner = ObjMainForm
                     Dim pt As New Point 'added formleft on 6/30/08
                     pt = ObjMainForm.setlocation() 'added formtop on 6/30/08
@@ -2922,7 +2922,7 @@ Public Class clsCommonFunction
         Dim sqlstr As String
         Dim sCreateQuery As String
         Dim sAlterQuery As String
-        Dim bOldfacilityNamePresent As Boolean
+        Dim bPage18DescCreated As Boolean
 
         ' Runs on every open and rewrites the description of row 25, so an edit to that row
         ' doesn't survive reopening the file.
@@ -2931,14 +2931,14 @@ Public Class clsCommonFunction
         sAlterQuery = "ALTER TABLE Page18Desc ADD COLUMN Pg18b_Amount number"
         ' These change three Page6 columns to Number. On a file that is already converted, each
         ' statement either succeeds again or raises an OleDbException that is ignored.
-        Dim BlnIsLineNos As String = "ALTER TABLE Page6 ALTER COLUMN Pg5_FMIntRate Number"
-        Dim BlnIsLine2Nos As String = "ALTER TABLE Page6 ALTER COLUMN Pg5_SMIntRate Number"
-        Dim BlnIsLine3Nos As String = "ALTER TABLE Page6 ALTER COLUMN Pg5_TMIntRate Number"
+        Dim strAlterFMIntRate As String = "ALTER TABLE Page6 ALTER COLUMN Pg5_FMIntRate Number"
+        Dim strAlterSMIntRate As String = "ALTER TABLE Page6 ALTER COLUMN Pg5_SMIntRate Number"
+        Dim strAlterTMIntRate As String = "ALTER TABLE Page6 ALTER COLUMN Pg5_TMIntRate Number"
         ' Adds a two-character Pg25_State column; the error is ignored when the column already
         ' exists.
         Dim strAlterTablePg25 As String = "ALTER TABLE Page25 ADD COLUMN Pg25_State Varchar(2)"
 
-        bOldfacilityNamePresent = False
+        bPage18DescCreated = False
         Try
 
             If con.State = ConnectionState.Closed Then
@@ -2963,7 +2963,7 @@ Public Class clsCommonFunction
                 ' Set only when the table was just created, and that statement already includes
                 ' Pg18b_Amount. Otherwise the table existed and the column is added below; the
                 ' OleDbException from a column that already exists is ignored.
-                bOldfacilityNamePresent = True
+                bPage18DescCreated = True
 
             Catch ex1 As OleDb.OleDbException
 
@@ -2971,7 +2971,7 @@ Public Class clsCommonFunction
                 MessageBox.Show(ex2.ToString(), "Database Update Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
-            If bOldfacilityNamePresent = False Then
+            If bPage18DescCreated = False Then
 
                 Try
                     UpdateMaxDatabase.CommandText = sAlterQuery
@@ -2987,7 +2987,7 @@ Public Class clsCommonFunction
 
             Try
 
-                UpdateMaxDatabase.CommandText = BlnIsLineNos
+                UpdateMaxDatabase.CommandText = strAlterFMIntRate
                 UpdateMaxDatabase.ExecuteNonQuery()
 
             Catch ex1 As OleDb.OleDbException
@@ -2996,7 +2996,7 @@ Public Class clsCommonFunction
             End Try
             Try
 
-                UpdateMaxDatabase.CommandText = BlnIsLine2Nos
+                UpdateMaxDatabase.CommandText = strAlterSMIntRate
                 UpdateMaxDatabase.ExecuteNonQuery()
 
 
@@ -3006,7 +3006,7 @@ Public Class clsCommonFunction
             End Try
             Try
 
-                UpdateMaxDatabase.CommandText = BlnIsLine3Nos
+                UpdateMaxDatabase.CommandText = strAlterTMIntRate
                 UpdateMaxDatabase.ExecuteNonQuery()
 
 
