@@ -468,7 +468,7 @@ Public Class clsCommonFunction
         Catch ex As Exception
             ' Only the message is carried over; the original exception is not attached as the
             ' inner exception.
-            Throw New Exception("Error occurred while opening database: " & ex.Message.ToString())
+            Throw New Exception("Error occurred while opening database: " & ex.Message)
         End Try
 
     End Sub
@@ -593,7 +593,7 @@ Public Class clsCommonFunction
                     objPage17.LastDataSelected = CurrentDataSelected
             End Select
         Catch ex As Exception
-            Throw New Exception("Error Occurred while calling Page_ShowGridData" & ex.Message.ToString())
+            Throw New Exception("Error Occurred while calling Page_ShowGridData" & ex.Message)
         End Try
     End Sub
 
@@ -718,7 +718,7 @@ Public Class clsCommonFunction
                     End If
             End Select
         Catch ex As Exception
-            Throw New Exception("Error occurred while calling Page_ShowGridData" & ex.Message.ToString())
+            Throw New Exception("Error occurred while calling Page_ShowGridData" & ex.Message)
         End Try
     End Sub
 
@@ -1141,7 +1141,7 @@ Public Class clsCommonFunction
                     ' Negative totals print in parentheses without the minus sign, so -1234.4
                     ' gives "(1,234)"; "#,0" rounds to whole units. Each GetXxxPage12 call
                     ' re-reads Page11 and Page12, so every figure here reads both tables twice.
-                    If Val(Val(GetExpensesPerBkPage12)) < 0.0 Then
+                    If Val(GetExpensesPerBkPage12) < 0.0 Then
                         TextTotalExpPerBooks.Text = "(" & Math.Abs(Val(GetExpensesPerBkPage12)).ToString("#,0") & ")"
                     Else
                         TextTotalExpPerBooks.Text = Val(GetExpensesPerBkPage12).ToString("#,0")
@@ -2109,7 +2109,7 @@ Public Class clsCommonFunction
 
             Catch ex As Exception
 
-                System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
+                System.Windows.Forms.MessageBox.Show(ex.Message, "Error Occurred in database operation")
             End Try
         End If
        
@@ -2234,7 +2234,7 @@ Public Class clsCommonFunction
             End If
 
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Error Occurred in database operation")
         End Try
         Return strFacName
     End Function
@@ -2261,7 +2261,7 @@ Public Class clsCommonFunction
             End If
 
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Error Occurred in database operation")
         End Try
         Return strProvNo
     End Function
@@ -2291,7 +2291,7 @@ Public Class clsCommonFunction
             End If
 
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Error Occurred in database operation")
         End Try
         Return Pg13Total
     End Function
@@ -2317,7 +2317,7 @@ Public Class clsCommonFunction
             End If
 
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Error Occurred in database operation")
         End Try
         Return (dPeriodFrom)
     End Function
@@ -2344,7 +2344,7 @@ Public Class clsCommonFunction
             End If
 
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Error Occurred in database operation")
         End Try
         Return dPeriodTo
     End Function
