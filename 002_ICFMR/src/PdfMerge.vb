@@ -19,7 +19,7 @@ Public Class PdfMerge
             objOutput = New System.IO.FileStream(destinationFile, IO.FileMode.Create)
             Dim writer As iTextSharp.text.pdf.PdfWriter = _
                     iTextSharp.text.pdf.PdfWriter.GetInstance(document, objOutput)
-            writer.ViewerPreferences = 32
+            writer.ViewerPreferences = iTextSharp.text.pdf.PdfWriter.PageLayoutTwoPageRight
             document.Open()
             Dim cb As iTextSharp.text.pdf.PdfContentByte = writer.DirectContent
             ' loop over the documents you want to concatenate
