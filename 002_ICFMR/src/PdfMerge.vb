@@ -51,7 +51,7 @@ Public Class PdfMerge
                         'Formatting link for Document Type
 
                         Dim Page1LinkToLeft As New iTextSharp.text.pdf.PdfDestination(iTextSharp.text.pdf.PdfDestination.XYZ, 300, 800, 0)
-                        Dim link44 As iTextSharp.text.pdf.PdfOutline = New iTextSharp.text.pdf.PdfOutline(writer.DirectContent.RootOutline, Page1LinkToLeft, sourceFiles(f).Substring(sourceFiles(f).LastIndexOf("\") + 1), True)
+                        Dim outlineEntry As iTextSharp.text.pdf.PdfOutline = New iTextSharp.text.pdf.PdfOutline(writer.DirectContent.RootOutline, Page1LinkToLeft, sourceFiles(f).Substring(sourceFiles(f).LastIndexOf("\") + 1), True)
 
                         'End of link
 
