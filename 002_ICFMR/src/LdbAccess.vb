@@ -14,10 +14,9 @@ Public Class LdbAccess
     ''' elsewhere, gives False.
     ''' </summary>
     Public Shared Function FileAccessible(ByVal fileName As String) As Boolean
-        Dim Bytes() As Byte
         Dim Success As Boolean = False
         Try
-            Bytes = File.ReadAllBytes(fileName)
+            File.ReadAllBytes(fileName)
             Success = True
         Catch ex As Exception
 

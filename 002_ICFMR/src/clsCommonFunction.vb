@@ -336,8 +336,7 @@ Public Class clsCommonFunction
             strDatabasePath = AppDomain.CurrentDomain.BaseDirectory & "data\" & CurrentDataFolderName
         End If
 
-        Dim strLdbFileName As String = strDatabasePath & "\" & CurrentDataFolderName & ".ldb"
-        Return strLdbFileName
+        Return strDatabasePath & "\" & CurrentDataFolderName & ".ldb"
     End Function
 
     ''' <summary>
@@ -756,8 +755,7 @@ Public Class clsCommonFunction
         Dim d As String = mmddyy.Day, m As String = mmddyy.Month, y As String = mmddyy.Year
         If Len(d) = 1 Then d = "0" & d
         If Len(m) = 1 Then m = "0" & m
-        Dim strDate As String = m & "-" & d & "-" & y
-        Return strDate
+        Return m & "-" & d & "-" & y
     End Function
 
     ''' <summary>
