@@ -22,7 +22,7 @@ Public Class clsCommonFunction
 
 
     ''' <summary>
-    ''' Running totals for the Page 16 report. getTotal and getTotalPage15 add onto the page 14 and
+    ''' Running totals for the Page 16 report. getTotalPage14 and getTotalPage15 add onto the page 14 and
     ''' page 15 fields, so showTotals zeroes them before calling.
     ''' </summary>
     Public Shared g_ExpTxtEperbook As Double
@@ -2743,7 +2743,7 @@ Public Class clsCommonFunction
 
     ''' <summary>
     ''' Totals for the Page 16 report. The page 14 and page 15 accumulators are zeroed first,
-    ''' because getTotal and getTotalPage15 add onto them. Expense and allowable amounts come from
+    ''' because getTotalPage14 and getTotalPage15 add onto them. Expense and allowable amounts come from
     ''' the stored columns of Page14, Page15 and Page16. Adjustments come from
     ''' GetTotalsofAdjustments, which means from Page18b rather than from the stored Adjustments
     ''' columns.
@@ -2768,7 +2768,7 @@ Public Class clsCommonFunction
         g_TotAdjPage14 = 0
         g_TotAdjPage15 = 0
         g_totAllowExpPage15 = 0
-        getTotal()
+        getTotalPage14()
         ' getTotalPage15 leaves out Page15 rows 1, 8 and 23, while GetExpensesPerBkPage16 leaves
         ' out only row 23. So Txteperbook and txtTotExpPerBk on the same report are built from
         ' different Page15 rows.
@@ -2796,7 +2796,7 @@ Public Class clsCommonFunction
     ''' Adds Page14's expense and allowable columns onto g_totExpPage14 and g_totAllowExpPage14
     ''' without resetting them, so callers zero them first.
     ''' </summary>
-    Public Shared Sub getTotal()
+    Public Shared Sub getTotalPage14()
         Try
             Dim da As New OleDb.OleDbDataAdapter
             Dim ds As New DataSet
