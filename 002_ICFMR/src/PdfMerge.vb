@@ -19,7 +19,7 @@ Public Class PdfMerge
             objOutput = New System.IO.FileStream(destinationFile, IO.FileMode.Create)
             Dim writer As iTextSharp.text.pdf.PdfWriter = _
                     iTextSharp.text.pdf.PdfWriter.GetInstance(document, objOutput)
-            writer.ViewerPreferences = 32
+            writer.ViewerPreferences = iTextSharp.text.pdf.PdfWriter.PageLayoutTwoPageRight
             document.Open()
             Dim cb As iTextSharp.text.pdf.PdfContentByte = writer.DirectContent
             ' loop over the documents you want to concatenate
@@ -51,7 +51,7 @@ Public Class PdfMerge
                         'Formatting link for Document Type
 
                         Dim Page1LinkToLeft As New iTextSharp.text.pdf.PdfDestination(iTextSharp.text.pdf.PdfDestination.XYZ, 300, 800, 0)
-                        Dim link44 As iTextSharp.text.pdf.PdfOutline = New iTextSharp.text.pdf.PdfOutline(writer.DirectContent.RootOutline, Page1LinkToLeft, sourceFiles(f).Substring(sourceFiles(f).LastIndexOf("\") + 1), True)
+                        Dim outlineEntry As iTextSharp.text.pdf.PdfOutline = New iTextSharp.text.pdf.PdfOutline(writer.DirectContent.RootOutline, Page1LinkToLeft, sourceFiles(f).Substring(sourceFiles(f).LastIndexOf("\") + 1), True)
 
                         'End of link
 

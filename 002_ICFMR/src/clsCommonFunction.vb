@@ -22,7 +22,7 @@ Public Class clsCommonFunction
 
 
     ''' <summary>
-    ''' Running totals for the Page 16 report. getTotal and getTotalPage15 add onto the page 14 and
+    ''' Running totals for the Page 16 report. getTotalPage14 and getTotalPage15 add onto the page 14 and
     ''' page 15 fields, so showTotals zeroes them before calling.
     ''' </summary>
     Public Shared g_ExpTxtEperbook As Double
@@ -235,7 +235,6 @@ Public Class clsCommonFunction
     Public Shared Sub setdatabaselogon()
         Dim crtable As CrystalDecisions.CrystalReports.Engine.table
         Dim reportTables As CrystalDecisions.CrystalReports.Engine.tables
-        Dim tableLogonInfos As New CrystalDecisions.Shared.TableLogOnInfos()
         Dim tableLogonInfo As New CrystalDecisions.Shared.TableLogOnInfo
         Dim myConnectionInfo As New CrystalDecisions.Shared.ConnectionInfo
         ' The file path is the text after the last "=" in the connection string. "...;Data
@@ -337,8 +336,7 @@ Public Class clsCommonFunction
             strDatabasePath = AppDomain.CurrentDomain.BaseDirectory & "data\" & CurrentDataFolderName
         End If
 
-        Dim strLdbFileName As String = strDatabasePath & "\" & CurrentDataFolderName & ".ldb"
-        Return strLdbFileName
+        Return strDatabasePath & "\" & CurrentDataFolderName & ".ldb"
     End Function
 
     ''' <summary>
@@ -352,7 +350,6 @@ Public Class clsCommonFunction
 
         Try
             Dim sCmd As OleDb.OleDbCommand
-            Dim sqlQuery As String
             Dim sd As OleDb.OleDbDataAdapter
             Dim strDatabasePath As String
             Dim dsFalse As DataSet
@@ -470,7 +467,7 @@ Public Class clsCommonFunction
         Catch ex As Exception
             ' Only the message is carried over; the original exception is not attached as the
             ' inner exception.
-            Throw New Exception("Error occurred while opening database: " & ex.Message.ToString())
+            Throw New Exception("Error occurred while opening database: " & ex.Message)
         End Try
 
     End Sub
@@ -491,11 +488,11 @@ Public Class clsCommonFunction
                     If Not objPage1 Is Nothing Then
                         objPage1 = Nothing
                     End If
-                    Dim intpage10height As Integer
-                    Dim intpage10width As Integer
-                    intpage10height = ObjMainForm.setheight() 'added formTop on 6/30/08
-                    intpage10width = ObjMainForm.setwidth() 'added formleft on 6/30/08
-                    Dim obj As New ICFMR_Page1(intpage10width, intpage10height)
+                    Dim intPageHeight As Integer
+                    Dim intPageWidth As Integer
+                    intPageHeight = ObjMainForm.setheight() 'added formTop on 6/30/08
+                    intPageWidth = ObjMainForm.setwidth() 'added formleft on 6/30/08
+                    Dim obj As New ICFMR_Page1(intPageWidth, intPageHeight)
                     obj.Owner = ObjMainForm
                     Dim pt As New Point 'added formleft on 6/30/08
                     pt = ObjMainForm.setlocation() 'added formtop on 6/30/08
@@ -595,7 +592,7 @@ Public Class clsCommonFunction
                     objPage17.LastDataSelected = CurrentDataSelected
             End Select
         Catch ex As Exception
-            Throw New Exception("Error Occurred while calling Page_ShowGridData" & ex.Message.ToString())
+            Throw New Exception("Error Occurred while calling Page_ShowGridData" & ex.Message)
         End Try
     End Sub
 
@@ -720,7 +717,7 @@ Public Class clsCommonFunction
                     End If
             End Select
         Catch ex As Exception
-            Throw New Exception("Error occurred while calling Page_ShowGridData" & ex.Message.ToString())
+            Throw New Exception("Error occurred while calling Page_ShowGridData" & ex.Message)
         End Try
     End Sub
 
@@ -758,8 +755,7 @@ Public Class clsCommonFunction
         Dim d As String = mmddyy.Day, m As String = mmddyy.Month, y As String = mmddyy.Year
         If Len(d) = 1 Then d = "0" & d
         If Len(m) = 1 Then m = "0" & m
-        Dim strDate As String = m & "-" & d & "-" & y
-        Return strDate
+        Return m & "-" & d & "-" & y
     End Function
 
     ''' <summary>
@@ -805,16 +801,15 @@ Public Class clsCommonFunction
         ' These report instances are created on every call. Pages 4, 5, 6, 7, 11, 13 and 17 write
         ' their header text, footer and section settings on them rather than on ObjReport. One of
         ' them becomes ObjReport only after the page's query has run.
-        Dim Rpt01 As New ICFMRReports.ICFMR_Rpt_Page4
-        Dim Rpt02 As New ICFMRReports.ICFMR_Rpt_Page5
-        Dim Rpt03 As New ICFMRReports.ICFMR_Rpt_Page6
-        Dim Rpt04 As New ICFMRReports.ICFMR_Rpt_Page7
+        Dim rpt4 As New ICFMRReports.ICFMR_Rpt_Page4
+        Dim rpt5 As New ICFMRReports.ICFMR_Rpt_Page5
+        Dim rpt6 As New ICFMRReports.ICFMR_Rpt_Page6
+        Dim rpt7 As New ICFMRReports.ICFMR_Rpt_Page7
 
         Dim rpt11 As New ICFMRReports.ICFMR_Rpt_Page11
         Dim rpt13 As New ICFMRReports.ICFMR_Rpt_Page13
         Dim rpt17 As New ICFMRReports.ICFMR_Rpt_Page17
 
-        Dim rpt24 As New ICFMRReports.ICFMR_Rpt_Page24
         Dim strSubQuery01 As String = "", strSubQuery02 As String = ""
         Dim strLeftRptName01 As String = "", strLeftRptName02 As String = ""
 
@@ -900,8 +895,8 @@ Public Class clsCommonFunction
                 strLeftRptName02 = "Page3c"
 
             Case 3
-                ' For page 4 the header and footer text goes on Rpt01, not on the ObjReport
-                ' created just above. ObjReport is swapped to Rpt01 further down, inside the Try,
+                ' For page 4 the header and footer text goes on rpt4, not on the ObjReport
+                ' created just above. ObjReport is swapped to rpt4 further down, inside the Try,
                 ' so a failed query leaves the unfilled instance in ObjReport.
                 ObjReport = New ICFMRReports.ICFMR_Rpt_Page4
                 If BlnAccessBlankDB = True Then
@@ -915,21 +910,21 @@ Public Class clsCommonFunction
                     strSubQuery02 = "SELECT * FROM Page4b"
 
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextFacilityName = Rpt01.ReportDefinition.ReportObjects("TXTfACILITYNAME")
+                    TextFacilityName = rpt4.ReportDefinition.ReportObjects("TXTfACILITYNAME")
                     TextFacilityName.Text = GetFacilityName()
                     Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodFrom = Rpt01.ReportDefinition.ReportObjects("txtFrom")
+                    TextPeriodFrom = rpt4.ReportDefinition.ReportObjects("txtFrom")
                     TextPeriodFrom.Text = GetPeriodFrom()
                     Dim TextPeriodTO As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodTO = Rpt01.ReportDefinition.ReportObjects("txtTo")
+                    TextPeriodTO = rpt4.ReportDefinition.ReportObjects("txtTo")
                     TextPeriodTO.Text = GetPeriodTo()
                     Dim TextVendorNo As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextVendorNo = Rpt01.ReportDefinition.ReportObjects("txtVendorNo")
+                    TextVendorNo = rpt4.ReportDefinition.ReportObjects("txtVendorNo")
                     TextVendorNo.Text = GetProviderNumber()
 
                 End If
 
-                txtObj = Rpt01.ReportDefinition.ReportObjects("txtFooter")
+                txtObj = rpt4.ReportDefinition.ReportObjects("txtFooter")
                 txtObj.Text = ProductName & " " & StrCreateDate & "                                                                     Page 4                                                                    Printed: " & Now
 
                 'sub-report name
@@ -945,21 +940,21 @@ Public Class clsCommonFunction
                 Else
 
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextFacilityName = Rpt02.ReportDefinition.ReportObjects("TXTfACILITYNAME")
+                    TextFacilityName = rpt5.ReportDefinition.ReportObjects("TXTfACILITYNAME")
                     TextFacilityName.Text = GetFacilityName()
                     Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodFrom = Rpt02.ReportDefinition.ReportObjects("txtFrom")
+                    TextPeriodFrom = rpt5.ReportDefinition.ReportObjects("txtFrom")
                     TextPeriodFrom.Text = GetPeriodFrom()
                     Dim TextPeriodTO As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodTO = Rpt02.ReportDefinition.ReportObjects("txtTo")
+                    TextPeriodTO = rpt5.ReportDefinition.ReportObjects("txtTo")
                     TextPeriodTO.Text = GetPeriodTo()
                     Dim TextVendorNo As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextVendorNo = Rpt02.ReportDefinition.ReportObjects("txtVendorNo")
+                    TextVendorNo = rpt5.ReportDefinition.ReportObjects("txtVendorNo")
                     TextVendorNo.Text = GetProviderNumber()
 
                 End If
 
-                txtObj = Rpt02.ReportDefinition.ReportObjects("txtFooter")
+                txtObj = rpt5.ReportDefinition.ReportObjects("txtFooter")
                 txtObj.Text = ProductName & " " & StrCreateDate & "                                                                     Page 5                                                                    Printed: " & Now
 
 
@@ -971,20 +966,20 @@ Public Class clsCommonFunction
                 If BlnAccessBlankDB = True Then
                 Else
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextFacilityName = Rpt03.ReportDefinition.ReportObjects("TXTfACILITYNAME")
+                    TextFacilityName = rpt6.ReportDefinition.ReportObjects("TXTfACILITYNAME")
                     TextFacilityName.Text = GetFacilityName()
                     Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodFrom = Rpt03.ReportDefinition.ReportObjects("txtFrom")
+                    TextPeriodFrom = rpt6.ReportDefinition.ReportObjects("txtFrom")
                     TextPeriodFrom.Text = GetPeriodFrom()
                     Dim TextPeriodTO As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodTO = Rpt03.ReportDefinition.ReportObjects("txtTo")
+                    TextPeriodTO = rpt6.ReportDefinition.ReportObjects("txtTo")
                     TextPeriodTO.Text = GetPeriodTo()
                     Dim TextVendorNo As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextVendorNo = Rpt03.ReportDefinition.ReportObjects("txtVendorNo")
+                    TextVendorNo = rpt6.ReportDefinition.ReportObjects("txtVendorNo")
                     TextVendorNo.Text = GetProviderNumber()
                 End If
 
-                txtObj = Rpt03.ReportDefinition.ReportObjects("txtFooter")
+                txtObj = rpt6.ReportDefinition.ReportObjects("txtFooter")
                 txtObj.Text = ProductName & " " & StrCreateDate & "                                                                     Page 6                                                                    Printed: " & Now
 
 
@@ -996,21 +991,21 @@ Public Class clsCommonFunction
                 If BlnAccessBlankDB = True Then
                 Else
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextFacilityName = Rpt04.ReportDefinition.ReportObjects("txtFacilityName")
+                    TextFacilityName = rpt7.ReportDefinition.ReportObjects("txtFacilityName")
                     TextFacilityName.Text = GetFacilityName()
                     Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodFrom = Rpt04.ReportDefinition.ReportObjects("txtFrom")
+                    TextPeriodFrom = rpt7.ReportDefinition.ReportObjects("txtFrom")
                     TextPeriodFrom.Text = GetPeriodFrom()
                     Dim TextPeriodTO As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodTO = Rpt04.ReportDefinition.ReportObjects("txtTo")
+                    TextPeriodTO = rpt7.ReportDefinition.ReportObjects("txtTo")
                     TextPeriodTO.Text = GetPeriodTo()
                     Dim TextVendorNo As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextVendorNo = Rpt04.ReportDefinition.ReportObjects("txtVendorNo")
+                    TextVendorNo = rpt7.ReportDefinition.ReportObjects("txtVendorNo")
                     TextVendorNo.Text = GetProviderNumber()
 
                 End If
 
-                txtObj = Rpt04.ReportDefinition.ReportObjects("txtFooter")
+                txtObj = rpt7.ReportDefinition.ReportObjects("txtFooter")
                 txtObj.Text = ProductName & " " & StrCreateDate & "                                                                     Page 7                                                                    Printed: " & Now
 
 
@@ -1144,7 +1139,7 @@ Public Class clsCommonFunction
                     ' Negative totals print in parentheses without the minus sign, so -1234.4
                     ' gives "(1,234)"; "#,0" rounds to whole units. Each GetXxxPage12 call
                     ' re-reads Page11 and Page12, so every figure here reads both tables twice.
-                    If Val(Val(GetExpensesPerBkPage12)) < 0.0 Then
+                    If Val(GetExpensesPerBkPage12) < 0.0 Then
                         TextTotalExpPerBooks.Text = "(" & Math.Abs(Val(GetExpensesPerBkPage12)).ToString("#,0") & ")"
                     Else
                         TextTotalExpPerBooks.Text = Val(GetExpensesPerBkPage12).ToString("#,0")
@@ -1192,9 +1187,9 @@ Public Class clsCommonFunction
                     TextVendorNo.Text = GetProviderNumber()
                     Dim TextExpenseSum As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextExpenseSum = rpt13.ReportDefinition.ReportObjects("txtexpenseSum")
-                    ' GetTotalPage12 sums Pg13_ExpensePerBooks over Page13 and returns the result
+                    ' GetTotalPage13 sums Pg13_ExpensePerBooks over Page13 and returns the result
                     ' already formatted with thousands separators.
-                    TextExpenseSum.Text = GetTotalPage12()
+                    TextExpenseSum.Text = GetTotalPage13()
                 Else
                     ' In blank mode the Adjust formula and the expense sum are set to a single
                     ' space, so the printed form shows empty fields.
@@ -1397,11 +1392,11 @@ Public Class clsCommonFunction
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextFacilityName = ObjReport.ReportDefinition.ReportObjects("TXTfACILITYNAME")
                     TextFacilityName.Text = GetFacilityName()
-                    Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
+                    Dim TextProviderNo As CrystalDecisions.CrystalReports.Engine.TextObject
                     ' On pages 20 and 21 the object named txtProvname receives the vendor number
                     ' from GetProviderNumber.
-                    TextPeriodFrom = ObjReport.ReportDefinition.ReportObjects("txtProvname")
-                    TextPeriodFrom.Text = GetProviderNumber()
+                    TextProviderNo = ObjReport.ReportDefinition.ReportObjects("txtProvname")
+                    TextProviderNo.Text = GetProviderNumber()
                     Dim TextPeriodTO As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextPeriodTO = ObjReport.ReportDefinition.ReportObjects("txtTo")
                     TextPeriodTO.Text = GetPeriodTo()
@@ -1424,9 +1419,9 @@ Public Class clsCommonFunction
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextFacilityName = ObjReport.ReportDefinition.ReportObjects("TXTfACILITYNAME")
                     TextFacilityName.Text = GetFacilityName()
-                    Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextPeriodFrom = ObjReport.ReportDefinition.ReportObjects("txtProvname")
-                    TextPeriodFrom.Text = GetProviderNumber()
+                    Dim TextProviderNo As CrystalDecisions.CrystalReports.Engine.TextObject
+                    TextProviderNo = ObjReport.ReportDefinition.ReportObjects("txtProvname")
+                    TextProviderNo.Text = GetProviderNumber()
                     Dim TextPeriodTO As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextPeriodTO = ObjReport.ReportDefinition.ReportObjects("txtTo")
                     TextPeriodTO.Text = GetPeriodTo()
@@ -1446,14 +1441,14 @@ Public Class clsCommonFunction
                     Dim TextFacilityName As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextFacilityName = ObjReport.ReportDefinition.ReportObjects("TXTFACILITYNAME")
                     TextFacilityName.Text = GetFacilityName()
-                    Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
+                    Dim TextProviderNo As CrystalDecisions.CrystalReports.Engine.TextObject
                     ' TXTFACILITYNUMBER receives the vendor number and txtFrom receives the start
                     ' of the period.
-                    TextPeriodFrom = ObjReport.ReportDefinition.ReportObjects("TXTFACILITYNUMBER")
-                    TextPeriodFrom.Text = GetProviderNumber()
-                    Dim TextProviderNo As CrystalDecisions.CrystalReports.Engine.TextObject
-                    TextProviderNo = ObjReport.ReportDefinition.ReportObjects("txtFrom")
-                    TextProviderNo.Text = GetPeriodFrom()
+                    TextProviderNo = ObjReport.ReportDefinition.ReportObjects("TXTFACILITYNUMBER")
+                    TextProviderNo.Text = GetProviderNumber()
+                    Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
+                    TextPeriodFrom = ObjReport.ReportDefinition.ReportObjects("txtFrom")
+                    TextPeriodFrom.Text = GetPeriodFrom()
                     Dim TextPeriodTO As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextPeriodTO = ObjReport.ReportDefinition.ReportObjects("txtTo")
                     TextPeriodTO.Text = GetPeriodTo()
@@ -1505,7 +1500,6 @@ Public Class clsCommonFunction
                     Dim TextPeriodFrom As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextPeriodFrom = ObjReport.ReportDefinition.ReportObjects("txtFrom")
                     TextPeriodFrom.Text = GetPeriodFrom()
-                    Dim TextPeriodFromDate1 As CrystalDecisions.CrystalReports.Engine.TextObject
                     Dim DtFromDate1 As Date
                     ' GetPeriodFrom and GetPeriodTo return an empty string when Page1 has no
                     ' value, and the current date is used then. CDate parses the MM-dd-yyyy text
@@ -1522,11 +1516,6 @@ Public Class clsCommonFunction
                     Else
                         DtToDate1 = CDate(GetPeriodTo())
                     End If
-                    Dim year1 As String
-                    year1 = DtFromDate1.Month
-
-                    Dim day1 As Integer = DtFromDate1.Day
-                    Dim year As Integer = DtFromDate1.Year
                     Dim FromtxtDate As String
                     ' Five or more M characters give the full month name in the current culture.
                     ' After the dashes become ", " and the parts are rejoined, month March and day
@@ -1681,32 +1670,32 @@ Public Class clsCommonFunction
                     End If
                 End If
                 ' Pg4_YesNo of the first Page4 row decides which header and detail sections of
-                ' Rpt01 are hidden, and blank mode hides a different set. An empty Page4 table
+                ' rpt4 are hidden, and blank mode hides a different set. An empty Page4 table
                 ' throws at Rows(0); that lands in the Catch below, and nothing is bound.
                 If IntPageIndex = 3 Then
                     If ds.Tables(0).Rows(0).Item("Pg4_YesNo") = True Then
                         If BlnAccessBlankDB = True Then
 
-                            Rpt01.ReportHeaderSection2.SectionFormat.EnableSuppress = True
-                            Rpt01.ReportHeaderSection4.SectionFormat.EnableSuppress = True
+                            rpt4.ReportHeaderSection2.SectionFormat.EnableSuppress = True
+                            rpt4.ReportHeaderSection4.SectionFormat.EnableSuppress = True
 
                         Else
-                            Rpt01.ReportHeaderSection2.SectionFormat.EnableSuppress = True
-                            Rpt01.ReportHeaderSection3.SectionFormat.EnableSuppress = True
+                            rpt4.ReportHeaderSection2.SectionFormat.EnableSuppress = True
+                            rpt4.ReportHeaderSection3.SectionFormat.EnableSuppress = True
 
                         End If
                     Else
-                        Rpt01.ReportHeaderSection4.SectionFormat.EnableSuppress = True
-                        Rpt01.Section2.SectionFormat.EnableSuppress = True
-                        Rpt01.DetailSection2.SectionFormat.EnableSuppress = True
-                        Rpt01.Section4.SectionFormat.EnableSuppress = True
+                        rpt4.ReportHeaderSection4.SectionFormat.EnableSuppress = True
+                        rpt4.Section2.SectionFormat.EnableSuppress = True
+                        rpt4.DetailSection2.SectionFormat.EnableSuppress = True
+                        rpt4.Section4.SectionFormat.EnableSuppress = True
                         If BlnAccessBlankDB = True Then
-                            Rpt01.ReportHeaderSection2.SectionFormat.EnableSuppress = True
-                            Rpt01.ReportHeaderSection4.SectionFormat.EnableSuppress = True
+                            rpt4.ReportHeaderSection2.SectionFormat.EnableSuppress = True
+                            rpt4.ReportHeaderSection4.SectionFormat.EnableSuppress = True
 
                         Else
-                            Rpt01.ReportHeaderSection3.SectionFormat.EnableSuppress = True
-                            Rpt01.ReportHeaderSection4.SectionFormat.EnableSuppress = True
+                            rpt4.ReportHeaderSection3.SectionFormat.EnableSuppress = True
+                            rpt4.ReportHeaderSection4.SectionFormat.EnableSuppress = True
 
                         End If
                     End If
@@ -1768,12 +1757,12 @@ Public Class clsCommonFunction
                                 End If
                             Else
 
-                                ' Page 4's subreports, Page4a and Page4b, belong to Rpt01, so they
+                                ' Page 4's subreports, Page4a and Page4b, belong to rpt4, so they
                                 ' are looked up there. For the other pages they are looked up on
                                 ' ObjReport by the name set in the page's case above.
                                 If IntPageIndex = 3 Then
-                                    objSubReport = CType(Rpt01.ReportDefinition.ReportObjects(strLeftRptName01), CrystalDecisions.CrystalReports.Engine.SubreportObject)
-                                    subRpt = Rpt01.OpenSubreport(objSubReport.SubreportName)
+                                    objSubReport = CType(rpt4.ReportDefinition.ReportObjects(strLeftRptName01), CrystalDecisions.CrystalReports.Engine.SubreportObject)
+                                    subRpt = rpt4.OpenSubreport(objSubReport.SubreportName)
                                 Else
                                     objSubReport = CType(ObjReport.ReportDefinition.ReportObjects(strLeftRptName01), CrystalDecisions.CrystalReports.Engine.SubreportObject)
                                     subRpt = ObjReport.OpenSubreport(objSubReport.SubreportName)
@@ -1796,8 +1785,8 @@ Public Class clsCommonFunction
                     If dsSub02.Tables.Count > 0 Then
                         If dsSub02.Tables(0).Rows.Count > 0 Then
                             If IntPageIndex = 3 Then
-                                objSubReport = CType(Rpt01.ReportDefinition.ReportObjects(strLeftRptName02), CrystalDecisions.CrystalReports.Engine.SubreportObject)
-                                subRpt = Rpt01.OpenSubreport(objSubReport.SubreportName)
+                                objSubReport = CType(rpt4.ReportDefinition.ReportObjects(strLeftRptName02), CrystalDecisions.CrystalReports.Engine.SubreportObject)
+                                subRpt = rpt4.OpenSubreport(objSubReport.SubreportName)
                             Else
                                 objSubReport = CType(ObjReport.ReportDefinition.ReportObjects(strLeftRptName02), CrystalDecisions.CrystalReports.Engine.SubreportObject)
                                 subRpt = ObjReport.OpenSubreport(objSubReport.SubreportName)
@@ -1813,42 +1802,42 @@ Public Class clsCommonFunction
                         ' which computes the per-day figures.
                         If IntPageIndex <> 18 Then
                             If IntPageIndex = 3 Then
-                                ObjReport = Rpt01
+                                ObjReport = rpt4
                                 ObjReport.SetDataSource(ds.Tables(0))
 
                             ElseIf IntPageIndex = 4 Then
 
                                 ' Blank mode and data mode each hide a different section of the
-                                ' same report. Rpt02, Rpt03 and Rpt04 are then bound directly to
+                                ' same report. rpt5, rpt6 and rpt7 are then bound directly to
                                 ' the first table.
                                 If BlnAccessBlankDB = True Then
-                                    Rpt02.Section2.SectionFormat.EnableSuppress = True
+                                    rpt5.Section2.SectionFormat.EnableSuppress = True
                                 Else
-                                    Rpt02.PageHeaderSection1.SectionFormat.EnableSuppress = True
+                                    rpt5.PageHeaderSection1.SectionFormat.EnableSuppress = True
 
                                 End If
-                                ObjReport = Rpt02
+                                ObjReport = rpt5
                                 ObjReport.SetDataSource(ds.Tables(0))
 
                             ElseIf IntPageIndex = 5 Then
 
                                 If BlnAccessBlankDB = True Then
-                                    Rpt03.PageHeaderSection1.SectionFormat.EnableSuppress = True
+                                    rpt6.PageHeaderSection1.SectionFormat.EnableSuppress = True
                                 Else
-                                    Rpt03.PageHeaderSection2.SectionFormat.EnableSuppress = True
+                                    rpt6.PageHeaderSection2.SectionFormat.EnableSuppress = True
 
                                 End If
-                                ObjReport = Rpt03
+                                ObjReport = rpt6
                                 ObjReport.SetDataSource(ds.Tables(0))
                             ElseIf IntPageIndex = 6 Then
 
                                 If BlnAccessBlankDB = True Then
-                                    Rpt04.ReportFooterSection1.SectionFormat.EnableSuppress = True
+                                    rpt7.ReportFooterSection1.SectionFormat.EnableSuppress = True
                                 Else
-                                    Rpt04.ReportFooterSection2.SectionFormat.EnableSuppress = True
+                                    rpt7.ReportFooterSection2.SectionFormat.EnableSuppress = True
 
                                 End If
-                                ObjReport = Rpt04
+                                ObjReport = rpt7
                                 ObjReport.SetDataSource(ds.Tables(0))
 
                             ElseIf IntPageIndex = 10 Then
@@ -1909,7 +1898,6 @@ Public Class clsCommonFunction
                                 Dim dsB1 As New DataSet
                                 Dim dB1 As Double
                                 Dim dsB3 As Double
-                                Dim dsC1 As New DataSet
                                 Dim dC1 As Double
                                 Dim dsC3 As Double
                                 Dim dsD1 As New DataSet
@@ -2097,18 +2085,18 @@ Public Class clsCommonFunction
                                 txtTotal.Text = "$" & Val(dTotalA1).ToString("#.00")
 
                             Else
-                                Dim txtA1 As CrystalDecisions.CrystalReports.Engine.TextObject
-                                txtA1 = ObjReport.ReportDefinition.ReportObjects("txtA3")
-                                txtA1.Text = "   "
-                                Dim txtB1 As CrystalDecisions.CrystalReports.Engine.TextObject
-                                txtB1 = ObjReport.ReportDefinition.ReportObjects("txtB3")
-                                txtB1.Text = "          "
-                                Dim txtC1 As CrystalDecisions.CrystalReports.Engine.TextObject
-                                txtC1 = ObjReport.ReportDefinition.ReportObjects("txtC3")
-                                txtC1.Text = "  "
-                                Dim txtD1 As CrystalDecisions.CrystalReports.Engine.TextObject
-                                txtD1 = ObjReport.ReportDefinition.ReportObjects("txtD3")
-                                txtD1.Text = "         "
+                                Dim txtA3 As CrystalDecisions.CrystalReports.Engine.TextObject
+                                txtA3 = ObjReport.ReportDefinition.ReportObjects("txtA3")
+                                txtA3.Text = "   "
+                                Dim txtB3 As CrystalDecisions.CrystalReports.Engine.TextObject
+                                txtB3 = ObjReport.ReportDefinition.ReportObjects("txtB3")
+                                txtB3.Text = "          "
+                                Dim txtC3 As CrystalDecisions.CrystalReports.Engine.TextObject
+                                txtC3 = ObjReport.ReportDefinition.ReportObjects("txtC3")
+                                txtC3.Text = "  "
+                                Dim txtD3 As CrystalDecisions.CrystalReports.Engine.TextObject
+                                txtD3 = ObjReport.ReportDefinition.ReportObjects("txtD3")
+                                txtD3.Text = "         "
 
 
                             End If
@@ -2119,7 +2107,7 @@ Public Class clsCommonFunction
 
             Catch ex As Exception
 
-                System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
+                System.Windows.Forms.MessageBox.Show(ex.Message, "Error Occurred in database operation")
             End Try
         End If
        
@@ -2244,7 +2232,7 @@ Public Class clsCommonFunction
             End If
 
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Error Occurred in database operation")
         End Try
         Return strFacName
     End Function
@@ -2271,7 +2259,7 @@ Public Class clsCommonFunction
             End If
 
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Error Occurred in database operation")
         End Try
         Return strProvNo
     End Function
@@ -2282,12 +2270,10 @@ Public Class clsCommonFunction
     ''' to 0, and a zero sum that formats to an empty string also maps to 0. The query runs once per
     ''' check, so up to three times per call.
     ''' </summary>
-    Public Shared Function GetTotalPage12()
+    Public Shared Function GetTotalPage13()
 
         Dim sCmd As New OleDb.OleDbCommand
-        Dim sd As New OleDb.OleDbDataAdapter
-        Dim ds As New DataSet
-        Dim Pg12Total As Object = ""
+        Dim Pg13Total As Object = ""
 
         sCmd.CommandText = "select sum(Pg13_ExpensePerBooks) from Page13"
 
@@ -2295,17 +2281,17 @@ Public Class clsCommonFunction
             sCmd.Connection = con
 
             If sCmd.ExecuteScalar Is Convert.DBNull Then
-                Pg12Total = 0
+                Pg13Total = 0
             ElseIf Val(sCmd.ExecuteScalar).ToString("#,#") = "" Then
-                Pg12Total = 0
+                Pg13Total = 0
             Else
-                Pg12Total = Val(sCmd.ExecuteScalar).ToString("#,#")
+                Pg13Total = Val(sCmd.ExecuteScalar).ToString("#,#")
             End If
 
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Error Occurred in database operation")
         End Try
-        Return Pg12Total
+        Return Pg13Total
     End Function
     ''' <summary>
     ''' Start of the period from Pg1_PeriodForm in MM-dd-yyyy form. It returns an empty string when
@@ -2329,7 +2315,7 @@ Public Class clsCommonFunction
             End If
 
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Error Occurred in database operation")
         End Try
         Return (dPeriodFrom)
     End Function
@@ -2356,7 +2342,7 @@ Public Class clsCommonFunction
             End If
 
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error Occurred in database operation")
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Error Occurred in database operation")
         End Try
         Return dPeriodTo
     End Function
@@ -2757,7 +2743,7 @@ Public Class clsCommonFunction
 
     ''' <summary>
     ''' Totals for the Page 16 report. The page 14 and page 15 accumulators are zeroed first,
-    ''' because getTotal and getTotalPage15 add onto them. Expense and allowable amounts come from
+    ''' because getTotalPage14 and getTotalPage15 add onto them. Expense and allowable amounts come from
     ''' the stored columns of Page14, Page15 and Page16. Adjustments come from
     ''' GetTotalsofAdjustments, which means from Page18b rather than from the stored Adjustments
     ''' columns.
@@ -2782,7 +2768,7 @@ Public Class clsCommonFunction
         g_TotAdjPage14 = 0
         g_TotAdjPage15 = 0
         g_totAllowExpPage15 = 0
-        getTotal()
+        getTotalPage14()
         ' getTotalPage15 leaves out Page15 rows 1, 8 and 23, while GetExpensesPerBkPage16 leaves
         ' out only row 23. So Txteperbook and txtTotExpPerBk on the same report are built from
         ' different Page15 rows.
@@ -2810,7 +2796,7 @@ Public Class clsCommonFunction
     ''' Adds Page14's expense and allowable columns onto g_totExpPage14 and g_totAllowExpPage14
     ''' without resetting them, so callers zero them first.
     ''' </summary>
-    Public Shared Sub getTotal()
+    Public Shared Sub getTotalPage14()
         Try
             Dim da As New OleDb.OleDbDataAdapter
             Dim ds As New DataSet
@@ -2934,7 +2920,7 @@ Public Class clsCommonFunction
         Dim sqlstr As String
         Dim sCreateQuery As String
         Dim sAlterQuery As String
-        Dim bOldfacilityNamePresent As Boolean
+        Dim bPage18DescCreated As Boolean
 
         ' Runs on every open and rewrites the description of row 25, so an edit to that row
         ' doesn't survive reopening the file.
@@ -2943,14 +2929,14 @@ Public Class clsCommonFunction
         sAlterQuery = "ALTER TABLE Page18Desc ADD COLUMN Pg18b_Amount number"
         ' These change three Page6 columns to Number. On a file that is already converted, each
         ' statement either succeeds again or raises an OleDbException that is ignored.
-        Dim BlnIsLineNos As String = "ALTER TABLE Page6 ALTER COLUMN Pg5_FMIntRate Number"
-        Dim BlnIsLine2Nos As String = "ALTER TABLE Page6 ALTER COLUMN Pg5_SMIntRate Number"
-        Dim BlnIsLine3Nos As String = "ALTER TABLE Page6 ALTER COLUMN Pg5_TMIntRate Number"
+        Dim strAlterFMIntRate As String = "ALTER TABLE Page6 ALTER COLUMN Pg5_FMIntRate Number"
+        Dim strAlterSMIntRate As String = "ALTER TABLE Page6 ALTER COLUMN Pg5_SMIntRate Number"
+        Dim strAlterTMIntRate As String = "ALTER TABLE Page6 ALTER COLUMN Pg5_TMIntRate Number"
         ' Adds a two-character Pg25_State column; the error is ignored when the column already
         ' exists.
         Dim strAlterTablePg25 As String = "ALTER TABLE Page25 ADD COLUMN Pg25_State Varchar(2)"
 
-        bOldfacilityNamePresent = False
+        bPage18DescCreated = False
         Try
 
             If con.State = ConnectionState.Closed Then
@@ -2975,7 +2961,7 @@ Public Class clsCommonFunction
                 ' Set only when the table was just created, and that statement already includes
                 ' Pg18b_Amount. Otherwise the table existed and the column is added below; the
                 ' OleDbException from a column that already exists is ignored.
-                bOldfacilityNamePresent = True
+                bPage18DescCreated = True
 
             Catch ex1 As OleDb.OleDbException
 
@@ -2983,7 +2969,7 @@ Public Class clsCommonFunction
                 MessageBox.Show(ex2.ToString(), "Database Update Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
-            If bOldfacilityNamePresent = False Then
+            If bPage18DescCreated = False Then
 
                 Try
                     UpdateMaxDatabase.CommandText = sAlterQuery
@@ -2999,7 +2985,7 @@ Public Class clsCommonFunction
 
             Try
 
-                UpdateMaxDatabase.CommandText = BlnIsLineNos
+                UpdateMaxDatabase.CommandText = strAlterFMIntRate
                 UpdateMaxDatabase.ExecuteNonQuery()
 
             Catch ex1 As OleDb.OleDbException
@@ -3008,7 +2994,7 @@ Public Class clsCommonFunction
             End Try
             Try
 
-                UpdateMaxDatabase.CommandText = BlnIsLine2Nos
+                UpdateMaxDatabase.CommandText = strAlterSMIntRate
                 UpdateMaxDatabase.ExecuteNonQuery()
 
 
@@ -3018,7 +3004,7 @@ Public Class clsCommonFunction
             End Try
             Try
 
-                UpdateMaxDatabase.CommandText = BlnIsLine3Nos
+                UpdateMaxDatabase.CommandText = strAlterTMIntRate
                 UpdateMaxDatabase.ExecuteNonQuery()
 
 
