@@ -8,7 +8,7 @@ Partial Public Class ICFMR_Mainpage
     ''' disabled by the designer), the Cost Reports menu filled and the schedule labels laid out.
     ''' </summary>
     Private Sub ICFMR_Mainpage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        clsCommonFunction.SetBuildDare()
+        clsCommonFunction.SetBuildDate()
         clsCommonFunction.DeleteCrystalTempFiles()
         clsCommonFunction.ObjMenuItemFile = MnuFile
         clsCommonFunction.ObjMenuItem = MnuUtilities

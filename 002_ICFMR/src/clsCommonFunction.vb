@@ -3039,7 +3039,7 @@ Public Class clsCommonFunction
     ''' Sets StrCreateDate from the assembly's last write time, as Sub_BindReport also does. A
     ''' failure is rethrown as a plain Exception carrying the same message.
     ''' </summary>
-    Public Shared Sub SetBuildDare()
+    Public Shared Sub SetBuildDate()
         Try
             Dim fileDate As FileInfo = New FileInfo(Assembly.GetExecutingAssembly.Location)
             Dim CreationDate As DateTime = fileDate.LastWriteTime
