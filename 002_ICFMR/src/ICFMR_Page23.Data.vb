@@ -221,7 +221,7 @@ Partial Public Class ICFMR_Page23
         Dim strDBFieldName As String
         Dim txtCtrl As TextBox
         ' While the restore flag is set, nothing on this page is written.
-        If strRestoreFlag Then Exit Sub
+        If blnRestoreFlag Then Exit Sub
 
         ' While Show_FormData is filling the controls this flag is True, so values being loaded
         ' from the database are not written straight back.

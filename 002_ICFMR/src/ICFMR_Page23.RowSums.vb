@@ -113,7 +113,7 @@ Partial Public Class ICFMR_Page23
         ' saving. In this file only the 1-8 beds Int count handler and the Ext
         ' count handlers of all four bed-size groups test the flag. The other handlers run their chain
         ' regardless.
-        If clsCommonFunction.strRestoreFlag = True Then
+        If clsCommonFunction.blnRestoreFlag = True Then
             Exit Sub
         End If
         mBlnClearData = True
@@ -149,7 +149,7 @@ Partial Public Class ICFMR_Page23
     End Sub
 
     Private Sub txtMedExt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedExt.TextChanged
-        If clsCommonFunction.strRestoreFlag = True Then
+        If clsCommonFunction.blnRestoreFlag = True Then
             Exit Sub
         End If
         mBlnClearData = True
@@ -327,7 +327,7 @@ Partial Public Class ICFMR_Page23
     End Sub
 
     Private Sub txtMedExt1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedExt1.TextChanged
-        If clsCommonFunction.strRestoreFlag = True Then
+        If clsCommonFunction.blnRestoreFlag = True Then
             Exit Sub
         End If
         mBlnClearData = True
@@ -480,7 +480,7 @@ Partial Public Class ICFMR_Page23
     End Sub
 
     Private Sub txtMedExt2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedExt2.TextChanged
-        If clsCommonFunction.strRestoreFlag = True Then
+        If clsCommonFunction.blnRestoreFlag = True Then
             Exit Sub
         End If
         mBlnClearData = True
@@ -628,7 +628,7 @@ Partial Public Class ICFMR_Page23
     End Sub
 
     Private Sub txtMedExt3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMedExt3.TextChanged
-        If clsCommonFunction.strRestoreFlag = True Then
+        If clsCommonFunction.blnRestoreFlag = True Then
             Exit Sub
         End If
         mBlnClearData = True

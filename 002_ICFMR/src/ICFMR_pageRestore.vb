@@ -223,7 +223,7 @@ Public Class ICFMR_pageRestore
             ' A restore can make a provider folder anew: the Cost Reports menu is built again, as
             ' the delete does.
             clsCommonFunction.ObjMainForm.Sub_FormReportsMenu()
-            clsCommonFunction.strRestoreFlag = True
+            clsCommonFunction.blnRestoreFlag = True
             MessageBox.Show("Upload Completed Successfully!", "ICF/MR v12")
 
 

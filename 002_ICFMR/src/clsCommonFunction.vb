@@ -108,7 +108,7 @@ Public Class clsCommonFunction
     ''' Read by the Page 23 refresh, which clears that page's text boxes once and then resets this
     ''' flag.
     ''' </summary>
-    Public Shared strRestoreFlag As Boolean
+    Public Shared blnRestoreFlag As Boolean
     ''' <summary>
     ''' When True, opening a provider doesn't reload the current page's data.
     ''' </summary>
@@ -573,11 +573,11 @@ Public Class clsCommonFunction
                     objPage20.Show_GridData()
                     objPage20.LastDataSelected = CurrentDataSelected
                 Case "ICFMR_Page23"
-                    ' strRestoreFlag is one-shot: the text boxes are cleared once and the flag is
+                    ' blnRestoreFlag is one-shot: the text boxes are cleared once and the flag is
                     ' reset before the page reloads.
-                    If strRestoreFlag = True Then
+                    If blnRestoreFlag = True Then
                         objPage23.Clear_TextBox()
-                        strRestoreFlag = False
+                        blnRestoreFlag = False
                     End If
                     objPage23.Show_FormData()
                     objPage23.LastDataSelected = CurrentDataSelected
