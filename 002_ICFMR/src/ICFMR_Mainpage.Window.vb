@@ -2,7 +2,6 @@ Option Explicit On
 
 Imports CrystalDecisions.CrystalReports.Engine
 Imports System.ComponentModel
-Imports Microsoft.VisualBasic.Compatibility.VB6
 Imports System.Windows.Forms
 Imports System
 
