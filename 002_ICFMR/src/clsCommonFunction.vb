@@ -1897,12 +1897,12 @@ Public Class clsCommonFunction
                                 Dim dA3 As Double
                                 Dim dsB1 As New DataSet
                                 Dim dB1 As Double
-                                Dim dsB3 As Double
+                                Dim dB3 As Double
                                 Dim dC1 As Double
-                                Dim dsC3 As Double
+                                Dim dC3 As Double
                                 Dim dsD1 As New DataSet
                                 Dim dD1 As Double
-                                Dim dsD3 As Double
+                                Dim dD3 As Double
 
 
                                 sCmd.CommandText = "Select sum(Pg11_AllowableExpenses) as A1 from Page11"
@@ -1996,14 +1996,14 @@ Public Class clsCommonFunction
 
 
                                 If dB1 = 0.0 Then
-                                    dsB3 = 0.0
+                                    dB3 = 0.0
                                 ElseIf dA2 = 0 Then
-                                    dsB3 = 0.0
+                                    dB3 = 0.0
                                 Else
-                                    dsB3 = dB1 / dA2
+                                    dB3 = dB1 / dA2
                                 End If
 
-                                dsB3 = FormatNumber(dsB3, 2)
+                                dB3 = FormatNumber(dB3, 2)
 
                                 Dim txtB1 As CrystalDecisions.CrystalReports.Engine.TextObject
                                 txtB1 = ObjReport.ReportDefinition.ReportObjects("txtB1")
@@ -2013,21 +2013,21 @@ Public Class clsCommonFunction
                                 txtB2.Text = Val(dA2).ToString("#,#")
                                 Dim txtB3 As CrystalDecisions.CrystalReports.Engine.TextObject
                                 txtB3 = ObjReport.ReportDefinition.ReportObjects("txtB3")
-                                txtB3.Text = "$" & Val(dsB3).ToString
+                                txtB3.Text = "$" & Val(dB3).ToString
 
 
                                 dC1 = GetAllowableExpensesPage16()
 
 
                                 If dC1 = 0.0 Then
-                                    dsC3 = 0.0
+                                    dC3 = 0.0
                                 ElseIf dA2 = 0 Then
-                                    dsC3 = 0.0
+                                    dC3 = 0.0
                                 Else
-                                    dsC3 = dC1 / dA2
+                                    dC3 = dC1 / dA2
                                 End If
 
-                                dsC3 = FormatNumber(dsC3, 2)
+                                dC3 = FormatNumber(dC3, 2)
 
                                 Dim txtC1 As CrystalDecisions.CrystalReports.Engine.TextObject
                                 txtC1 = ObjReport.ReportDefinition.ReportObjects("txtC1")
@@ -2037,7 +2037,7 @@ Public Class clsCommonFunction
                                 txtC2.Text = Val(dA2).ToString("#,#")
                                 Dim txtC3 As CrystalDecisions.CrystalReports.Engine.TextObject
                                 txtC3 = ObjReport.ReportDefinition.ReportObjects("txtC3")
-                                txtC3.Text = "$" & Val(dsC3).ToString
+                                txtC3.Text = "$" & Val(dC3).ToString
 
                                 sCmd.CommandText = "Select sum(Pg17_AllowableExpenses) as A1 from Page17"
 
@@ -2055,14 +2055,14 @@ Public Class clsCommonFunction
                                 End If
 
                                 If dD1 = 0.0 Then
-                                    dsD3 = 0.0
+                                    dD3 = 0.0
                                 ElseIf dA2 = 0 Then
-                                    dsD3 = 0.0
+                                    dD3 = 0.0
                                 Else
-                                    dsD3 = dD1 / dA2
+                                    dD3 = dD1 / dA2
                                 End If
 
-                                dsD3 = FormatNumber(dsD3, 2)
+                                dD3 = FormatNumber(dD3, 2)
 
                                 Dim txtD1 As CrystalDecisions.CrystalReports.Engine.TextObject
                                 txtD1 = ObjReport.ReportDefinition.ReportObjects("txtD1")
@@ -2072,11 +2072,11 @@ Public Class clsCommonFunction
                                 txtD2.Text = Val(dA2).ToString("#,#")
                                 Dim txtD3 As CrystalDecisions.CrystalReports.Engine.TextObject
                                 txtD3 = ObjReport.ReportDefinition.ReportObjects("txtD3")
-                                txtD3.Text = "$" & Val(dsD3).ToString
+                                txtD3.Text = "$" & Val(dD3).ToString
 
                                 Dim dTotalA1 As Double
 
-                                dTotalA1 = dA3 + dsB3 + dsC3 + dsD3
+                                dTotalA1 = dA3 + dB3 + dC3 + dD3
 
                                 Dim txtTotal As CrystalDecisions.CrystalReports.Engine.TextObject
                                 txtTotal = ObjReport.ReportDefinition.ReportObjects("txtD4")
