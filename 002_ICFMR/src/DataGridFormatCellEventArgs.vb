@@ -24,7 +24,6 @@ Public Class DataGridFormatCellEventArgs
             ' Store the incoming property values.
             col1 = col
             row1 = row
-            cellValue = cellValue
             Me.CurrentCellValue = cellValue
         Catch exc As Exception
             ' Any failure is replaced by a generic exception without the original as inner
