@@ -342,7 +342,6 @@ Public Class ICFMR_Page3
             AddHandler tblColspg3d.CheckCellEnabled, AddressOf SetEnableValues
             AddHandler tblColspg3d.TextBox.KeyPress, AddressOf ClsCommonValidation.Sub_DgComboKeyPress
 
-3:
             If clsCommonFunction.DataFileOpen Then
 
                 Dim tblColspg3e As New DataGridEnableTextBoxColumn(2, False, 175, "") 'column 2
