@@ -576,11 +576,7 @@ Public Class ICFMR_Page3
     Private Sub Sub_UpdateData(ByVal DgGrid As System.Windows.Forms.DataGrid, ByVal fieldCount As Integer, Optional ByVal BlnFalse As Boolean = False)
         Try
             Dim ds As New DataSet
-            Dim tb As DataTable
             Dim strSQL As String = ""
-            With DgGrid
-                tb = CType(.DataSource, DataTable)
-            End With
             ' Whatever grid is being saved, the date and type pickers are hidden unless DgChOwn's
             ' current column is 0 (type) or 3 (date of change), the only columns that show them.
             If DgChOwn.CurrentCell.ColumnNumber <> 3 Then

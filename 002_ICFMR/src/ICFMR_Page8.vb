@@ -78,9 +78,6 @@ Public Class ICFMR_Page8
     End Sub
 
     Private Sub ICFMR_Page8_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim FormLocation As Point = New Point
-        FormLocation = Nothing
-        FormLocation.X = 8
         ' The size comes from the two-argument constructor; the parameterless one leaves both
         ' values at 0.
         Me.Width = objwidth
@@ -503,7 +500,6 @@ Public Class ICFMR_Page8
                             Exit Sub
                         End If
                         bname = CStr(DblSpecify)
-                        Dim dades As New OleDbDataAdapter
                         Dim comdes As New OleDbCommand
                         comdes.CommandType = CommandType.Text
                         comdes.Connection = clsCommonFunction.con
@@ -598,7 +594,6 @@ Public Class ICFMR_Page8
                                     Exit Function
                                 End If
                                 bname = CStr(DblSpecify)
-                                Dim dades As New OleDbDataAdapter
                                 Dim comdes As New OleDbCommand
                                 comdes.CommandType = CommandType.Text
                                 comdes.Connection = clsCommonFunction.con
@@ -786,11 +781,9 @@ Public Class ICFMR_Page8
 
         If dsData.HasChanges Then enterpressed = 1
         If enterpressed = 1 Then
-            Dim dsdata1 As New DataSet
             ' The command builder derives its UPDATE from dadata's SelectCommand, so dadata must
             ' still be an adapter over the Page8 select.
             If dsData.HasChanges Then
-                dsdata1 = dsData.GetChanges()
                 Dim cmds2 As New OleDbCommandBuilder(dadata)
                 Dim ii2 As Integer = dadata.Update(dsData, dsData.Tables(0).TableName)
             End If
@@ -1146,7 +1139,6 @@ Public Class ICFMR_Page8
         secondTimeFlag = True 'prevents from recursively calling the subroutine.
         intCurrentRowIndex = DgScheduleC.CurrentRowIndex
 
-        Dim da As New OleDb.OleDbDataAdapter
         Dim com As New OleDb.OleDbCommand
 
         com.CommandType = CommandType.Text
