@@ -77,7 +77,7 @@ Public Class ICFMR_Page3
         Dgleased.Height = objheight - 35
         Dgown5.Height = objheight - 35
         ' The help file is expected in the application's startup folder.
-        HelpProvider1.HelpNamespace = System.Windows.Forms.Application.StartupPath.ToString & "\ICFMRv12.chm"
+        HelpProvider1.HelpNamespace = System.Windows.Forms.Application.StartupPath & "\ICFMRv12.chm"
         Me.HelpButton = True
         HelpProvider1.SetHelpNavigator(Me, HelpNavigator.Topic)
 
@@ -96,7 +96,7 @@ Public Class ICFMR_Page3
             Sub_BindData()
 
         Catch ex As Exception
-            MessageBox.Show("Error Occurred in 'Show_GridData' method" & ex.Message.ToString)
+            MessageBox.Show("Error Occurred in 'Show_GridData' method" & ex.Message)
         End Try
 
     End Sub
@@ -735,7 +735,7 @@ Public Class ICFMR_Page3
             End If
 
         Catch ex As Exception
-            MsgBox("Sub_UpdateData " & ex.Message.ToString)
+            MsgBox("Sub_UpdateData " & ex.Message)
             ' The message is shown and the exception is raised again. The grid event handlers that
             ' call this have no Try of their own.
             Throw New Exception(ex.ToString)
@@ -801,7 +801,7 @@ Public Class ICFMR_Page3
                 End If
             End If
         Catch ex As Exception
-            MsgBox("Error has occurred during deactivate" & ex.Message.ToString)
+            MsgBox("Error has occurred during deactivate" & ex.Message)
         End Try
     End Sub 'Deactive
 

@@ -84,7 +84,7 @@ Public Class ICFMR_Page8
         Me.Height = objheight
         'display the text '? ' for the missing fields and with ICFMRv12.chm file with help
 
-        HelpProvider1.HelpNamespace = Application.StartupPath.ToString() & "\ICFMRv12.chm"
+        HelpProvider1.HelpNamespace = Application.StartupPath & "\ICFMRv12.chm"
         Me.HelpButton = True
         Me.HelpProvider1.SetHelpNavigator(Me, HelpNavigator.Topic)
         Show_GridData()
@@ -121,7 +121,7 @@ Public Class ICFMR_Page8
                 Show_BlankGridData()
             End If
         Catch ex As Exception
-            MessageBox.Show("Error Occurred in 'Show_GridData' method" & ex.Message.ToString)
+            MessageBox.Show("Error Occurred in 'Show_GridData' method" & ex.Message)
         End Try
 
     End Function
@@ -235,12 +235,12 @@ Public Class ICFMR_Page8
             Dim Atotal As Double = dsData.Tables(0).Rows.Count - 1
             nowval = CInt(dsData.Tables(0).Rows(Atotal).Item("Pg8_BalanceSheetAmt"))
 
-            Dim DB As Double = CDbl(nowval)
-            Dim st As String = CStr(DB.ToString("#,#"))
+            Dim DB As Double = nowval
+            Dim st As String = DB.ToString("#,#")
             txt_totalassets.Text = st
 
         Catch ex As Exception
-            MessageBox.Show("Error occurred in database operation", ex.Message.ToString)
+            MessageBox.Show("Error occurred in database operation", ex.Message)
 
         End Try
 
@@ -257,11 +257,11 @@ Public Class ICFMR_Page8
             If dsData.Tables(0).Rows.Count > 0 Then
                 Total += DgScheduleC(dsData.Tables(0).Rows.Count - 1, 2)
                 Dim db As Double = CDbl(Total)
-                Dim st As String = CStr(db.ToString("#,#"))
+                Dim st As String = db.ToString("#,#")
                 txt_totalassets.Text = st
             End If
         Catch ex As Exception
-            MessageBox.Show("error has occurred while changing the text of a cell", ex.Message.ToString)
+            MessageBox.Show("error has occurred while changing the text of a cell", ex.Message)
 
         End Try
     End Sub
@@ -351,7 +351,7 @@ Public Class ICFMR_Page8
 
             DgScheduleC.Enabled = False
         Catch ex As Exception
-            MessageBox.Show("Error Occurred in database operation", ex.Message.ToString)
+            MessageBox.Show("Error Occurred in database operation", ex.Message)
         End Try
     End Function
 
@@ -494,12 +494,12 @@ Public Class ICFMR_Page8
                         ' edited text back out. When SpecifyCancelled is set, the description
                         ' stays as it is.
                         Dim alt As New ICFMR_UpdateSpecify
-                        DblSpecify = CStr(DesName)
+                        DblSpecify = DesName
                         alt.ShowDialog()
                         If SpecifyCancelled = True Then
                             Exit Sub
                         End If
-                        bname = CStr(DblSpecify)
+                        bname = DblSpecify
                         Dim comdes As New OleDbCommand
                         comdes.CommandType = CommandType.Text
                         comdes.Connection = clsCommonFunction.con
@@ -588,12 +588,12 @@ Public Class ICFMR_Page8
                                 End Try
 
                                 Dim alt As New ICFMR_UpdateSpecify
-                                DblSpecify = CStr(DesName)
+                                DblSpecify = DesName
                                 alt.ShowDialog()
                                 If SpecifyCancelled = True Then
                                     Exit Function
                                 End If
-                                bname = CStr(DblSpecify)
+                                bname = DblSpecify
                                 Dim comdes As New OleDbCommand
                                 comdes.CommandType = CommandType.Text
                                 comdes.Connection = clsCommonFunction.con
@@ -793,7 +793,7 @@ Public Class ICFMR_Page8
                 ' "1,234,567".
                 Total = DgScheduleC(33, 2)
                 Dim db As Double = CDbl(Total)
-                Dim st As String = CStr(db.ToString("#,#"))
+                Dim st As String = db.ToString("#,#")
                 txt_totalassets.Text = st
             End If
             enterpressed = 0
@@ -1012,7 +1012,7 @@ Public Class ICFMR_Page8
             ds = Nothing
             dadata = Nothing
         Catch ex As Exception
-            MessageBox.Show("Error" & ex.Message.ToString)
+            MessageBox.Show("Error" & ex.Message)
 
         End Try
     End Sub
