@@ -182,7 +182,7 @@ Public Class ICFMR_Page3
                 textcolpg3a.HeaderText = vbCrLf & "                         Name"
                 textcolpg3a.Width = 180
                 textcolpg3a.NullText = ""
-                textcolpg3a.TextBox.MaxLength = "25"
+                textcolpg3a.TextBox.MaxLength = 25
                 ' Every keystroke in this column runs a full save of the current row through
                 ' DeactivateColumn.
                 AddHandler textcolpg3a.TextBox.TextChanged, AddressOf DeactivateColumn
@@ -193,7 +193,7 @@ Public Class ICFMR_Page3
                 textcolpg3b.HeaderText = vbCrLf & "                     Function"
                 textcolpg3b.Width = 180
                 textcolpg3b.NullText = ""
-                textcolpg3b.TextBox.MaxLength = "25"
+                textcolpg3b.TextBox.MaxLength = 25
                 AddHandler textcolpg3b.TextBox.TextChanged, AddressOf DeactivateColumn
                 AddHandler textcolpg3b.CheckCellEnabled, AddressOf SetEnableValues
 
@@ -203,7 +203,7 @@ Public Class ICFMR_Page3
                 tblColspg3a.Width = 160
                 tblColspg3a.Alignment = HorizontalAlignment.Right
                 tblColspg3a.NullText = ""
-                tblColspg3a.TextBox.MaxLength = "6"
+                tblColspg3a.TextBox.MaxLength = 6
                 tblColspg3a.Format = "f"
                 AddHandler tblColspg3a.TextBox.TextChanged, AddressOf DeactivateColumn
                 AddHandler tblColspg3a.CheckCellEnabled, AddressOf SetEnableValues
@@ -219,7 +219,7 @@ Public Class ICFMR_Page3
                 tblColspg3b.Alignment = HorizontalAlignment.Right
                 tblColspg3b.NullText = ""
                 tblColspg3b.Format = "f"
-                tblColspg3b.TextBox.MaxLength = "6"
+                tblColspg3b.TextBox.MaxLength = 6
                 AddHandler tblColspg3b.TextBox.TextChanged, AddressOf DeactivateColumn
                 AddHandler tblColspg3b.CheckCellEnabled, AddressOf SetEnableValues
                 AddHandler tblColspg3b.TextBox.KeyPress, AddressOf ClsCommonValidation.Sub_DgDecimalKeyPress
@@ -231,7 +231,7 @@ Public Class ICFMR_Page3
                 tblColspg3c.Width = 170
                 tblColspg3c.Alignment = HorizontalAlignment.Right
                 tblColspg3c.NullText = ""
-                tblColspg3c.TextBox.MaxLength = "12"
+                tblColspg3c.TextBox.MaxLength = 12
                 tblColspg3c.Format = "f"
                 AddHandler tblColspg3c.TextBox.TextChanged, AddressOf DeactivateColumn
                 AddHandler tblColspg3c.CheckCellEnabled, AddressOf SetEnableValues
@@ -337,7 +337,7 @@ Public Class ICFMR_Page3
             tblColspg3d.HeaderText = vbCrLf & "           Type Of Change"
             tblColspg3d.Width = 150
             tblColspg3d.NullText = ""
-            tblColspg3d.TextBox.MaxLength = "50"
+            tblColspg3d.TextBox.MaxLength = 50
             AddHandler tblColspg3d.TextBox.TextChanged, AddressOf DeactivateColumn1
             AddHandler tblColspg3d.CheckCellEnabled, AddressOf SetEnableValues
             AddHandler tblColspg3d.TextBox.KeyPress, AddressOf ClsCommonValidation.Sub_DgComboKeyPress
@@ -349,7 +349,7 @@ Public Class ICFMR_Page3
                 tblColspg3e.MappingName = "Pg3b_FormDate"
                 tblColspg3e.HeaderText = vbCrLf & "                      From"
                 tblColspg3e.Width = 180
-                tblColspg3e.TextBox.MaxLength = "24"
+                tblColspg3e.TextBox.MaxLength = 24
                 tblColspg3e.NullText = ""
                 AddHandler tblColspg3e.TextBox.TextChanged, AddressOf DeactivateColumn1
                 AddHandler tblColspg3e.CheckCellEnabled, AddressOf SetEnableValues
@@ -359,7 +359,7 @@ Public Class ICFMR_Page3
                 tblColspg3f.MappingName = "Pg3b_ToDate"
                 tblColspg3f.HeaderText = vbCrLf & "                          To"
                 tblColspg3f.Width = 180
-                tblColspg3f.TextBox.MaxLength = "24"
+                tblColspg3f.TextBox.MaxLength = 24
                 tblColspg3f.NullText = ""
                 AddHandler tblColspg3f.TextBox.TextChanged, AddressOf DeactivateColumn1
                 AddHandler tblColspg3f.CheckCellEnabled, AddressOf SetEnableValues
@@ -459,7 +459,7 @@ Public Class ICFMR_Page3
                 textcolpg3m.HeaderText = vbCrLf & "     Owner of Leased Assets"
                 textcolpg3m.Width = 180
                 textcolpg3m.NullText = ""
-                textcolpg3m.TextBox.MaxLength = "25"
+                textcolpg3m.TextBox.MaxLength = 25
                 AddHandler textcolpg3m.TextBox.TextChanged, AddressOf DeactivateColumn2
                 AddHandler textcolpg3m.CheckCellEnabled, AddressOf SetEnableValues
 
@@ -467,7 +467,7 @@ Public Class ICFMR_Page3
                 textcolpg3n.HeaderText = vbCrLf & "     Relationship to Facility"
                 textcolpg3n.Width = 180
                 textcolpg3n.NullText = ""
-                textcolpg3n.TextBox.MaxLength = "25"
+                textcolpg3n.TextBox.MaxLength = 25
                 AddHandler textcolpg3n.TextBox.TextChanged, AddressOf DeactivateColumn2
                 AddHandler textcolpg3n.CheckCellEnabled, AddressOf SetEnableValues
 
@@ -476,7 +476,7 @@ Public Class ICFMR_Page3
                 tblColspg3i.Width = 120
                 tblColspg3i.NullText = ""
                 tblColspg3i.Format = "n"
-                tblColspg3i.TextBox.MaxLength = "12"
+                tblColspg3i.TextBox.MaxLength = 12
                 AddHandler tblColspg3i.TextBox.TextChanged, AddressOf DeactivateColumn2
                 AddHandler tblColspg3i.CheckCellEnabled, AddressOf SetEnableValues
                 AddHandler tblColspg3i.TextBox.KeyPress, AddressOf ClsCommonValidation.Sub_DgNumKeyPress
