@@ -768,8 +768,7 @@ Public Class ICFMR_Page3
                     ' unchanged cell causes no save.
                     Dim textBox As TextBox = GetEmbeddedTextBox(cellsele.ColumnNumber, Dgown5, False)
                     If Not textBox Is Nothing Then
-                        Dim value As String = textBox.Text
-                        StrValueChanged = value
+                        StrValueChanged = textBox.Text
                         IntcolNumber = Dgown5.CurrentCell.ColumnNumber
                         getUpdateParam(Dgown5, 5)
                     End If
@@ -780,8 +779,7 @@ Public Class ICFMR_Page3
 
                     Dim textBox As TextBox = GetEmbeddedTextBox(cellsele.ColumnNumber, DgChOwn, False)
                     If Not textBox Is Nothing Then
-                        Dim value As String = textBox.Text
-                        StrValueChanged = value
+                        StrValueChanged = textBox.Text
                         IntcolNumber = DgChOwn.CurrentCell.ColumnNumber
                         getUpdateParam(DgChOwn, 4)
 
@@ -792,8 +790,7 @@ Public Class ICFMR_Page3
 
                     Dim textBox As TextBox = GetEmbeddedTextBox(cellsele.ColumnNumber, Dgleased, False)
                     If Not textBox Is Nothing Then
-                        Dim value As String = textBox.Text
-                        StrValueChanged = value
+                        StrValueChanged = textBox.Text
                         IntcolNumber = Dgleased.CurrentCell.ColumnNumber
                         getUpdateParam(Dgleased, 3)
 
@@ -812,8 +809,7 @@ Public Class ICFMR_Page3
         Dim textBox As TextBox = GetEmbeddedTextBox(cellsele.ColumnNumber, Dgown5, False)
         Dim value As String = Dgown5(cellsele).ToString
         If Not textBox Is Nothing Then
-            Dim value1 As String = textBox.Text
-            StrValueChanged = value1
+            StrValueChanged = textBox.Text
             IntcolNumber = Dgown5.CurrentCell.ColumnNumber
 
             ' fieldCount 5 is the number of edited columns in Page3a; DgChOwn uses 4 and Dgleased
@@ -831,8 +827,7 @@ Public Class ICFMR_Page3
         Dim textBox As TextBox = GetEmbeddedTextBox(cellsele.ColumnNumber, DgChOwn, False)
         Dim value As String = DgChOwn(cellsele).ToString
         If Not textBox Is Nothing Then
-            Dim value1 As String = textBox.Text
-            StrValueChanged = value1
+            StrValueChanged = textBox.Text
             IntcolNumber = DgChOwn.CurrentCell.ColumnNumber
 
             getUpdateParam(DgChOwn, 4)
@@ -848,8 +843,7 @@ Public Class ICFMR_Page3
         Dim textBox As TextBox = GetEmbeddedTextBox(cellsele.ColumnNumber, Dgleased, False)
         Dim value As String = Dgleased(cellsele).ToString
         If Not textBox Is Nothing Then
-            Dim value1 As String = textBox.Text
-            StrValueChanged = value1
+            StrValueChanged = textBox.Text
             IntcolNumber = Dgleased.CurrentCell.ColumnNumber
 
             getUpdateParam(Dgleased, 3)
@@ -919,8 +913,7 @@ Public Class ICFMR_Page3
     ''' </summary>
     Private Sub displayCombo()
         Dim cellBounds As Rectangle = DgChOwn.GetCellBounds(DgChOwn.CurrentCell)
-        Dim setControlAtCell As Object = New Point(cellBounds.Left + 20, cellBounds.Top + 18)
-        dtdate1.Location = setControlAtCell
+        dtdate1.Location = New Point(cellBounds.Left + 20, cellBounds.Top + 18)
         dtdate1.Visible = True
         dtdate1.BringToFront()
         ' A DBNull cell leaves the picker at its previous value.
@@ -942,8 +935,7 @@ Public Class ICFMR_Page3
     Private Sub Sub_DisplayType()
         ' To display the combobox on the cell in the datagrid
         Dim cellBounds As Rectangle = DgChOwn.GetCellBounds(DgChOwn.CurrentCell)
-        Dim setControlAtCell As Object = New Point(cellBounds.Left + 16, cellBounds.Top + 18)
-        CmbType.Location = setControlAtCell
+        CmbType.Location = New Point(cellBounds.Left + 16, cellBounds.Top + 18)
         CmbType.Visible = True
         CmbType.Items.Clear()
         CmbType.Items.Insert(0, "None")
@@ -1021,8 +1013,7 @@ Public Class ICFMR_Page3
         Dim hti As DataGrid.HitTestInfo
         If e.Button = MouseButtons.Left Then
             Dim myPoint As New Point(e.X, e.Y)
-            Dim setControlAt2 As Object = myPoint
-            hti = Dgown5.HitTest(setControlAt2)
+            hti = Dgown5.HitTest(myPoint)
             If hti.Type = DataGrid.HitTestType.Cell Then
                 IntrowNumber = Dgown5.CurrentRowIndex
                 ' A recorded cell of (0,0) means nothing has been recorded yet, so the first click
@@ -1053,8 +1044,7 @@ Public Class ICFMR_Page3
         Dim hti As DataGrid.HitTestInfo
         If e.Button = MouseButtons.Left Then
             Dim myPoint As New Point(e.X, e.Y)
-            Dim setControlAt2 As Object = myPoint
-            hti = DgChOwn.HitTest(setControlAt2)
+            hti = DgChOwn.HitTest(myPoint)
             If hti.Type = DataGrid.HitTestType.Cell Then
                 IntrowNumber = DgChOwn.CurrentRowIndex
                 If DgChOwn.CurrentCell.ColumnNumber = 3 Then
@@ -1109,8 +1099,7 @@ Public Class ICFMR_Page3
         Dim hti As DataGrid.HitTestInfo
         If e.Button = MouseButtons.Left Then
             Dim myPoint As New Point(e.X, e.Y)
-            Dim setControlAt2 As Object = myPoint
-            hti = Dgleased.HitTest(setControlAt2)
+            hti = Dgleased.HitTest(myPoint)
             If hti.Type = DataGrid.HitTestType.Cell Then
                 IntrowNumber = Dgleased.CurrentRowIndex
                 If rownumber = 0 And colnumber = 0 Then

@@ -235,9 +235,7 @@ Public Class ICFMR_Page8
             Dim Atotal As Double = dsData.Tables(0).Rows.Count - 1
             nowval = CInt(dsData.Tables(0).Rows(Atotal).Item("Pg8_BalanceSheetAmt"))
 
-            Dim DB As Double = nowval
-            Dim st As String = DB.ToString("#,#")
-            txt_totalassets.Text = st
+            txt_totalassets.Text = nowval.ToString("#,#")
 
         Catch ex As Exception
             MessageBox.Show("Error occurred in database operation", ex.Message)
@@ -256,9 +254,7 @@ Public Class ICFMR_Page8
             Dim Total As Integer = 0
             If dsData.Tables(0).Rows.Count > 0 Then
                 Total += DgScheduleC(dsData.Tables(0).Rows.Count - 1, 2)
-                Dim db As Double = CDbl(Total)
-                Dim st As String = db.ToString("#,#")
-                txt_totalassets.Text = st
+                txt_totalassets.Text = CDbl(Total).ToString("#,#")
             End If
         Catch ex As Exception
             MessageBox.Show("error has occurred while changing the text of a cell", ex.Message)
@@ -792,9 +788,7 @@ Public Class ICFMR_Page8
                 ' Row 33 holds total assets. "#,#" shows 0 as an empty box and 1234567 as
                 ' "1,234,567".
                 Total = DgScheduleC(33, 2)
-                Dim db As Double = CDbl(Total)
-                Dim st As String = db.ToString("#,#")
-                txt_totalassets.Text = st
+                txt_totalassets.Text = CDbl(Total).ToString("#,#")
             End If
             enterpressed = 0
             Exit Function
