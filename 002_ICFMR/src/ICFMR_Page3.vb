@@ -540,7 +540,7 @@ Public Class ICFMR_Page3
             End If
 
 
-            ' The pickers start hidden in both modes and are shown only by displayCombo and
+            ' The pickers start hidden in both modes and are shown only by Sub_DisplayDate and
             ' Sub_DisplayType.
             If clsCommonFunction.DataFileOpen = False Then
                 Dgown5.Enabled = False
@@ -911,7 +911,7 @@ Public Class ICFMR_Page3
     ''' Setting its Value raises ValueChanged when the value differs, which writes the date into the
     ''' cell and saves the row.
     ''' </summary>
-    Private Sub displayCombo()
+    Private Sub Sub_DisplayDate()
         Dim cellBounds As Rectangle = DgChOwn.GetCellBounds(DgChOwn.CurrentCell)
         dtdate1.Location = New Point(cellBounds.Left + 20, cellBounds.Top + 18)
         dtdate1.Visible = True
@@ -1051,7 +1051,7 @@ Public Class ICFMR_Page3
                     ' The date picker is offered only when the row already has a type in column 0.
                     If Not DgChOwn(DgChOwn.CurrentRowIndex, 0).ToString = "" And Not IsDBNull(DgChOwn(DgChOwn.CurrentRowIndex, 0).ToString) Then
 
-                        displayCombo()
+                        Sub_DisplayDate()
 
                     Else
                         dtdate1.Visible = False
@@ -1082,7 +1082,7 @@ Public Class ICFMR_Page3
         IntrowNumber = DgChOwn.CurrentRowIndex
         If DgChOwn.CurrentCell.ColumnNumber = 3 Then
             If Not DgChOwn(DgChOwn.CurrentRowIndex, 0).ToString = "" And Not IsDBNull(DgChOwn(DgChOwn.CurrentRowIndex, 0).ToString) Then
-                displayCombo()
+                Sub_DisplayDate()
             Else
                 dtdate1.Visible = False
             End If
