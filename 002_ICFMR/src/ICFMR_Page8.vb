@@ -261,7 +261,7 @@ Public Class ICFMR_Page8
 
         End Try
     End Sub
-    Private Function Show_EenablegridData1()
+    Private Function Reload_GridData()
         Try
             Dim com As New OleDbCommand
             com.CommandText = "Select distinct Pg8_Page8_PK,Pg8_SrNo,Pg8_Description,Pg8_BalanceSheetAmt from  Page8"
@@ -914,7 +914,7 @@ Public Class ICFMR_Page8
 
 
     End Function
-    Private Sub Customers_ColumnChanged()
+    Private Sub RecalculateTotals()
         Try
             Dim total4, total3, total2 As Double
             DgScheduleC.CurrentRowIndex = intCurrentRowIndex
