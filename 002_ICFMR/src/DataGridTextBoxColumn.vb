@@ -15,7 +15,6 @@ Public Class DataGridComboBoxColumn_1
     Inherits DataGridTextBoxColumn
 
     ' Holds the associated combo.
-    ' Holds the associated combo.
     Public WithEvents ColumnComboBox As ComboBox
     ' A reference to the currency manager used.
     Private WithEvents _source As CurrencyManager
@@ -63,7 +62,6 @@ Public Class DataGridComboBoxColumn_1
         ' If the source has grown since the last edit, its last row, the one added, is removed
         ' again; an edit of that row then ends here. The count left becomes the new baseline.
         If _RowCount < source.Count Then
-            ' Bug fix.
             source.RemoveAt(source.Count - 1)
             If rowNum >= source.Count Then Exit Sub
         End If
@@ -284,7 +282,6 @@ Public Class DataGridEnableTextBoxColumn
         If Not fmtArgs.textfont Is Nothing Then args.textfont = fmtArgs.textfont
         MyBase.Paint(g, bounds, source, rowNum, backBrush, foreBrush, alignToRight) 'Paint Base
 
-        'added code  for the right alligned text start
         ' temporarily change the background of the cell to erase the 
         ' old text. We need to do this, but it causes flashing of the 
         ' cell and an update of the entire row
@@ -314,8 +311,6 @@ Public Class DataGridEnableTextBoxColumn
 
         End If
 
-
-        'added code for the right alligned text end
 
 
     End Sub
