@@ -611,7 +611,6 @@ Public Class ICFMR_Page3
             adap = New OleDbDataAdapter(strSQL, clsCommonFunction.con)
             adap.Fill(ds)
             IntrowNumber = DgGrid.CurrentRowIndex
-            Dim ra As Integer
             Dim afield As Integer
             ' A grid row whose index is past the rows just read from the database is treated as
             ' new and inserted; any other index updates the row at that same position. For
@@ -637,11 +636,11 @@ Public Class ICFMR_Page3
                 End If
 
                 If DgGrid.Name = Dgown5.Name Then
-                    ra = adap.Update(ds, "Page3a")
+                    adap.Update(ds, "Page3a")
                 ElseIf DgGrid.Name = DgChOwn.Name Then
-                    ra = adap.Update(ds, "Page3b")
+                    adap.Update(ds, "Page3b")
                 ElseIf DgGrid.Name = Dgleased.Name Then
-                    ra = adap.Update(ds, "Page3c")
+                    adap.Update(ds, "Page3c")
                 End If
                 Exit Sub
             Else
@@ -717,11 +716,11 @@ Public Class ICFMR_Page3
                     Exit Sub
                 End If
                 If DgGrid.Name = Dgown5.Name Then
-                    ra = adap.Update(dsChanges, "Page3a")
+                    adap.Update(dsChanges, "Page3a")
                 ElseIf DgGrid.Name = DgChOwn.Name Then
-                    ra = adap.Update(dsChanges, "Page3b")
+                    adap.Update(dsChanges, "Page3b")
                 ElseIf DgGrid.Name = Dgleased.Name Then
-                    ra = adap.Update(dsChanges, "Page3c")
+                    adap.Update(dsChanges, "Page3c")
                 End If
                 ' StrValueChanged is cleared so the next save does not reapply this text to
                 ' another cell.

@@ -781,7 +781,7 @@ Public Class ICFMR_Page8
             ' still be an adapter over the Page8 select.
             If dsData.HasChanges Then
                 Dim cmds2 As New OleDbCommandBuilder(dadata)
-                Dim ii2 As Integer = dadata.Update(dsData, dsData.Tables(0).TableName)
+                dadata.Update(dsData, dsData.Tables(0).TableName)
             End If
             Dim Total As Integer = 0
             If Not dsData Is Nothing Then
@@ -844,7 +844,7 @@ Public Class ICFMR_Page8
                 ' With ContinueUpdateOnError, a row that fails to save gets a RowError and the
                 ' other rows still go through; no exception reports the failure.
                 dadata.ContinueUpdateOnError = True
-                Dim i1 As Integer = dadata.Update(dsdatachanges)
+                dadata.Update(dsdatachanges)
 
             Else
                 dadata = New OleDbDataAdapter("Select distinct Pg8_Page8_PK,Pg8_SrNo,Pg8_Description,Pg8_BalanceSheetAmt from Page8", clsCommonFunction.con)
@@ -902,7 +902,7 @@ Public Class ICFMR_Page8
                     Exit Function
                 End If
                 dadata.ContinueUpdateOnError = True
-                Dim i1 As Integer = dadata.Update(dsdatachanges1)
+                dadata.Update(dsdatachanges1)
                 dsPage.AcceptChanges()
                 System.Windows.Forms.Application.DoEvents()
             End If
@@ -1001,7 +1001,7 @@ Public Class ICFMR_Page8
                 Exit Sub
             End If
 
-            Dim i As Integer = dadata.Update(ds1)
+            dadata.Update(ds1)
             ds.AcceptChanges()
             ds = Nothing
             dadata = Nothing
@@ -1037,7 +1037,7 @@ Public Class ICFMR_Page8
                 ds1 = ds2.GetChanges
                 Dim mycmd As New OleDbCommandBuilder(dadata)
                 dadata.ContinueUpdateOnError = True
-                Dim intc As Integer = dadata.Update(ds2, ds2.Tables(0).TableName)
+                dadata.Update(ds2, ds2.Tables(0).TableName)
                 Exit Function
             Else
                 dadata = New OleDbDataAdapter("Select distinct Pg8_Page8_PK,Pg8_SrNo,Pg8_Description,Pg8_BalanceSheetAmt from Page8", clsCommonFunction.con)
@@ -1065,7 +1065,7 @@ Public Class ICFMR_Page8
                     Exit Function
                 End If
                 dadata.ContinueUpdateOnError = True
-                Dim iin As Integer = dadata.Update(ds1)
+                dadata.Update(ds1)
 
             Else
                 dadata = New OleDbDataAdapter("Select distinct Pg8_Page8_PK,Pg8_SrNo,Pg8_Description,Pg8_BalanceSheetAmt from Page8", clsCommonFunction.con)
@@ -1088,7 +1088,7 @@ Public Class ICFMR_Page8
                     Exit Function
                 End If
                 dadata.ContinueUpdateOnError = True
-                Dim iin As Integer = dadata.Update(ds1)
+                dadata.Update(ds1)
                 ds2.AcceptChanges()
             End If
         Catch ex As IndexOutOfRangeException
