@@ -643,7 +643,6 @@ Public Class ICFMR_Page8
                     Case Keys.Tab
                         DgScheduleC.Select(DgScheduleC.CurrentRowIndex)
                         enterpressed = 1
-                        enterpressed = 1
                         ValuesChanged()
                         If DgScheduleC.CurrentRowIndex < 32 Then
                             Select Case DgScheduleC.CurrentRowIndex
