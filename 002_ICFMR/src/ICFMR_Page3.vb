@@ -705,10 +705,9 @@ Public Class ICFMR_Page3
                 updrow.EndEdit()
                 'update function
                 dbn.GetUpdateCommand()
-                Dim dsChanges As New DataSet()
                 ' GetChanges returns Nothing when no row was altered, so both checks end the save
                 ' without calling Update.
-                dsChanges = ds.GetChanges()
+                Dim dsChanges As DataSet = ds.GetChanges()
                 If dsChanges Is Nothing Then
                     Exit Sub
                 End If

@@ -832,8 +832,7 @@ Public Class ICFMR_Page8
                         cmd.GetInsertCommand()
                     End If
                 End If
-                Dim dsdatachanges As New DataSet
-                dsdatachanges = dsPage.GetChanges()
+                Dim dsdatachanges As DataSet = dsPage.GetChanges()
                 If dsdatachanges Is Nothing Then
                     Exit Function
                 End If
@@ -892,8 +891,7 @@ Public Class ICFMR_Page8
 
                 End If
                 cmd.GetUpdateCommand()
-                Dim dsdatachanges1 As New DataSet
-                dsdatachanges1 = dsPage.GetChanges()
+                Dim dsdatachanges1 As DataSet = dsPage.GetChanges()
                 If dsdatachanges1 Is Nothing Then
                     Exit Function
                 End If
@@ -991,8 +989,7 @@ Public Class ICFMR_Page8
 
             blnFirstTime = False
 
-            Dim ds1 As New DataSet()
-            ds1 = ds.GetChanges
+            Dim ds1 As DataSet = ds.GetChanges
             If ds1 Is Nothing Then
                 Exit Sub
             End If
