@@ -375,8 +375,8 @@ Public Class ICFMR_Page8
         End If
         e.forebrush = forebrush
 
-        Select Case e.column.ToString
-            Case "0", "1"
+        Select Case e.column
+            Case 0, 1
                 e.forebrush = forebrushBrown
         End Select
     End Sub
@@ -388,36 +388,36 @@ Public Class ICFMR_Page8
     Public Sub SetEnableValues(ByVal sender As Object, ByVal e As ICFMR.DataGridEnableEventArgs)
         e.textfont = TxtFont
 
-        If e.Column.ToString = "2" And e.Row.ToString = "0" Then
+        If e.Column = 2 And e.Row = 0 Then
 
             e.EnableValue = False
         End If
-        If e.Column.ToString = "2" And e.Row.ToString = "6" Then
+        If e.Column = 2 And e.Row = 6 Then
 
             e.EnableValue = False
         End If
-        If e.Column.ToString = "2" And e.Row.ToString = "11" Then
+        If e.Column = 2 And e.Row = 11 Then
 
             e.EnableValue = False
         End If
-        If e.Column.ToString = "2" And e.Row.ToString = "12" Then
+        If e.Column = 2 And e.Row = 12 Then
 
             e.EnableValue = False
         End If
 
-        If e.Column.ToString = "2" And e.Row.ToString = "25" Then
+        If e.Column = 2 And e.Row = 25 Then
 
             e.EnableValue = False
         End If
-        If e.Column.ToString = "2" And e.Row.ToString = "26" Then
+        If e.Column = 2 And e.Row = 26 Then
 
             e.EnableValue = False
         End If
-        If e.Column.ToString = "2" And e.Row.ToString = "32" Then
+        If e.Column = 2 And e.Row = 32 Then
 
             e.EnableValue = False
         End If
-        If e.Column.ToString = "2" And e.Row.ToString = "33" Then
+        If e.Column = 2 And e.Row = 33 Then
 
             e.EnableValue = False
         End If
