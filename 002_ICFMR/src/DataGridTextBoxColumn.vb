@@ -287,7 +287,7 @@ Public Class DataGridEnableTextBoxColumn
         ' cell and an update of the entire row
 
         ' Get character length
-        dblCharLength = Fix(Math.Ceiling(g.MeasureString("c", args.textfont, 20, StringFormat.GenericTypographic).Width))
+        dblCharLength = Math.Ceiling(g.MeasureString("c", args.textfont, 20, StringFormat.GenericTypographic).Width)
 
         ' Covers the text drawn by the base paint so that only the formatted string appears.
         g.FillRectangle(backBrush, bounds)
