@@ -77,7 +77,7 @@ Public Class ICFMR_Page3
         Dgleased.Height = objheight - 35
         Dgown5.Height = objheight - 35
         ' The help file is expected in the application's startup folder.
-        HelpProvider1.HelpNamespace = System.Windows.Forms.Application.StartupPath.ToString & "\ICFMRv12.chm"
+        HelpProvider1.HelpNamespace = System.Windows.Forms.Application.StartupPath & "\ICFMRv12.chm"
         Me.HelpButton = True
         HelpProvider1.SetHelpNavigator(Me, HelpNavigator.Topic)
 
@@ -96,7 +96,7 @@ Public Class ICFMR_Page3
             Sub_BindData()
 
         Catch ex As Exception
-            MessageBox.Show("Error Occurred in 'Show_GridData' method" & ex.Message.ToString)
+            MessageBox.Show("Error Occurred in 'Show_GridData' method" & ex.Message)
         End Try
 
     End Sub
@@ -182,7 +182,7 @@ Public Class ICFMR_Page3
                 textcolpg3a.HeaderText = vbCrLf & "                         Name"
                 textcolpg3a.Width = 180
                 textcolpg3a.NullText = ""
-                textcolpg3a.TextBox.MaxLength = "25"
+                textcolpg3a.TextBox.MaxLength = 25
                 ' Every keystroke in this column runs a full save of the current row through
                 ' DeactivateColumn.
                 AddHandler textcolpg3a.TextBox.TextChanged, AddressOf DeactivateColumn
@@ -193,7 +193,7 @@ Public Class ICFMR_Page3
                 textcolpg3b.HeaderText = vbCrLf & "                     Function"
                 textcolpg3b.Width = 180
                 textcolpg3b.NullText = ""
-                textcolpg3b.TextBox.MaxLength = "25"
+                textcolpg3b.TextBox.MaxLength = 25
                 AddHandler textcolpg3b.TextBox.TextChanged, AddressOf DeactivateColumn
                 AddHandler textcolpg3b.CheckCellEnabled, AddressOf SetEnableValues
 
@@ -203,7 +203,7 @@ Public Class ICFMR_Page3
                 tblColspg3a.Width = 160
                 tblColspg3a.Alignment = HorizontalAlignment.Right
                 tblColspg3a.NullText = ""
-                tblColspg3a.TextBox.MaxLength = "6"
+                tblColspg3a.TextBox.MaxLength = 6
                 tblColspg3a.Format = "f"
                 AddHandler tblColspg3a.TextBox.TextChanged, AddressOf DeactivateColumn
                 AddHandler tblColspg3a.CheckCellEnabled, AddressOf SetEnableValues
@@ -219,7 +219,7 @@ Public Class ICFMR_Page3
                 tblColspg3b.Alignment = HorizontalAlignment.Right
                 tblColspg3b.NullText = ""
                 tblColspg3b.Format = "f"
-                tblColspg3b.TextBox.MaxLength = "6"
+                tblColspg3b.TextBox.MaxLength = 6
                 AddHandler tblColspg3b.TextBox.TextChanged, AddressOf DeactivateColumn
                 AddHandler tblColspg3b.CheckCellEnabled, AddressOf SetEnableValues
                 AddHandler tblColspg3b.TextBox.KeyPress, AddressOf ClsCommonValidation.Sub_DgDecimalKeyPress
@@ -231,7 +231,7 @@ Public Class ICFMR_Page3
                 tblColspg3c.Width = 170
                 tblColspg3c.Alignment = HorizontalAlignment.Right
                 tblColspg3c.NullText = ""
-                tblColspg3c.TextBox.MaxLength = "12"
+                tblColspg3c.TextBox.MaxLength = 12
                 tblColspg3c.Format = "f"
                 AddHandler tblColspg3c.TextBox.TextChanged, AddressOf DeactivateColumn
                 AddHandler tblColspg3c.CheckCellEnabled, AddressOf SetEnableValues
@@ -337,12 +337,11 @@ Public Class ICFMR_Page3
             tblColspg3d.HeaderText = vbCrLf & "           Type Of Change"
             tblColspg3d.Width = 150
             tblColspg3d.NullText = ""
-            tblColspg3d.TextBox.MaxLength = "50"
+            tblColspg3d.TextBox.MaxLength = 50
             AddHandler tblColspg3d.TextBox.TextChanged, AddressOf DeactivateColumn1
             AddHandler tblColspg3d.CheckCellEnabled, AddressOf SetEnableValues
             AddHandler tblColspg3d.TextBox.KeyPress, AddressOf ClsCommonValidation.Sub_DgComboKeyPress
 
-3:
             If clsCommonFunction.DataFileOpen Then
 
                 Dim tblColspg3e As New DataGridEnableTextBoxColumn(2, False, 175, "") 'column 2
@@ -350,7 +349,7 @@ Public Class ICFMR_Page3
                 tblColspg3e.MappingName = "Pg3b_FormDate"
                 tblColspg3e.HeaderText = vbCrLf & "                      From"
                 tblColspg3e.Width = 180
-                tblColspg3e.TextBox.MaxLength = "24"
+                tblColspg3e.TextBox.MaxLength = 24
                 tblColspg3e.NullText = ""
                 AddHandler tblColspg3e.TextBox.TextChanged, AddressOf DeactivateColumn1
                 AddHandler tblColspg3e.CheckCellEnabled, AddressOf SetEnableValues
@@ -360,7 +359,7 @@ Public Class ICFMR_Page3
                 tblColspg3f.MappingName = "Pg3b_ToDate"
                 tblColspg3f.HeaderText = vbCrLf & "                          To"
                 tblColspg3f.Width = 180
-                tblColspg3f.TextBox.MaxLength = "24"
+                tblColspg3f.TextBox.MaxLength = 24
                 tblColspg3f.NullText = ""
                 AddHandler tblColspg3f.TextBox.TextChanged, AddressOf DeactivateColumn1
                 AddHandler tblColspg3f.CheckCellEnabled, AddressOf SetEnableValues
@@ -460,7 +459,7 @@ Public Class ICFMR_Page3
                 textcolpg3m.HeaderText = vbCrLf & "     Owner of Leased Assets"
                 textcolpg3m.Width = 180
                 textcolpg3m.NullText = ""
-                textcolpg3m.TextBox.MaxLength = "25"
+                textcolpg3m.TextBox.MaxLength = 25
                 AddHandler textcolpg3m.TextBox.TextChanged, AddressOf DeactivateColumn2
                 AddHandler textcolpg3m.CheckCellEnabled, AddressOf SetEnableValues
 
@@ -468,7 +467,7 @@ Public Class ICFMR_Page3
                 textcolpg3n.HeaderText = vbCrLf & "     Relationship to Facility"
                 textcolpg3n.Width = 180
                 textcolpg3n.NullText = ""
-                textcolpg3n.TextBox.MaxLength = "25"
+                textcolpg3n.TextBox.MaxLength = 25
                 AddHandler textcolpg3n.TextBox.TextChanged, AddressOf DeactivateColumn2
                 AddHandler textcolpg3n.CheckCellEnabled, AddressOf SetEnableValues
 
@@ -477,7 +476,7 @@ Public Class ICFMR_Page3
                 tblColspg3i.Width = 120
                 tblColspg3i.NullText = ""
                 tblColspg3i.Format = "n"
-                tblColspg3i.TextBox.MaxLength = "12"
+                tblColspg3i.TextBox.MaxLength = 12
                 AddHandler tblColspg3i.TextBox.TextChanged, AddressOf DeactivateColumn2
                 AddHandler tblColspg3i.CheckCellEnabled, AddressOf SetEnableValues
                 AddHandler tblColspg3i.TextBox.KeyPress, AddressOf ClsCommonValidation.Sub_DgNumKeyPress
@@ -541,7 +540,7 @@ Public Class ICFMR_Page3
             End If
 
 
-            ' The pickers start hidden in both modes and are shown only by displayCombo and
+            ' The pickers start hidden in both modes and are shown only by Sub_DisplayDate and
             ' Sub_DisplayType.
             If clsCommonFunction.DataFileOpen = False Then
                 Dgown5.Enabled = False
@@ -577,11 +576,7 @@ Public Class ICFMR_Page3
     Private Sub Sub_UpdateData(ByVal DgGrid As System.Windows.Forms.DataGrid, ByVal fieldCount As Integer, Optional ByVal BlnFalse As Boolean = False)
         Try
             Dim ds As New DataSet
-            Dim tb As DataTable
             Dim strSQL As String = ""
-            With DgGrid
-                tb = CType(.DataSource, DataTable)
-            End With
             ' Whatever grid is being saved, the date and type pickers are hidden unless DgChOwn's
             ' current column is 0 (type) or 3 (date of change), the only columns that show them.
             If DgChOwn.CurrentCell.ColumnNumber <> 3 Then
@@ -616,7 +611,6 @@ Public Class ICFMR_Page3
             adap = New OleDbDataAdapter(strSQL, clsCommonFunction.con)
             adap.Fill(ds)
             IntrowNumber = DgGrid.CurrentRowIndex
-            Dim ra As Integer
             Dim afield As Integer
             ' A grid row whose index is past the rows just read from the database is treated as
             ' new and inserted; any other index updates the row at that same position. For
@@ -642,11 +636,11 @@ Public Class ICFMR_Page3
                 End If
 
                 If DgGrid.Name = Dgown5.Name Then
-                    ra = adap.Update(ds, "Page3a")
+                    adap.Update(ds, "Page3a")
                 ElseIf DgGrid.Name = DgChOwn.Name Then
-                    ra = adap.Update(ds, "Page3b")
+                    adap.Update(ds, "Page3b")
                 ElseIf DgGrid.Name = Dgleased.Name Then
-                    ra = adap.Update(ds, "Page3c")
+                    adap.Update(ds, "Page3c")
                 End If
                 Exit Sub
             Else
@@ -711,10 +705,9 @@ Public Class ICFMR_Page3
                 updrow.EndEdit()
                 'update function
                 dbn.GetUpdateCommand()
-                Dim dsChanges As New DataSet()
                 ' GetChanges returns Nothing when no row was altered, so both checks end the save
                 ' without calling Update.
-                dsChanges = ds.GetChanges()
+                Dim dsChanges As DataSet = ds.GetChanges()
                 If dsChanges Is Nothing Then
                     Exit Sub
                 End If
@@ -722,11 +715,11 @@ Public Class ICFMR_Page3
                     Exit Sub
                 End If
                 If DgGrid.Name = Dgown5.Name Then
-                    ra = adap.Update(dsChanges, "Page3a")
+                    adap.Update(dsChanges, "Page3a")
                 ElseIf DgGrid.Name = DgChOwn.Name Then
-                    ra = adap.Update(dsChanges, "Page3b")
+                    adap.Update(dsChanges, "Page3b")
                 ElseIf DgGrid.Name = Dgleased.Name Then
-                    ra = adap.Update(dsChanges, "Page3c")
+                    adap.Update(dsChanges, "Page3c")
                 End If
                 ' StrValueChanged is cleared so the next save does not reapply this text to
                 ' another cell.
@@ -740,7 +733,7 @@ Public Class ICFMR_Page3
             End If
 
         Catch ex As Exception
-            MsgBox("Sub_UpdateData " & ex.Message.ToString)
+            MsgBox("Sub_UpdateData " & ex.Message)
             ' The message is shown and the exception is raised again. The grid event handlers that
             ' call this have no Try of their own.
             Throw New Exception(ex.ToString)
@@ -773,8 +766,7 @@ Public Class ICFMR_Page3
                     ' unchanged cell causes no save.
                     Dim textBox As TextBox = GetEmbeddedTextBox(cellsele.ColumnNumber, Dgown5, False)
                     If Not textBox Is Nothing Then
-                        Dim value As String = textBox.Text
-                        StrValueChanged = value
+                        StrValueChanged = textBox.Text
                         IntcolNumber = Dgown5.CurrentCell.ColumnNumber
                         getUpdateParam(Dgown5, 5)
                     End If
@@ -785,8 +777,7 @@ Public Class ICFMR_Page3
 
                     Dim textBox As TextBox = GetEmbeddedTextBox(cellsele.ColumnNumber, DgChOwn, False)
                     If Not textBox Is Nothing Then
-                        Dim value As String = textBox.Text
-                        StrValueChanged = value
+                        StrValueChanged = textBox.Text
                         IntcolNumber = DgChOwn.CurrentCell.ColumnNumber
                         getUpdateParam(DgChOwn, 4)
 
@@ -797,8 +788,7 @@ Public Class ICFMR_Page3
 
                     Dim textBox As TextBox = GetEmbeddedTextBox(cellsele.ColumnNumber, Dgleased, False)
                     If Not textBox Is Nothing Then
-                        Dim value As String = textBox.Text
-                        StrValueChanged = value
+                        StrValueChanged = textBox.Text
                         IntcolNumber = Dgleased.CurrentCell.ColumnNumber
                         getUpdateParam(Dgleased, 3)
 
@@ -806,7 +796,7 @@ Public Class ICFMR_Page3
                 End If
             End If
         Catch ex As Exception
-            MsgBox("Error has occurred during deactivate" & ex.Message.ToString)
+            MsgBox("Error has occurred during deactivate" & ex.Message)
         End Try
     End Sub 'Deactive
 
@@ -817,8 +807,7 @@ Public Class ICFMR_Page3
         Dim textBox As TextBox = GetEmbeddedTextBox(cellsele.ColumnNumber, Dgown5, False)
         Dim value As String = Dgown5(cellsele).ToString
         If Not textBox Is Nothing Then
-            Dim value1 As String = textBox.Text
-            StrValueChanged = value1
+            StrValueChanged = textBox.Text
             IntcolNumber = Dgown5.CurrentCell.ColumnNumber
 
             ' fieldCount 5 is the number of edited columns in Page3a; DgChOwn uses 4 and Dgleased
@@ -836,8 +825,7 @@ Public Class ICFMR_Page3
         Dim textBox As TextBox = GetEmbeddedTextBox(cellsele.ColumnNumber, DgChOwn, False)
         Dim value As String = DgChOwn(cellsele).ToString
         If Not textBox Is Nothing Then
-            Dim value1 As String = textBox.Text
-            StrValueChanged = value1
+            StrValueChanged = textBox.Text
             IntcolNumber = DgChOwn.CurrentCell.ColumnNumber
 
             getUpdateParam(DgChOwn, 4)
@@ -853,8 +841,7 @@ Public Class ICFMR_Page3
         Dim textBox As TextBox = GetEmbeddedTextBox(cellsele.ColumnNumber, Dgleased, False)
         Dim value As String = Dgleased(cellsele).ToString
         If Not textBox Is Nothing Then
-            Dim value1 As String = textBox.Text
-            StrValueChanged = value1
+            StrValueChanged = textBox.Text
             IntcolNumber = Dgleased.CurrentCell.ColumnNumber
 
             getUpdateParam(Dgleased, 3)
@@ -922,10 +909,9 @@ Public Class ICFMR_Page3
     ''' Setting its Value raises ValueChanged when the value differs, which writes the date into the
     ''' cell and saves the row.
     ''' </summary>
-    Private Sub displayCombo()
+    Private Sub Sub_DisplayDate()
         Dim cellBounds As Rectangle = DgChOwn.GetCellBounds(DgChOwn.CurrentCell)
-        Dim setControlAtCell As Object = New Point(cellBounds.Left + 20, cellBounds.Top + 18)
-        dtdate1.Location = setControlAtCell
+        dtdate1.Location = New Point(cellBounds.Left + 20, cellBounds.Top + 18)
         dtdate1.Visible = True
         dtdate1.BringToFront()
         ' A DBNull cell leaves the picker at its previous value.
@@ -947,8 +933,7 @@ Public Class ICFMR_Page3
     Private Sub Sub_DisplayType()
         ' To display the combobox on the cell in the datagrid
         Dim cellBounds As Rectangle = DgChOwn.GetCellBounds(DgChOwn.CurrentCell)
-        Dim setControlAtCell As Object = New Point(cellBounds.Left + 16, cellBounds.Top + 18)
-        CmbType.Location = setControlAtCell
+        CmbType.Location = New Point(cellBounds.Left + 16, cellBounds.Top + 18)
         CmbType.Visible = True
         CmbType.Items.Clear()
         CmbType.Items.Insert(0, "None")
@@ -1026,8 +1011,7 @@ Public Class ICFMR_Page3
         Dim hti As DataGrid.HitTestInfo
         If e.Button = MouseButtons.Left Then
             Dim myPoint As New Point(e.X, e.Y)
-            Dim setControlAt2 As Object = myPoint
-            hti = Dgown5.HitTest(setControlAt2)
+            hti = Dgown5.HitTest(myPoint)
             If hti.Type = DataGrid.HitTestType.Cell Then
                 IntrowNumber = Dgown5.CurrentRowIndex
                 ' A recorded cell of (0,0) means nothing has been recorded yet, so the first click
@@ -1058,15 +1042,14 @@ Public Class ICFMR_Page3
         Dim hti As DataGrid.HitTestInfo
         If e.Button = MouseButtons.Left Then
             Dim myPoint As New Point(e.X, e.Y)
-            Dim setControlAt2 As Object = myPoint
-            hti = DgChOwn.HitTest(setControlAt2)
+            hti = DgChOwn.HitTest(myPoint)
             If hti.Type = DataGrid.HitTestType.Cell Then
                 IntrowNumber = DgChOwn.CurrentRowIndex
                 If DgChOwn.CurrentCell.ColumnNumber = 3 Then
                     ' The date picker is offered only when the row already has a type in column 0.
                     If Not DgChOwn(DgChOwn.CurrentRowIndex, 0).ToString = "" And Not IsDBNull(DgChOwn(DgChOwn.CurrentRowIndex, 0).ToString) Then
 
-                        displayCombo()
+                        Sub_DisplayDate()
 
                     Else
                         dtdate1.Visible = False
@@ -1097,7 +1080,7 @@ Public Class ICFMR_Page3
         IntrowNumber = DgChOwn.CurrentRowIndex
         If DgChOwn.CurrentCell.ColumnNumber = 3 Then
             If Not DgChOwn(DgChOwn.CurrentRowIndex, 0).ToString = "" And Not IsDBNull(DgChOwn(DgChOwn.CurrentRowIndex, 0).ToString) Then
-                displayCombo()
+                Sub_DisplayDate()
             Else
                 dtdate1.Visible = False
             End If
@@ -1114,8 +1097,7 @@ Public Class ICFMR_Page3
         Dim hti As DataGrid.HitTestInfo
         If e.Button = MouseButtons.Left Then
             Dim myPoint As New Point(e.X, e.Y)
-            Dim setControlAt2 As Object = myPoint
-            hti = Dgleased.HitTest(setControlAt2)
+            hti = Dgleased.HitTest(myPoint)
             If hti.Type = DataGrid.HitTestType.Cell Then
                 IntrowNumber = Dgleased.CurrentRowIndex
                 If rownumber = 0 And colnumber = 0 Then

@@ -78,16 +78,13 @@ Public Class ICFMR_Page8
     End Sub
 
     Private Sub ICFMR_Page8_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim FormLocation As Point = New Point
-        FormLocation = Nothing
-        FormLocation.X = 8
         ' The size comes from the two-argument constructor; the parameterless one leaves both
         ' values at 0.
         Me.Width = objwidth
         Me.Height = objheight
         'display the text '? ' for the missing fields and with ICFMRv12.chm file with help
 
-        HelpProvider1.HelpNamespace = Application.StartupPath.ToString() & "\ICFMRv12.chm"
+        HelpProvider1.HelpNamespace = Application.StartupPath & "\ICFMRv12.chm"
         Me.HelpButton = True
         Me.HelpProvider1.SetHelpNavigator(Me, HelpNavigator.Topic)
         Show_GridData()
@@ -124,7 +121,7 @@ Public Class ICFMR_Page8
                 Show_BlankGridData()
             End If
         Catch ex As Exception
-            MessageBox.Show("Error Occurred in 'Show_GridData' method" & ex.Message.ToString)
+            MessageBox.Show("Error Occurred in 'Show_GridData' method" & ex.Message)
         End Try
 
     End Function
@@ -238,12 +235,10 @@ Public Class ICFMR_Page8
             Dim Atotal As Double = dsData.Tables(0).Rows.Count - 1
             nowval = CInt(dsData.Tables(0).Rows(Atotal).Item("Pg8_BalanceSheetAmt"))
 
-            Dim DB As Double = CDbl(nowval)
-            Dim st As String = CStr(DB.ToString("#,#"))
-            txt_totalassets.Text = st
+            txt_totalassets.Text = nowval.ToString("#,#")
 
         Catch ex As Exception
-            MessageBox.Show("Error occurred in database operation", ex.Message.ToString)
+            MessageBox.Show("Error occurred in database operation", ex.Message)
 
         End Try
 
@@ -259,16 +254,14 @@ Public Class ICFMR_Page8
             Dim Total As Integer = 0
             If dsData.Tables(0).Rows.Count > 0 Then
                 Total += DgScheduleC(dsData.Tables(0).Rows.Count - 1, 2)
-                Dim db As Double = CDbl(Total)
-                Dim st As String = CStr(db.ToString("#,#"))
-                txt_totalassets.Text = st
+                txt_totalassets.Text = CDbl(Total).ToString("#,#")
             End If
         Catch ex As Exception
-            MessageBox.Show("error has occurred while changing the text of a cell", ex.Message.ToString)
+            MessageBox.Show("error has occurred while changing the text of a cell", ex.Message)
 
         End Try
     End Sub
-    Private Function Show_EenablegridData1()
+    Private Function Reload_GridData()
         Try
             Dim com As New OleDbCommand
             com.CommandText = "Select distinct Pg8_Page8_PK,Pg8_SrNo,Pg8_Description,Pg8_BalanceSheetAmt from  Page8"
@@ -354,7 +347,7 @@ Public Class ICFMR_Page8
 
             DgScheduleC.Enabled = False
         Catch ex As Exception
-            MessageBox.Show("Error Occurred in database operation", ex.Message.ToString)
+            MessageBox.Show("Error Occurred in database operation", ex.Message)
         End Try
     End Function
 
@@ -382,8 +375,8 @@ Public Class ICFMR_Page8
         End If
         e.forebrush = forebrush
 
-        Select Case e.column.ToString
-            Case "0", "1"
+        Select Case e.column
+            Case 0, 1
                 e.forebrush = forebrushBrown
         End Select
     End Sub
@@ -395,36 +388,36 @@ Public Class ICFMR_Page8
     Public Sub SetEnableValues(ByVal sender As Object, ByVal e As ICFMR.DataGridEnableEventArgs)
         e.textfont = TxtFont
 
-        If e.Column.ToString = "2" And e.Row.ToString = "0" Then
+        If e.Column = 2 And e.Row = 0 Then
 
             e.EnableValue = False
         End If
-        If e.Column.ToString = "2" And e.Row.ToString = "6" Then
+        If e.Column = 2 And e.Row = 6 Then
 
             e.EnableValue = False
         End If
-        If e.Column.ToString = "2" And e.Row.ToString = "11" Then
+        If e.Column = 2 And e.Row = 11 Then
 
             e.EnableValue = False
         End If
-        If e.Column.ToString = "2" And e.Row.ToString = "12" Then
+        If e.Column = 2 And e.Row = 12 Then
 
             e.EnableValue = False
         End If
 
-        If e.Column.ToString = "2" And e.Row.ToString = "25" Then
+        If e.Column = 2 And e.Row = 25 Then
 
             e.EnableValue = False
         End If
-        If e.Column.ToString = "2" And e.Row.ToString = "26" Then
+        If e.Column = 2 And e.Row = 26 Then
 
             e.EnableValue = False
         End If
-        If e.Column.ToString = "2" And e.Row.ToString = "32" Then
+        If e.Column = 2 And e.Row = 32 Then
 
             e.EnableValue = False
         End If
-        If e.Column.ToString = "2" And e.Row.ToString = "33" Then
+        If e.Column = 2 And e.Row = 33 Then
 
             e.EnableValue = False
         End If
@@ -497,13 +490,12 @@ Public Class ICFMR_Page8
                         ' edited text back out. When SpecifyCancelled is set, the description
                         ' stays as it is.
                         Dim alt As New ICFMR_UpdateSpecify
-                        DblSpecify = CStr(DesName)
+                        DblSpecify = DesName
                         alt.ShowDialog()
                         If SpecifyCancelled = True Then
                             Exit Sub
                         End If
-                        bname = CStr(DblSpecify)
-                        Dim dades As New OleDbDataAdapter
+                        bname = DblSpecify
                         Dim comdes As New OleDbCommand
                         comdes.CommandType = CommandType.Text
                         comdes.Connection = clsCommonFunction.con
@@ -592,13 +584,12 @@ Public Class ICFMR_Page8
                                 End Try
 
                                 Dim alt As New ICFMR_UpdateSpecify
-                                DblSpecify = CStr(DesName)
+                                DblSpecify = DesName
                                 alt.ShowDialog()
                                 If SpecifyCancelled = True Then
                                     Exit Function
                                 End If
-                                bname = CStr(DblSpecify)
-                                Dim dades As New OleDbDataAdapter
+                                bname = DblSpecify
                                 Dim comdes As New OleDbCommand
                                 comdes.CommandType = CommandType.Text
                                 comdes.Connection = clsCommonFunction.con
@@ -651,7 +642,6 @@ Public Class ICFMR_Page8
                     ' column 2.
                     Case Keys.Tab
                         DgScheduleC.Select(DgScheduleC.CurrentRowIndex)
-                        enterpressed = 1
                         enterpressed = 1
                         ValuesChanged()
                         If DgScheduleC.CurrentRowIndex < 32 Then
@@ -786,22 +776,18 @@ Public Class ICFMR_Page8
 
         If dsData.HasChanges Then enterpressed = 1
         If enterpressed = 1 Then
-            Dim dsdata1 As New DataSet
             ' The command builder derives its UPDATE from dadata's SelectCommand, so dadata must
             ' still be an adapter over the Page8 select.
             If dsData.HasChanges Then
-                dsdata1 = dsData.GetChanges()
                 Dim cmds2 As New OleDbCommandBuilder(dadata)
-                Dim ii2 As Integer = dadata.Update(dsData, dsData.Tables(0).TableName)
+                dadata.Update(dsData, dsData.Tables(0).TableName)
             End If
             Dim Total As Integer = 0
             If Not dsData Is Nothing Then
                 ' Row 33 holds total assets. "#,#" shows 0 as an empty box and 1234567 as
                 ' "1,234,567".
                 Total = DgScheduleC(33, 2)
-                Dim db As Double = CDbl(Total)
-                Dim st As String = CStr(db.ToString("#,#"))
-                txt_totalassets.Text = st
+                txt_totalassets.Text = CDbl(Total).ToString("#,#")
             End If
             enterpressed = 0
             Exit Function
@@ -846,8 +832,7 @@ Public Class ICFMR_Page8
                         cmd.GetInsertCommand()
                     End If
                 End If
-                Dim dsdatachanges As New DataSet
-                dsdatachanges = dsPage.GetChanges()
+                Dim dsdatachanges As DataSet = dsPage.GetChanges()
                 If dsdatachanges Is Nothing Then
                     Exit Function
                 End If
@@ -857,7 +842,7 @@ Public Class ICFMR_Page8
                 ' With ContinueUpdateOnError, a row that fails to save gets a RowError and the
                 ' other rows still go through; no exception reports the failure.
                 dadata.ContinueUpdateOnError = True
-                Dim i1 As Integer = dadata.Update(dsdatachanges)
+                dadata.Update(dsdatachanges)
 
             Else
                 dadata = New OleDbDataAdapter("Select distinct Pg8_Page8_PK,Pg8_SrNo,Pg8_Description,Pg8_BalanceSheetAmt from Page8", clsCommonFunction.con)
@@ -906,8 +891,7 @@ Public Class ICFMR_Page8
 
                 End If
                 cmd.GetUpdateCommand()
-                Dim dsdatachanges1 As New DataSet
-                dsdatachanges1 = dsPage.GetChanges()
+                Dim dsdatachanges1 As DataSet = dsPage.GetChanges()
                 If dsdatachanges1 Is Nothing Then
                     Exit Function
                 End If
@@ -915,7 +899,7 @@ Public Class ICFMR_Page8
                     Exit Function
                 End If
                 dadata.ContinueUpdateOnError = True
-                Dim i1 As Integer = dadata.Update(dsdatachanges1)
+                dadata.Update(dsdatachanges1)
                 dsPage.AcceptChanges()
                 System.Windows.Forms.Application.DoEvents()
             End If
@@ -927,7 +911,7 @@ Public Class ICFMR_Page8
 
 
     End Function
-    Private Sub Customers_ColumnChanged()
+    Private Sub RecalculateTotals()
         Try
             Dim total4, total3, total2 As Double
             DgScheduleC.CurrentRowIndex = intCurrentRowIndex
@@ -1005,8 +989,7 @@ Public Class ICFMR_Page8
 
             blnFirstTime = False
 
-            Dim ds1 As New DataSet()
-            ds1 = ds.GetChanges
+            Dim ds1 As DataSet = ds.GetChanges
             If ds1 Is Nothing Then
                 Exit Sub
             End If
@@ -1014,12 +997,12 @@ Public Class ICFMR_Page8
                 Exit Sub
             End If
 
-            Dim i As Integer = dadata.Update(ds1)
+            dadata.Update(ds1)
             ds.AcceptChanges()
             ds = Nothing
             dadata = Nothing
         Catch ex As Exception
-            MessageBox.Show("Error" & ex.Message.ToString)
+            MessageBox.Show("Error" & ex.Message)
 
         End Try
     End Sub
@@ -1050,7 +1033,7 @@ Public Class ICFMR_Page8
                 ds1 = ds2.GetChanges
                 Dim mycmd As New OleDbCommandBuilder(dadata)
                 dadata.ContinueUpdateOnError = True
-                Dim intc As Integer = dadata.Update(ds2, ds2.Tables(0).TableName)
+                dadata.Update(ds2, ds2.Tables(0).TableName)
                 Exit Function
             Else
                 dadata = New OleDbDataAdapter("Select distinct Pg8_Page8_PK,Pg8_SrNo,Pg8_Description,Pg8_BalanceSheetAmt from Page8", clsCommonFunction.con)
@@ -1078,7 +1061,7 @@ Public Class ICFMR_Page8
                     Exit Function
                 End If
                 dadata.ContinueUpdateOnError = True
-                Dim iin As Integer = dadata.Update(ds1)
+                dadata.Update(ds1)
 
             Else
                 dadata = New OleDbDataAdapter("Select distinct Pg8_Page8_PK,Pg8_SrNo,Pg8_Description,Pg8_BalanceSheetAmt from Page8", clsCommonFunction.con)
@@ -1101,7 +1084,7 @@ Public Class ICFMR_Page8
                     Exit Function
                 End If
                 dadata.ContinueUpdateOnError = True
-                Dim iin As Integer = dadata.Update(ds1)
+                dadata.Update(ds1)
                 ds2.AcceptChanges()
             End If
         Catch ex As IndexOutOfRangeException
@@ -1146,7 +1129,6 @@ Public Class ICFMR_Page8
         secondTimeFlag = True 'prevents from recursively calling the subroutine.
         intCurrentRowIndex = DgScheduleC.CurrentRowIndex
 
-        Dim da As New OleDb.OleDbDataAdapter
         Dim com As New OleDb.OleDbCommand
 
         com.CommandType = CommandType.Text
