@@ -446,7 +446,7 @@ Public Class ICFMR_Page8
             Exit Sub
         End If
 
-        txtSpecifyCaption = "Schedule C record View"
+        StrSpecifyCaption = "Schedule C record View"
         Dim DgCel As DataGridCell
         currRow = DgScheduleC.CurrentRowIndex
 
@@ -486,16 +486,16 @@ Public Class ICFMR_Page8
 
                         End Try
 
-                        ' DblSpecify carries the current description into the dialog and the
+                        ' StrSpecify carries the current description into the dialog and the
                         ' edited text back out. When SpecifyCancelled is set, the description
                         ' stays as it is.
                         Dim alt As New ICFMR_UpdateSpecify
-                        DblSpecify = DesName
+                        StrSpecify = DesName
                         alt.ShowDialog()
                         If SpecifyCancelled = True Then
                             Exit Sub
                         End If
-                        bname = DblSpecify
+                        bname = StrSpecify
                         Dim comdes As New OleDbCommand
                         comdes.CommandType = CommandType.Text
                         comdes.Connection = clsCommonFunction.con
@@ -584,12 +584,12 @@ Public Class ICFMR_Page8
                                 End Try
 
                                 Dim alt As New ICFMR_UpdateSpecify
-                                DblSpecify = DesName
+                                StrSpecify = DesName
                                 alt.ShowDialog()
                                 If SpecifyCancelled = True Then
                                     Exit Function
                                 End If
-                                bname = DblSpecify
+                                bname = StrSpecify
                                 Dim comdes As New OleDbCommand
                                 comdes.CommandType = CommandType.Text
                                 comdes.Connection = clsCommonFunction.con

@@ -145,9 +145,9 @@ Public Class clsCommonFunction
     Public Shared CurrentDataFolderName As String
     Public Shared FacilityName As String
     Public Shared ObjMainForm As Object
-    Public Shared DblSpecify As String
+    Public Shared StrSpecify As String
     Public Shared SpecifyCancelled As Boolean
-    Public Shared txtSpecifyCaption As String
+    Public Shared StrSpecifyCaption As String
     Public Shared CurrentPageDisplayName As String
     Public Shared mStrReportPath As String
     ''Declaration for CreateCostReport.vb
