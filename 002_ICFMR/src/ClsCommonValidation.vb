@@ -68,7 +68,7 @@ Public Class ClsCommonValidation
     ''' Val reads only the leading number, so "150abc" counts as 150 and is cleared, while "abc"
     ''' reads as 0 and is kept.
     ''' </summary>
-    Public Shared Sub Sub_DgPercentKeyPress(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub Sub_DgPercentTextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If Val(sender.text) > 100 Then
             sender.text = ""
         End If

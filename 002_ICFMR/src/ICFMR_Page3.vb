@@ -210,7 +210,7 @@ Public Class ICFMR_Page3
                 ' DeactivateColumn was added first, and handlers run in the order they were added,
                 ' so on each keystroke the row is saved before the percent check runs.
                 AddHandler tblColspg3a.TextBox.KeyPress, AddressOf ClsCommonValidation.Sub_DgDecimalKeyPress
-                AddHandler tblColspg3a.TextBox.TextChanged, AddressOf ClsCommonValidation.Sub_DgPercentKeyPress
+                AddHandler tblColspg3a.TextBox.TextChanged, AddressOf ClsCommonValidation.Sub_DgPercentTextChanged
 
 
                 tblColspg3b.MappingName = "Pg3a_PercentageOfOwnership"
@@ -223,7 +223,7 @@ Public Class ICFMR_Page3
                 AddHandler tblColspg3b.TextBox.TextChanged, AddressOf DeactivateColumn
                 AddHandler tblColspg3b.CheckCellEnabled, AddressOf SetEnableValues
                 AddHandler tblColspg3b.TextBox.KeyPress, AddressOf ClsCommonValidation.Sub_DgDecimalKeyPress
-                AddHandler tblColspg3b.TextBox.TextChanged, AddressOf ClsCommonValidation.Sub_DgPercentKeyPress
+                AddHandler tblColspg3b.TextBox.TextChanged, AddressOf ClsCommonValidation.Sub_DgPercentTextChanged
 
 
                 tblColspg3c.MappingName = "Pg3a_CompensationIncluded"
