@@ -1193,11 +1193,11 @@ Public Class clsCommonFunction
                 Else
                     ' In blank mode the Adjust formula and the expense sum are set to a single
                     ' space, so the printed form shows empty fields.
-                    Dim Expression As CrystalDecisions.CrystalReports.Engine.FormulaFieldDefinitions
-                    Dim Msg As FormulaFieldDefinition
-                    Expression = rpt13.DataDefinition.FormulaFields
-                    Msg = Expression.Item("Adjust")
-                    Msg.Text = " "
+                    Dim objFormulaFields As CrystalDecisions.CrystalReports.Engine.FormulaFieldDefinitions
+                    Dim objFormulaField As FormulaFieldDefinition
+                    objFormulaFields = rpt13.DataDefinition.FormulaFields
+                    objFormulaField = objFormulaFields.Item("Adjust")
+                    objFormulaField.Text = " "
                     Dim TextexpensSum As CrystalDecisions.CrystalReports.Engine.TextObject
                     TextexpensSum = rpt13.ReportDefinition.ReportObjects("txtexpenseSum")
                     TextexpensSum.Text = " "
@@ -1719,7 +1719,7 @@ Public Class clsCommonFunction
                                 Else
                                     If ds.Tables(0).Rows.Count > 0 Then
                                         Dim strExpensePerBook As String
-                                        Dim strYear1 As String
+                                        Dim strAdjustments As String
                                         strExpensePerBook = Val(dsSub01.Tables(0).Rows(0).Item("Pg15_ExpensePerBooks")).ToString("#,#")
 
                                         If Val(dsSub01.Tables(0).Rows(0).Item("Pg15_ExpensePerBooks")) < 0.0 Then
@@ -1727,30 +1727,30 @@ Public Class clsCommonFunction
                                             strExpensePerBook = Replace(strExpensePerBook, "-", "")
                                         End If
                                         If Not IsDBNull(dsSub01.Tables(0).Rows(0).Item("Pg15_Adjustments")) = True Then
-                                            strYear1 = Val(dsSub01.Tables(0).Rows(0).Item("Pg15_Adjustments")).ToString("#,#")
+                                            strAdjustments = Val(dsSub01.Tables(0).Rows(0).Item("Pg15_Adjustments")).ToString("#,#")
                                             If Val(dsSub01.Tables(0).Rows(0).Item("Pg15_Adjustments")) < 0.0 Then
 
-                                                strYear1 = "(" & strYear1 & ")"
-                                                strYear1 = Replace(strYear1, "-", "")
+                                                strAdjustments = "(" & strAdjustments & ")"
+                                                strAdjustments = Replace(strAdjustments, "-", "")
 
                                             End If
 
                                         Else
-                                            strYear1 = 0
+                                            strAdjustments = 0
 
                                         End If
-                                        Dim strYear2 As String
+                                        Dim strAllowableExpenses As String
                                         If Not IsDBNull(dsSub01.Tables(0).Rows(0).Item("Pg15_AllowableExpenses")) = True Then
-                                            strYear2 = Val(dsSub01.Tables(0).Rows(0).Item("Pg15_AllowableExpenses")).ToString("#,#")
+                                            strAllowableExpenses = Val(dsSub01.Tables(0).Rows(0).Item("Pg15_AllowableExpenses")).ToString("#,#")
 
                                             If Val(dsSub01.Tables(0).Rows(0).Item("Pg15_AllowableExpenses")) < 0.0 Then
 
-                                                strYear2 = "(" & strYear2 & ")"
-                                                strYear2 = Replace(strYear2, "-", "")
+                                                strAllowableExpenses = "(" & strAllowableExpenses & ")"
+                                                strAllowableExpenses = Replace(strAllowableExpenses, "-", "")
 
                                             End If
                                         Else
-                                            strYear2 = 0
+                                            strAllowableExpenses = 0
 
                                         End If
                                     End If
@@ -1844,11 +1844,11 @@ Public Class clsCommonFunction
                                 ' The expense formula maps a null Pg11_ExpensePerBooks to 0 when
                                 ' real data is shown, and it is blanked in blank mode.
                                 If BlnAccessBlankDB = False Then
-                                    Dim Expression As CrystalDecisions.CrystalReports.Engine.FormulaFieldDefinitions
-                                    Dim Msg As FormulaFieldDefinition
-                                    Expression = rpt11.DataDefinition.FormulaFields
-                                    Msg = Expression.Item("expense")
-                                    Msg.Text = "if isnull({Page11.Pg11_ExpensePerBooks}) then 0 Else  {Page11.Pg11_ExpensePerBooks}"
+                                    Dim objFormulaFields As CrystalDecisions.CrystalReports.Engine.FormulaFieldDefinitions
+                                    Dim objFormulaField As FormulaFieldDefinition
+                                    objFormulaFields = rpt11.DataDefinition.FormulaFields
+                                    objFormulaField = objFormulaFields.Item("expense")
+                                    objFormulaField.Text = "if isnull({Page11.Pg11_ExpensePerBooks}) then 0 Else  {Page11.Pg11_ExpensePerBooks}"
                                 Else
                                     Dim Expression As CrystalDecisions.CrystalReports.Engine.FormulaFieldDefinitions
                                     Dim Msg As FormulaFieldDefinition
