@@ -241,7 +241,7 @@ Public Class DataGridEnableTextBoxColumn
 
     Protected Overloads Overrides Sub Paint(ByVal g As System.Drawing.Graphics, ByVal bounds As System.Drawing.Rectangle, ByVal source As System.Windows.Forms.CurrencyManager, ByVal rowNum As Integer, ByVal backBrush As System.Drawing.Brush, ByVal foreBrush As System.Drawing.Brush, ByVal alignToRight As Boolean)
         Dim boolEnable As Boolean = True
-        Dim dblCharLength, intStrFormatLength As Integer
+        Dim intCharLength, intStrFormatLength As Integer
         Dim dblCellValue As Double
 
         Dim cellValue As String = GetColumnValueAtRow(source, rowNum).ToString() ' Get the value of the cell
@@ -287,13 +287,13 @@ Public Class DataGridEnableTextBoxColumn
         ' cell and an update of the entire row
 
         ' Get character length
-        dblCharLength = Math.Ceiling(g.MeasureString("c", args.textfont, 20, StringFormat.GenericTypographic).Width)
+        intCharLength = Math.Ceiling(g.MeasureString("c", args.textfont, 20, StringFormat.GenericTypographic).Width)
 
         ' Covers the text drawn by the base paint so that only the formatted string appears.
         g.FillRectangle(backBrush, bounds)
         ' output_txt is string what you want to print. bound is old one.
         ' Find the maximum length that this string can be given the current font
-        intStrFormatLength = Math.Min(cellValue.Length, bounds.Width / dblCharLength)
+        intStrFormatLength = Math.Min(cellValue.Length, bounds.Width / intCharLength)
 
         If mBlnSpaceBefore Then
             bounds.X = bounds.X + mIntWidth
